@@ -704,7 +704,7 @@ Public Class Util_ModifDM10
                     Dim n As Integer
                     For Each oRigaQB As RigaQB In m_ArrayListQB
                         n = n + 1
-                        oRigaQB.Id = n
+                        oRigaQB.Riga = n
                     Next
                 End If
             End If
@@ -792,7 +792,7 @@ Public Class Util_ModifDM10
         ColRigaQB.HeaderText = "Riga"
         ColRigaQB.Name = "RigaQB"
         ColRigaQB.Width = 50
-        ColRigaQB.DataPropertyName = "RigaQB"
+        ColRigaQB.DataPropertyName = "Riga"
         dgQB.Columns.Add(ColRigaQB)
 
         Dim ColCodQB As New DataGridViewTextBoxColumn
@@ -839,7 +839,7 @@ Public Class Util_ModifDM10
         ColRigaQD.HeaderText = "Riga"
         ColRigaQD.Name = "RigaQD"
         ColRigaQD.Width = 50
-        ColRigaQD.DataPropertyName = "RigaQD"
+        ColRigaQD.DataPropertyName = "Riga"
         dgQD.Columns.Add(ColRigaQD)
 
         Dim ColCodeQD As New DataGridViewTextBoxColumn
@@ -865,7 +865,7 @@ Public Class Util_ModifDM10
         ColRigaQF.HeaderText = "Riga"
         ColRigaQF.Name = "RigaQF"
         ColRigaQF.Width = 50
-        ColRigaQF.DataPropertyName = "RigaQF"
+        ColRigaQF.DataPropertyName = "Riga"
         dgQF.Columns.Add(ColRigaQF)
 
         Dim ColNumAuto As New DataGridViewTextBoxColumn
@@ -1560,15 +1560,15 @@ Public Class Util_ModifDM10
                 If Not m_ArrayListQB Is Nothing Then
                     If m_ArrayListQB.Count > 0 Then
                         ' A new row gets the next number after the current count. For example,
-                        ' with three rows listed, a new code gets Id 4. CaricadgQB renumbers
+                        ' with three rows listed, a new code gets Riga 4. CaricadgQB renumbers
                         ' anyway right after.
-                        riga.Id = m_ArrayListQB.Count + 1
+                        riga.Riga = m_ArrayListQB.Count + 1
                     Else
-                        riga.Id = 1
+                        riga.Riga = 1
                     End If
                 Else
                     m_ArrayListQB = New ArrayList
-                    riga.Id = 1
+                    riga.Riga = 1
                 End If
 
                 m_ArrayListQB.Add(riga)
@@ -1617,13 +1617,13 @@ Public Class Util_ModifDM10
                     If m_ArrayListQD.Count > 0 Then
                         ' With no renumbering for D rows, the Id is simply the count plus one. For
                         ' example, two existing rows give Id 3.
-                        riga.Id = m_ArrayListQD.Count + 1
+                        riga.Riga = m_ArrayListQD.Count + 1
                     Else
-                        riga.Id = 1
+                        riga.Riga = 1
                     End If
                 Else
                     m_ArrayListQD = New ArrayList
-                    riga.Id = 1
+                    riga.Riga = 1
 
                 End If
 
@@ -1676,13 +1676,13 @@ Public Class Util_ModifDM10
             If Not dmTrovato Then
                 If Not m_ArrayListQF Is Nothing Then
                     If m_ArrayListQF.Count > 0 Then
-                        riga.Id = m_ArrayListQF.Count + 1
+                        riga.Riga = m_ArrayListQF.Count + 1
                     Else
-                        riga.Id = 1
+                        riga.Riga = 1
                     End If
                 Else
                     m_ArrayListQF = New ArrayList
-                    riga.Id = 1
+                    riga.Riga = 1
 
                 End If
 
@@ -1903,7 +1903,7 @@ Public Class Util_ModifDM10
                 ' that reads it that way is saved correctly.
                 If txtDataEsec.Text.Trim <> "" Then
                     If IsDate(txtDataEsec.Text) Then
-                        stringa = Format(Year(CType(txtDataEsec.Text, Date)), "0000") & "-" & Format(Month(CType(txtDataEsec.Text, Date)), "00") & "-" & Format(Day(CType(txtDataEsec.Text, Date)), "00")
+                        stringa = Format(Year(CType(txtDataEsec.Text, Date)), "0000") & "-" & Format(Month(CType(txtDataEsec.Text, Date)), "00") & "-" & Format(Microsoft.VisualBasic.DateAndTime.Day(CType(txtDataEsec.Text, Date)), "00")
                     End If
                 End If
 
