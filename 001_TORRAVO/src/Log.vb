@@ -1,7 +1,128 @@
-''' <summary>SKELETON: da completare.</summary>
+Option Strict Off
+Option Explicit On
+Imports System.IO
+Imports System.Xml
+Imports System.Xml.XPath
+
+''' <summary>
+''' Finestra modale che mostra un log o la distinta di un file. Il chiamante imposta Text (il
+''' titolo) e chiama Display, che riempie la finestra e si ferma in ShowDialog fino a "Ritorno".
+''' Fase 1 (validazione con lo schema) e fase 3 (controlli estesi): elenca gli elementi Errore del
+''' log (gravita, contesto, chiavi, messaggio, argomenti). Fase 2: trasforma il file con
+''' Controlli\XSLT\LogDistinta.xslt in Temp\LogDistinta.html e ne mostra il contenuto.
+''' </summary>
 Public Class Log
-    Inherits System.Windows.Forms.Form
+
+    Private Const cstFaseValidazione As Integer = 1
+    Private Const cstFaseDistinta As Integer = 2
+    Private Const cstFaseControlli As Integer = 3
+
+    Public Sub New()
+        MyBase.New()
+
+        'Chiamata richiesta da Progettazione Windows Form.
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' sNomeFileOrig, quando non vuoto, e' il file scelto dall'utente (il pacchetto da cui e' stato
+    ''' estratto sNomeFile) ed e' il nome mostrato nella distinta.
+    ''' </summary>
     Public Function Display(ByVal sNomeFile As String, ByVal iFase As Integer, ByVal sNomeFileOrig As String) As Boolean
-        Throw New NotImplementedException()
+        Dim sDirBase As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim iQuanti As Integer
+
+        Display = False
+        Try
+            If iFase = cstFaseDistinta Then
+                Dim sFileHtml As String = Path.Combine(sDirBase, "Temp\LogDistinta.html")
+                Dim myTransf As New Validatore.New2005.Transform(Path.Combine(sDirBase, "Controlli\XSLT\LogDistinta.xslt"))
+                Dim myWriter As XmlWriter = New XmlTextWriter(sFileHtml, System.Text.Encoding.UTF8)
+                Dim bOk As Boolean
+                Try
+                    bOk = myTransf.TransformXML(sNomeFile, myWriter, Nothing)
+                Finally
+                    myWriter.Close()
+                    myTransf.Dispose()
+                End Try
+                If sNomeFileOrig = "" Then sNomeFileOrig = sNomeFile
+                lblMsg.Text = "Distinta del contenuto del file " & sNomeFileOrig
+                lblQuanti.Visible = False
+                lvErrori.Visible = False
+                wbLog.Visible = True
+                If bOk Then
+                    wbLog.Navigate(sFileHtml)
+                Else
+                    wbLog.Text = "Impossibile produrre la distinta del file."
+                End If
+            Else
+                If iFase = cstFaseValidazione Then
+                    lblMsg.Text = "Errori rilevati nella validazione del file con lo schema"
+                Else
+                    lblMsg.Text = "Errori rilevati dai controlli sul contenuto del file"
+                End If
+                iQuanti = CaricaErrori(lvErrori, sNomeFile, 0)
+                If iQuanti = 0 Then
+                    lblQuanti.Text = "Nessun errore presente"
+                Else
+                    lblQuanti.Text = "Errori presenti: " & iQuanti
+                End If
+            End If
+
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            Me.ShowDialog()
+            Display = True
+        Catch ex As Exception
+            System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            MsgBox("Impossibile visualizzare il file " & sNomeFile & ": " & Err.Description, MsgBoxStyle.Critical)
+        End Try
     End Function
+
+    ''' <summary>
+    ''' Riempie lv con gli elementi Errore del log, uno per riga: gravita, contesto, le chiavi come
+    ''' "valore: testo" separate da "; ", Msg e gli arg. Con iGravita maggiore di 0 prende solo gli
+    ''' errori di quella gravita. Restituisce il numero di righe.
+    ''' </summary>
+    Friend Shared Function CaricaErrori(ByVal lv As ListView, ByVal sNomeFile As String, ByVal iGravita As Integer) As Integer
+        Dim Navig As XPathNavigator = New XPathDocument(sNomeFile).CreateNavigator()
+        Dim sEspressione As String = "//Errore"
+        Dim sChiavi As String
+        Dim sArg As String
+
+        If iGravita > 0 Then sEspressione = "//Errore[@gravita='" & iGravita & "']"
+
+        lv.BeginUpdate()
+        lv.Items.Clear()
+        For Each Errore As XPathNavigator In Navig.Select(sEspressione)
+            sChiavi = ""
+            For Each Chiave As XPathNavigator In Errore.Select("chiave")
+                If sChiavi <> "" Then sChiavi = sChiavi & "; "
+                sChiavi = sChiavi & Chiave.GetAttribute("valore", "") & ": " & Chiave.Value
+            Next
+            sArg = ""
+            For Each Arg As XPathNavigator In Errore.Select("arg")
+                If sArg <> "" Then sArg = sArg & ", "
+                sArg = sArg & Arg.Value
+            Next
+            Dim Riga As New ListViewItem(Errore.GetAttribute("gravita", ""))
+            Riga.SubItems.Add(Errore.GetAttribute("contesto", ""))
+            Riga.SubItems.Add(sChiavi)
+            Dim Msg As XPathNavigator = Errore.SelectSingleNode("Msg")
+            If Msg Is Nothing Then
+                Riga.SubItems.Add("")
+            Else
+                Riga.SubItems.Add(Msg.Value)
+            End If
+            Riga.SubItems.Add(sArg)
+            lv.Items.Add(Riga)
+        Next
+        lv.EndUpdate()
+
+        Return lv.Items.Count
+    End Function
+
+    Private Sub btnTorna_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTorna.Click
+        Me.Dispose()
+    End Sub
+
 End Class

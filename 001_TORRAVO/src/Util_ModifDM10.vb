@@ -754,7 +754,7 @@ Public Class Util_ModifDM10
         Dim colRiga As New DataGridViewTextBoxColumn
         colRiga.HeaderText = "Riga"
         colRiga.Name = "Riga"
-        colRiga.Width = 0
+        colRiga.Width = colRiga.MinimumWidth
         colRiga.DataPropertyName = "Riga"
         colRiga.Visible = False
         dgDM10.Columns.Add(colRiga)

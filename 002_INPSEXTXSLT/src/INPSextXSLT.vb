@@ -572,8 +572,8 @@ Public Class INPSextXSLT
 
     ''' <summary>
     ''' A ten-character YYYY-MM-DD value gives YYYYMMDD as a number, for example "2010-07-15" gives
-    ''' 20100715. A seven-character value joins characters 3–4 with the last two, so "2010-07" gives
-    ''' 1007. Every other length gives 0.
+    ''' 20100715. A seven-character YYYY-MM value gives its first day, so "2010-07" gives
+    ''' 20100701. Every other length gives 0.
     ''' </summary>
     Public Function AnnoMeseGiorno(ByVal Data As String) As Integer
 
@@ -583,7 +583,7 @@ Public Class INPSextXSLT
                 'YYYY-MM-DD
                 AnnoMeseGiorno = CInt(Left(Data, 4) & Mid(Data, 6, 2) & Microsoft.VisualBasic.Right(Data, 2))
             Case 7
-                AnnoMeseGiorno = CInt(Mid(Data, 3, 2) & Microsoft.VisualBasic.Right(Data, 2))
+                AnnoMeseGiorno = CInt(Left(Data, 4) & Microsoft.VisualBasic.Right(Data, 2) & "01")
         End Select
 
     End Function
@@ -602,9 +602,7 @@ Public Class INPSextXSLT
         If AnnoMese <> "" Then
             AnnoDen = AnnoDenuncia(AnnoMese)
             MeseDen = MeseDenuncia(AnnoMese)
-            ' The text is day/month/year, for example "01/7/2010" for "2010-07", and CDate parses
-            ' it under the current culture.
-            sData = CDate("01/" & MeseDen & "/" & AnnoDen)
+            sData = DateSerial(AnnoDen, MeseDen, 1)
         Else
             sData = Now
         End If
@@ -630,7 +628,7 @@ Public Class INPSextXSLT
         If AnnoMese <> "" Then
             AnnoDen = AnnoDenuncia(AnnoMese)
             MeseDen = MeseDenuncia(AnnoMese)
-            sData = CDate("01/" & MeseDen & "/" & AnnoDen)
+            sData = DateSerial(AnnoDen, MeseDen, 1)
         Else
             sData = Now
         End If
@@ -654,7 +652,7 @@ Public Class INPSextXSLT
         If AnnoMese <> "" Then
             AnnoDen = AnnoDenuncia(AnnoMese)
             MeseDen = MeseDenuncia(AnnoMese)
-            sData = CDate("01/" & MeseDen & "/" & AnnoDen)
+            sData = DateSerial(AnnoDen, MeseDen, 1)
         Else
             sData = Now
         End If
@@ -678,7 +676,7 @@ Public Class INPSextXSLT
         If AnnoMese <> "" Then
             AnnoDen = AnnoDenuncia(AnnoMese)
             MeseDen = MeseDenuncia(AnnoMese)
-            sData = CDate("01/" & MeseDen & "/" & AnnoDen)
+            sData = DateSerial(AnnoDen, MeseDen, 1)
         Else
             sData = Now
         End If
@@ -711,7 +709,7 @@ Public Class INPSextXSLT
         If AnnoMese <> "" Then
             AnnoDen = AnnoDenuncia(AnnoMese)
             MeseDen = MeseDenuncia(AnnoMese)
-            sData = CDate("01/" & MeseDen & "/" & AnnoDen)
+            sData = DateSerial(AnnoDen, MeseDen, 1)
         Else
             sData = Now
         End If
@@ -735,7 +733,7 @@ Public Class INPSextXSLT
         If AnnoMese <> "" Then
             AnnoDen = AnnoDenuncia(AnnoMese)
             MeseDen = MeseDenuncia(AnnoMese)
-            sData = CDate("01/" & MeseDen & "/" & AnnoDen)
+            sData = DateSerial(AnnoDen, MeseDen, 1)
         Else
             sData = Now
         End If
@@ -757,7 +755,7 @@ Public Class INPSextXSLT
         If annomese <> "" Then
             AnnoDen = AnnoDenuncia(annomese)
             MeseDen = MeseDenuncia(annomese)
-            sData = CDate("01/" & MeseDen & "/" & AnnoDen)
+            sData = DateSerial(AnnoDen, MeseDen, 1)
         Else
             sData = Now
         End If

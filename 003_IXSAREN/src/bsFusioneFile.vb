@@ -140,7 +140,8 @@ Public Class bsFusioneFile
             'scrivo i file DM 10
             If DM10Src <> "" Then
 
-                Dim SRCDM As New System.IO.StreamReader(DM10Src)
+                ' Read in the ISO-8859-1 that cFlat_XML declares and writes.
+                Dim SRCDM As New System.IO.StreamReader(DM10Src, System.Text.Encoding.GetEncoding("ISO-8859-1"))
                 ' Consumes the first line of the source so it is never copied into the merged
                 ' file.
                 Appo = SRCDM.ReadLine

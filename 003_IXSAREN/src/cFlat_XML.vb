@@ -284,10 +284,10 @@ Public Class cFlat_XML
 
 
                         ' NodoDM10 always creates Riga68NumDip, so the lookup finds it; it is
-                        ' removed when it holds no child element.
+                        ' removed when no riga 68 gave it its text.
                         nodo = nodoElement.SelectSingleNode("Riga68NumDip")
                         xpathDip = nodo.SelectNodes("*")
-                        If xpathDip.Count = 0 Then
+                        If xpathDip.Count = 0 And nodo.InnerText = "" Then
                             nodoElement.RemoveChild(nodo)
                         End If
 
@@ -643,11 +643,11 @@ Public Class cFlat_XML
                     End With
                 End If
 
-                ' DM10 gets DataEsecutivita (unless the date is all zeros), TrattQuotaLav and
-                ' RecPassivo, then one empty DatiQA, RigaQB, RigaQD, RigaQF and Riga68NumDip. The
+                ' DM10 gets DataEsecutivita (unless the date is blank or all zeros), TrattQuotaLav
+                ' and RecPassivo, then one empty DatiQA, RigaQB, RigaQD, RigaQF and Riga68NumDip. The
                 ' type-3 rows fill these, and DaFlataXML removes the ones left empty.
                 With .InsertBefore(m_XDom.CreateNode(XmlNodeType.Element, "DM10", ""), Nothing)
-                    If Data.Trim <> "00000000" Then
+                    If Data.Trim <> "00000000" And Data.Trim <> "" Then
 
                         .InsertBefore(m_XDom.CreateNode(XmlNodeType.Element, _
                       "DataEsecutivita", ""), Nothing).InsertBefore( _
@@ -924,10 +924,10 @@ Public Class cFlat_XML
         End Try
     End Function
     ''' <summary>
-    ''' For an F row, columns 37-38 equal to "68" send the row to Riga68NumDip as a text node. Any
-    ''' other value fills the trailing RigaQF with the authorization number from columns 39-50 and
-    ''' one hours element. Errors are re-raised and stop the conversion, unlike in NodoQB and
-    ''' NodoQD.
+    ''' For an F row, columns 37-38 equal to "68" send the number of employees in columns 39-50 to
+    ''' Riga68NumDip as a text node. Any other value fills the trailing RigaQF with the
+    ''' authorization number from columns 39-50 and one hours element. Errors are re-raised and
+    ''' stop the conversion, unlike in NodoQB and NodoQD.
     ''' </summary>
     Private Function NodoQF() As Boolean
         Dim Sal As String
@@ -944,7 +944,7 @@ Public Class cFlat_XML
             Sal = Mid(m_Riga, 35, 4) & ""
             NumDipKo = StringaNumericaFormattata(Sal)
             If Mid(m_Riga, 37, 2) = "68" Then
-                Sal = Mid(m_Riga, 37, 2) & ""
+                Sal = Mid(m_Riga, 39, 12) & ""
                 ImportoRifE = StringaNumericaFormattata(Sal)
                 NotolerQF = False
             Else
@@ -969,9 +969,8 @@ Public Class cFlat_XML
                          "NumAutorizzazione", ""), Nothing).InsertBefore( _
                               m_XDom.CreateTextNode(NumeroAutorizzazione.Trim), Nothing)
                     ' Only one hours element is written: extra hours when greater than zero,
-                    ' otherwise ordinary hours. CDbl needs a numeric string here, so a blank
-                    ' extra-hours field raises an error that ends the conversion.
-                    If CDbl(NumOreStraor) > 0 Then
+                    ' otherwise ordinary hours. A blank extra-hours field counts as zero.
+                    If Val(NumOreStraor) > 0 Then
                         .InsertBefore(m_XDom.CreateNode(XmlNodeType.Element, _
                         "NumOreStraordinarie", ""), Nothing).InsertBefore( _
                              m_XDom.CreateTextNode(NumOreStraor.Trim), Nothing)

@@ -1,7 +1,11 @@
-''' <summary>SKELETON: da completare.</summary>
+''' <summary>
+''' Codici del quadro D (tabella QD di Controlli\XML\QuadroD.xml): CodUffQD e' Nothing se il codice
+''' non e' valido nel periodo.
+''' </summary>
 Public Class TabQD
     Public Function CodUffQD(ByVal codice As String, ByVal dal As Date, ByVal al As Date) As CodUffQD
-        Throw New NotImplementedException()
+        If Prima(Righe(Carica("QuadroD.xml").Tables("QD"), "codice = '" & codice & "'", dal, al)) Is Nothing Then Return Nothing
+        Return New CodUffQD
     End Function
 End Class
 

@@ -15,8 +15,11 @@ Public Class AxWebBrowser
         Me.Multiline = True
         Me.ReadOnly = True
         Me.ScrollBars = ScrollBars.Both
+        Me.MaxLength = 0
+        Me.TabStop = False
     End Sub
 
+    ''' <summary>Stato del controllo ActiveX: conservato e non usato.</summary>
     Public Property OcxState() As AxHost.State
         Get
             Return m_OcxState
@@ -28,12 +31,19 @@ Public Class AxWebBrowser
 
     ''' <summary>Mostra il testo della pagina, senza i tag e con una riga per blocco.</summary>
     Public Sub Navigate(ByVal url As String)
-        Dim sHtml As String = File.ReadAllText(url)
-        sHtml = Regex.Replace(sHtml, "<(script|style)[^>]*>.*?</\1>", "", RegexOptions.Singleline Or RegexOptions.IgnoreCase)
+        Dim sHtml As String
+        ' FileShare.ReadWrite: la pagina puo' essere ancora aperta dal writer che l'ha prodotta.
+        Using Lettore As New StreamReader(New FileStream(url, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), True)
+            sHtml = Lettore.ReadToEnd()
+        End Using
+        sHtml = Regex.Replace(sHtml, "<(script|style|title)[^>]*>.*?</\1>", "", RegexOptions.Singleline Or RegexOptions.IgnoreCase)
+        sHtml = Regex.Replace(sHtml, "\s*[\r\n]\s*", " ")
         sHtml = Regex.Replace(sHtml, "<(br|/p|/tr|/div|/h\d|/li|/table)[^>]*>", vbCrLf, RegexOptions.IgnoreCase)
-        sHtml = Regex.Replace(sHtml, "<td[^>]*>", vbTab, RegexOptions.IgnoreCase)
+        sHtml = Regex.Replace(sHtml, "<t[dh][^>]*>", vbTab, RegexOptions.IgnoreCase)
         sHtml = Regex.Replace(sHtml, "<[^>]+>", "")
-        Me.Text = System.Net.WebUtility.HtmlDecode(sHtml)
+        sHtml = Regex.Replace(sHtml, "(?m)^[ \t]+", "")
+        Me.Text = System.Net.WebUtility.HtmlDecode(sHtml).Trim()
+        Me.Select(0, 0)
     End Sub
 
     Public Sub BeginInit() Implements ISupportInitialize.BeginInit

@@ -4,22 +4,40 @@ Imports System.Xml.Xsl
 Namespace New2005
 
     ''' <summary>
-    ''' Applica un foglio XSLT (SKELETON: da completare).
+    ''' Applica un foglio XSLT. Le funzioni di INPSextXSLT sono a disposizione del foglio sotto lo
+    ''' spazio dei nomi urn:INPSextXSLT (xmlns:ext="urn:INPSextXSLT").
     ''' </summary>
     Public Class Transform
         Implements IDisposable
 
-        Private m_xslt As String
+        Private Const NamespaceEstensioni As String = "urn:INPSextXSLT"
+
+        Private m_xslt As XslCompiledTransform
 
         Public Sub New(ByVal xsltPath As String)
-            m_xslt = xsltPath
+            m_xslt = New XslCompiledTransform
+            'document() abilitato, script disabilitati
+            m_xslt.Load(xsltPath, New XsltSettings(True, False), New XmlUrlResolver)
         End Sub
 
+        'Trasforma il file xmlPath nel writer output; in caso di errore l'eccezione passa al chiamante
         Public Function TransformXML(ByVal xmlPath As String, ByVal output As XmlWriter, ByVal args As XsltArgumentList) As Boolean
-            Throw New NotImplementedException()
+            Dim oExt As New INPSEXTXSLT.INPSextXSLT
+
+            If args Is Nothing Then args = New XsltArgumentList
+            args.AddExtensionObject(NamespaceEstensioni, oExt)
+            Try
+                m_xslt.Transform(xmlPath, args, output)
+                output.Flush()
+                Return True
+            Finally
+                args.RemoveExtensionObject(NamespaceEstensioni)
+                oExt.Dispose()
+            End Try
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
+            m_xslt = Nothing
         End Sub
 
     End Class

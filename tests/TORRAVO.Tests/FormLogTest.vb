@@ -1,0 +1,136 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' Log, LogGravita, AzSenzaCC (finestre modali: un Timer sul thread del test le guida mentre
+''' ShowDialog e' aperto) e GestAmbiente.Init.
+''' </summary>
+Public Class FormLogTest
+
+    Private Const LogErrori As String =
+        "<Log>" &
+        "<Errore gravita=""1"" contesto=""DM10-QuadroB""><chiave valore=""Matricola"">1234567890</chiave>" &
+        "<chiave valore=""AnnoMeseDenuncia"">2024-03</chiave><Msg>Numero dipendenti incongruente</Msg><arg>12</arg></Errore>" &
+        "<Errore gravita=""2"" contesto=""DM10-QuadroA""><chiave valore=""Matricola"">9876543210</chiave><Msg>Importo errato</Msg></Errore>" &
+        "<Errore><Msg>Elemento non previsto</Msg></Errore>" &
+        "</Log>"
+
+    Private Const UniEMens As String =
+        "<DenunceMensili><Azienda><AnnoMeseDenuncia>2024-03</AnnoMeseDenuncia>" &
+        "<PosContributiva><Matricola>1234567890</Matricola><CaratteristicheContributive><CSC>11101</CSC></CaratteristicheContributive></PosContributiva>" &
+        "<PosContributiva><Matricola>9876543210</Matricola></PosContributiva>" &
+        "</Azienda></DenunceMensili>"
+
+    Private Shared Function FileTemp(ByVal sContenuto As String) As String
+        Dim sFile As String = Path.GetTempFileName()
+        File.WriteAllText(sFile, sContenuto)
+        Return sFile
+    End Function
+
+    ''' <summary>Esegue azione sul form appena e' visibile (dentro il suo ShowDialog).</summary>
+    Private Shared Sub QuandoVisibile(ByVal f As Form, ByVal azione As Action)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               If f.Visible Then
+                                   t.Stop()
+                                   Try
+                                       azione()
+                                   Finally
+                                       If Not f.IsDisposed Then f.Dispose()
+                                   End Try
+                               End If
+                           End Sub
+        t.Start()
+    End Sub
+
+    <Fact>
+    Public Sub Log_Fase1_MostraGliErroriDelLog()
+        Dim sLog As String = FileTemp(LogErrori)
+        Dim righe As New List(Of String)
+        Dim sTitolo As String = "", sQuanti As String = ""
+        Dim f As New TORRAVO.Log
+        f.Text = "Visualizzazione errori"
+        QuandoVisibile(f, Sub()
+                              For Each r As ListViewItem In f.lvErrori.Items
+                                  righe.Add(String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
+                              Next
+                              sTitolo = f.Text
+                              sQuanti = f.lblQuanti.Text
+                              f.btnTorna.PerformClick()
+                          End Sub)
+        Assert.True(f.Display(sLog, 1, ""))
+        Assert.Equal("Visualizzazione errori", sTitolo)
+        Assert.Equal("Errori presenti: 3", sQuanti)
+        Assert.Equal(3, righe.Count)
+        Assert.Equal("1|DM10-QuadroB|Matricola: 1234567890; AnnoMeseDenuncia: 2024-03|Numero dipendenti incongruente|12", righe(0))
+        Assert.Equal("2|DM10-QuadroA|Matricola: 9876543210|Importo errato|", righe(1))
+        Assert.Equal("|||Elemento non previsto|", righe(2))
+        File.Delete(sLog)
+    End Sub
+
+    <Fact>
+    Public Sub LogGravita_MostraLaGravitaScelta_ContinuaSoloSeAccettato()
+        Dim sLog As String = FileTemp(LogErrori)
+        For Each bAccetta As Boolean In {True, False}
+            Dim f As New TORRAVO.LogGravita
+            Dim matricole As New List(Of String)
+            QuandoVisibile(f, Sub()
+                                  For Each r As ListViewItem In f.lvErrori.Items
+                                      matricole.Add(r.SubItems(2).Text)
+                                  Next
+                                  If bAccetta Then f.btnContinua.PerformClick() Else f.btnAnnulla.PerformClick()
+                              End Sub)
+            f.Display(sLog, 2)
+            Assert.Equal({"Matricola: 9876543210"}, matricole.ToArray())
+            Assert.Equal(bAccetta, f.Continua)
+        Next
+        File.Delete(sLog)
+    End Sub
+
+    <Fact>
+    Public Sub AzSenzaCC_ElencaLePosizioniSenzaCSC()
+        Dim sFile As String = FileTemp(UniEMens)
+        For Each bContinua As Boolean In {True, False}
+            Dim f As New TORRAVO.AzSenzaCC
+            Dim righe As New List(Of String)
+            QuandoVisibile(f, Sub()
+                                  For Each r As ListViewItem In f.lvPosizioni.Items
+                                      righe.Add(r.Text & " " & r.SubItems(1).Text)
+                                  Next
+                                  If bContinua Then f.btnContinua.PerformClick() Else f.btnAnnulla.PerformClick()
+                              End Sub)
+            f.Display(sFile)
+            Assert.Equal({"9876543210 2024-03"}, righe.ToArray())
+            Assert.Equal(bContinua, f.ContinuaElaborazione)
+        Next
+        File.Delete(sFile)
+    End Sub
+
+    <Fact>
+    Public Sub GestAmbiente_Init_CreaLeCartelleDiLavoro()
+        Dim sBase As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim sIndex As String = Path.Combine(sBase, "Controlli", "Index.xml")
+        Dim bIndexCreato As Boolean = Not File.Exists(sIndex)
+        For Each sSub As String In {"XSD", "XSLT", "XML"}
+            Directory.CreateDirectory(Path.Combine(sBase, "Controlli", sSub))
+        Next
+        If bIndexCreato Then File.WriteAllText(sIndex, "<Index/>")
+        Dim cartelle As String() = {"Temp", "EMens_Val", "UNIEMens_Unif", "output", "backup"}
+        For Each sDir As String In cartelle.Skip(1)
+            If Directory.Exists(Path.Combine(sBase, sDir)) Then Directory.Delete(Path.Combine(sBase, sDir), True)
+        Next
+        Try
+            Dim amb As New TORRAVO.GestAmbiente
+            amb.Init()
+            Assert.True(amb.ComponentiInizializzati)
+            amb.Dispose()
+            For Each sDir As String In cartelle
+                Assert.True(Directory.Exists(Path.Combine(sBase, sDir)), sDir)
+            Next
+        Finally
+            If bIndexCreato Then File.Delete(sIndex)
+        End Try
+    End Sub
+
+End Class

@@ -1,0 +1,106 @@
+Imports System.IO
+Imports System.Xml
+Imports Xunit
+
+''' <summary>
+''' IXSAREN come lo usano GestDM10Flat, GestEMens e Util_SceltaFile: cFlat_XML.CreaFileXML porta il
+''' DM10 piatto in XML (Temp\&lt;nome&gt;_DM10XML.xml), bsFusioneFile.GeneraUniemens lo unisce
+''' all'EMens validato con DM_EM_UniEMens.xslt in UNIEMens_Unif\UNiEMens.xml, che deve passare
+''' UNIEMens.xsd. Piu' le prove delle sviste corrette (SLIPS.md).
+''' </summary>
+<Collection("Cartelle dell'eseguibile")>
+Public Class IXSARENTest
+
+    ''' <summary>Job 4: il DM10 piatto valido diventa XML, quello con un record ignoto no.</summary>
+    <Fact>
+    Public Sub CreaFileXML_DM10ValidoENonValido()
+        Dim dm As String = Dati.DM10XML(Dati.Percorso("DM10_OK.txt"))
+        Dim doc As New XmlDocument
+        doc.Load(dm)
+        Assert.Equal("DenunceContributiveMensili", doc.DocumentElement.Name)
+        Assert.Equal(2, doc.SelectNodes("/*/Azienda/PosContributiva/DM10").Count)
+        Assert.Equal("S", doc.SelectSingleNode("//PosContributiva[Matricola='1234567890']/DM10/TrattQuotaLav").InnerText)
+        Assert.Equal("2010-08-15", doc.SelectSingleNode("//DM10/DataEsecutivita").InnerText)
+
+        Dim msg As String = ""
+        Dim fileKO As String = Path.Combine(Dati.Cartella("Temp"), "DM10_KO_DM10XML.xml")
+        Assert.True(New IXSAREN.cFlat_XML().FileDM10(Dati.Percorso("DM10_KO.txt")))
+        Assert.False(New IXSAREN.cFlat_XML().CreaFileXML(Dati.Percorso("DM10_KO.txt"), fileKO, msg))
+        Assert.Contains("tracciato non conforme", msg)
+        Assert.False(File.Exists(fileKO))
+    End Sub
+
+    ''' <summary>
+    ''' Job 5: DM10 e EMens normalizzato uniti in UNiEMens.xml, valido per UNIEMens.xsd: una sola
+    ''' Azienda (stesso CF e mese) con le due posizioni del DM10 e i dati dell'EMens.
+    ''' </summary>
+    <Fact>
+    Public Sub GeneraUniemens_DM10PiuEMens_ValidaPerUNIEMensXsd()
+        Dim dm As String = Dati.DM10XML(Dati.Percorso("DM10_OK.txt"))
+        Dim em As String = Dati.TCTL(Dati.Percorso("EMens_OK.xml"), "EMENS_TCTL.xslt")
+        Dim uni As String = Dati.Unisci(dm, em)
+
+        Dim doc As New XmlDocument
+        doc.Load(uni)
+        Assert.Equal(1, doc.SelectNodes("/DenunceMensili/Azienda").Count)
+        Assert.Equal(2, doc.SelectNodes("/DenunceMensili/Azienda/PosContributiva").Count)
+        Assert.Equal(1, doc.SelectNodes("/DenunceMensili/Azienda/ListaCollaboratori/Collaboratore").Count)
+        Assert.Equal(1, doc.SelectNodes("/DenunceMensili/Azienda/DenunciaIndividuale").Count)
+        Assert.Equal("RSSMRA80A01H501U", doc.SelectSingleNode("/DenunceMensili/DatiMittente/CFSoftwarehouse").InnerText)
+        Assert.Equal("", Dati.Valida(uni, "UNIEMens.xsd"))
+        ' come la fase 1 di GestUniEMens: normalizzata, poi validata
+        Assert.Equal("", Dati.Valida(Dati.TCTL(uni, "UNIEMens_TCTL.xslt"), "UNIEMens.xsd"))
+
+        ' solo il DM10, come Util_SceltaFile
+        Assert.Equal("", Dati.Valida(Dati.Unisci(dm, ""), "UNIEMens.xsd"))
+    End Sub
+
+    ''' <summary>SLIPS cFlat_XML:946/993: la riga 68 del quadro F porta il numero dei dipendenti in Riga68NumDip.</summary>
+    <Fact>
+    Public Sub Svista_Riga68NumDip()
+        Dim righe As List(Of String) = Dati.Righe("DM10_OK.txt")
+        righe.Insert(6, Dati.Campo(Dati.Campo(Dati.Campo("3", 34, "F"), 35, "  68"), 39, "000000000012"))
+        Dim doc As New XmlDocument
+        doc.Load(Dati.DM10XML(Dati.Scrivi("DM10_R68.txt", righe)))
+        Dim nodo As XmlNode = doc.SelectSingleNode("//PosContributiva[Matricola='1234567890']/DM10/Riga68NumDip")
+        Assert.NotNull(nodo)
+        Assert.Equal("12", nodo.InnerText)
+    End Sub
+
+    ''' <summary>SLIPS cFlat_XML:974: ore straordinarie in bianco in una riga F non fermano la conversione.</summary>
+    <Fact>
+    Public Sub Svista_OreStraordinarieInBianco()
+        Dim righe As List(Of String) = Dati.Righe("DM10_OK.txt")
+        righe(5) = Dati.Campo(righe(5), 63, Space(12))
+        Dim doc As New XmlDocument
+        doc.Load(Dati.DM10XML(Dati.Scrivi("DM10_F.txt", righe)))
+        Assert.Equal("40", doc.SelectSingleNode("//RigaQF/NumOreOrdinarie").InnerText)
+    End Sub
+
+    ''' <summary>
+    ''' SLIPS cFlat_XML:650: una data di esecutivita' in bianco non scrive DataEsecutivita (non
+    ''' otto spazi), e la denuncia unita resta valida.
+    ''' </summary>
+    <Fact>
+    Public Sub Svista_DataEsecutivitaInBianco()
+        Dim righe As List(Of String) = Dati.Righe("DM10_OK.txt")
+        righe(1) = Dati.Campo(righe(1), 93, Space(8))
+        Dim dm As String = Dati.DM10XML(Dati.Scrivi("DM10_D.txt", righe))
+        Dim doc As New XmlDocument
+        doc.Load(dm)
+        Assert.Null(doc.SelectSingleNode("//DataEsecutivita"))
+        Assert.Equal("", Dati.Valida(Dati.Unisci(dm, ""), "UNIEMens.xsd"))
+    End Sub
+
+    ''' <summary>SLIPS bsFusioneFile:143: le lettere accentate del DM10 XML (ISO-8859-1) arrivano intatte in UNiEMens.xml.</summary>
+    <Fact>
+    Public Sub Svista_FusioneLettereAccentate()
+        Dim righe As List(Of String) = Dati.Righe("DM10_OK.txt")
+        righe(1) = Dati.Campo(righe(1), 50, "SOCIETÀ ALFA")
+        Dim dm As String = Dati.DM10XML(Dati.Scrivi("DM10_A.txt", righe))
+        Dim doc As New XmlDocument
+        doc.Load(Dati.Unisci(dm, ""))
+        Assert.Equal("SOCIETÀ ALFA", doc.SelectSingleNode("//Azienda/RagSocAzienda").InnerText)
+    End Sub
+
+End Class
