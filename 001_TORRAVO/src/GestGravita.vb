@@ -363,8 +363,8 @@ Public Class GestGravita
         btnAnnulla.Left = btnContinua.Left - btnAnnulla.Width - 20 - 20
         btnEsc.Left = btnAnnulla.Left - btnEsc.Width - 20 - 20
 
-        wbLog.Top = Me.Top + 100
-        wbLog.Left = Me.Left
+        wbLog.Top = 100
+        wbLog.Left = 0
         wbLog.Width = Me.Width
         ' The browser gets the height left after the buttons, the message, both spacers and the
         ' counter label, less a 40-pixel margin.

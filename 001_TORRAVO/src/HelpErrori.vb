@@ -35,8 +35,8 @@ Public Class HelpErrori
         btnTorna.Top = Me.Height - btnTorna.Height - 40
         btnTorna.Left = Me.Width - btnTorna.Width - 20
 
-        wbLog.Top = Me.Top + 30
-        wbLog.Left = Me.Left
+        wbLog.Top = 30
+        wbLog.Left = 0
         ' Leaves room for both labels and a 60-pixel margin, so a height of 600 gives 600 - 32 -
         ' 11 - 60 = 497.
         wbLog.Height = Me.Height - lblMsg.Height - lblSpace.Height - 60

@@ -27,7 +27,7 @@ Public Class SceltaTipoElab
     ''' Detected kind: "EMZIP", "DM", "UNI" or "EM"; it is not reset between attempts, so a file
     ''' matching no check keeps the previous value.
     ''' </summary>
-    Private m_TipoFile As String
+    Private m_TipoFile As String = ""
     Private m_NomeFileEMens As String
     Private m_NomeFileDM10 As String
     ''' <summary>

@@ -1519,7 +1519,7 @@ Public Class Util_GestDM10
     End Function
 
     ''' <summary>
-    ''' Copies DM10Src to DM10Trg line by line. WriteLine ends every line with the default newline,
+    ''' Copies DM10Src to DM10Trg line by line. WriteLine ends every line with CR LF, as the flat DM10 wants,
     ''' so for example a source "A\nB" with no final newline becomes "A\r\nB\r\n". The read happens
     ''' before the EndOfStream check, so an empty source still produces one empty line. Both streams
     ''' are closed in Finally.
@@ -1530,6 +1530,7 @@ Public Class Util_GestDM10
         Dim f As StreamReader = New StreamReader(DM10Src)
         Dim Rga As String
         Dim f1 As StreamWriter = New StreamWriter(DM10Trg)
+        f1.NewLine = vbCrLf
         Dim cicla As Boolean = True
 
         Try
@@ -1638,7 +1639,7 @@ Public Class Util_GestDM10
     Private Function RicompilaXMLDatiMittente() As Boolean
 
         Dim Bris As Boolean = True
-        Dim codfisc As String = "XXXXXX00X00X000X"
+        Dim codfisc As String = "XYZABC80A01H501K"
         Dim Dm10DatiMittente As XmlNode
         Dim xmlDocCC As New XmlDocument
         Dim currentNodeFND As XmlNode
@@ -1756,8 +1757,8 @@ Public Class Util_GestDM10
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
     ''' <summary>
-    ''' Opens the severity review. If the user accepts it, Gestione is enabled. If the working file
-    ''' has no error with gravita above 2, m_bPrimaVolta is cleared and Continua is enabled.
+    ''' Opens the severity review. If the user accepts it, Gestione is enabled. If the log has no
+    ''' error with gravita above 2, m_bPrimaVolta is cleared and Continua is enabled.
     ''' </summary>
     Private Sub btn_ctrl1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_ctrl1.Click
         Dim frmLogGrav As New LogGravita
@@ -1768,7 +1769,7 @@ Public Class Util_GestDM10
         If Not frmLogGrav Is Nothing Then
             If frmLogGrav.Continua Then
                 btn_Gest1.Enabled = True
-                If Not PresentiErroriBloccanti(m_NomefileCC) Then
+                If Not PresentiErroriBloccanti(m_NomefileLOG) Then
                     m_bPrimaVolta = False
                     btnContinua.Enabled = True
                 End If
@@ -1816,7 +1817,7 @@ Public Class Util_GestDM10
                     btn_ctrl.Visible = False
                     btn_ctrl1.Visible = False
                     btn_Gest1.Visible = False
-                    If Not PresentiErroriBloccanti(m_NomefileCC) Then
+                    If Not PresentiErroriBloccanti(m_NomefileLOG) Then
                         btnContinua.Visible = True
                         m_bPrimaVolta = False
                     Else

@@ -247,7 +247,7 @@ Public Class Util_RigaQB
 
             txtCodice.Text = mStr
 
-            m_Codice = mStr
+            m_Codice = mStr.ToUpper
 
             '-- Controllo (non bloccante) del numero di occorrenze
             If Not m_ArrayList Is Nothing Then

@@ -32,8 +32,8 @@ Public Class Util_RigaQD
     ''' </summary>
     Private m_bForzabile As Boolean
     ''' <summary>
-    ''' Padded code from the last check, stored before trimming and upper-casing; btnContinua_Click
-    ''' compares it with the text box.
+    ''' Padded, trimmed and upper-cased code from the last check; btnContinua_Click compares it with
+    ''' the text box.
     ''' </summary>
     Private m_Codice As String
     Public Function Display(ByRef Riga As RigaQD, _
@@ -222,7 +222,7 @@ Public Class Util_RigaQD
             End If
 
             txtCodice.Text = stmp
-            m_Codice = stmp
+            m_Codice = stmp.Trim.ToUpper
 
             '-----------------------------------------------------
             'Tratto il campo relativo alla Somma a Credito

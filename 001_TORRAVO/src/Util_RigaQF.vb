@@ -416,7 +416,7 @@ Public Class Util_RigaQF
 
     ''' <summary>
     ''' Shows the help panel for a clicked error, using the aiuto text of the first Table whose
-    ''' NumAut child matches codErr, or the row's Descrizione cell when there is no such node.
+    ''' codice child matches codErr, or the row's Descrizione cell when there is no such node.
     ''' </summary>
     Private Function CaricaHelpErrori(ByVal codErr As String) As Boolean
         Dim nCnt As System.Xml.XmlNode
@@ -433,7 +433,7 @@ Public Class Util_RigaQF
             XmlDoc = New System.Xml.XmlDocument
             XmlDoc.Load(pathErr)
 
-            strXpath = "*//Table[(NumAut =" & "'" & codErr & "'" & " )]"
+            strXpath = "*//Table[(codice =" & "'" & codErr & "'" & " )]"
             nCnt = XmlDoc.SelectSingleNode(strXpath)
             If Not nCnt Is Nothing Then
                 With nCnt

@@ -1,0 +1,211 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports System.Xml
+Imports Xunit
+
+''' <summary>
+''' Le sviste di SLIPS.md corrette nelle schermate di TORRAVO, ciascuna sul lavoro in cui si vede.
+''' </summary>
+<Collection("Cartelle dell'eseguibile")>
+Public Class SlipTest
+
+    ''' <summary>
+    ''' Job 5: in GestDM10Flat "SI" apre SceltaTipoElab; "Ritorno" senza scelta lasciava TipoFile a
+    ''' Nothing e TipoFile.Trim sollevava NullReferenceException. Ora tornano i pulsanti SI/NO.
+    ''' </summary>
+    <Fact>
+    Public Sub SceltaTipoElab_RitornoSenzaScelta_TornanoIPulsanti()
+        Dim flat As String = AiutoProve.Copia("CtlDM10_OK.txt")
+        AiutoProve.Cartella("UNIEMens_Unif")
+        Dim bSI As Boolean
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.GestDM10Flat)(
+                Sub(f)
+                    f.btnOK_EM.PerformClick()
+                    f.btnSI_DM.PerformClick()
+                    f.Enabled = True
+                    bSI = f.btnSI_DM.Visible
+                    f.Dispose()
+                End Sub)
+            g.Passo(Of TORRAVO.SceltaTipoElab)(Sub(f) f.btnEsci.PerformClick())
+            Call New TORRAVO.GestDM10Flat().Display(flat)
+            Assert.Empty(g.Errori)
+        End Using
+        Assert.True(bSI)
+    End Sub
+
+    ''' <summary>
+    ''' Job 12 e job 9: ridimensionando la finestra il browser andava alla posizione della finestra
+    ''' sullo schermo (Me.Left, Me.Top) invece che in alto a sinistra nella finestra.
+    ''' </summary>
+    <Fact>
+    Public Sub HelpErroriEGestGravita_BrowserNellaFinestra()
+        Dim posizioni As New List(Of Drawing.Point)
+        Dim Ridimensiona As Action(Of Form, Control) = _
+            Sub(f, wb)
+                f.Location = New Drawing.Point(120, 80)
+                f.Size = New Drawing.Size(f.Width + 20, f.Height + 10)
+                posizioni.Add(wb.Location)
+            End Sub
+        Dim uni As String = AiutoProve.Copia("CtlUniEMens_KO.xml")
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.HelpErrori)(
+                Sub(f)
+                    Ridimensiona(f, f.wbLog)
+                    f.btnTorna.PerformClick()
+                End Sub)
+            g.Passo(Of TORRAVO.GestGravita)(
+                Sub(f)
+                    Ridimensiona(f, f.wbLog)
+                    f.btnEsc.PerformClick()
+                End Sub)
+            Call New TORRAVO.HelpErrori().Display()
+            Assert.True(New TORRAVO.GestGravita().CaricaErroriDM10(AiutoProve.Controlla(uni), uni))
+            Assert.Empty(g.Errori)
+        End Using
+        Assert.Equal({New Drawing.Point(0, 30), New Drawing.Point(0, 100)}, posizioni.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Job 13: un DM10 piatto senza record del mittente riceve da Util_SceltaFile il codice fiscale
+    ''' segnaposto XYZABC80A01H501K, che la fase 4 di Util_GestDM10 deve togliere come la ragione
+    ''' sociale e la sede segnaposto (prima cercava XXXXXX00X00X000X).
+    ''' </summary>
+    <Fact>
+    Public Sub UtilGestDM10_CodiceFiscaleSegnaposto_NonFinisceNelDM10()
+        Dim flat As String = AiutoProve.Copia("CtlDM10_OK.txt")
+        File.WriteAllText(flat, String.Join(vbCrLf, File.ReadAllLines(flat).Skip(1)) & vbCrLf)
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.Util_GestDM10)(
+                Sub(f)
+                    f.ChKPrelevaCC.Checked = False
+                    f.btnOK.PerformClick()
+                    f.btnContinua.PerformClick()
+                    f.btnEsci.PerformClick()
+                End Sub)
+            Call New TORRAVO.Util_GestDM10().Display(AiutoProve.UniEMensDaFlat(flat), flat)
+            Assert.Empty(g.Errori)
+        End Using
+        Dim mittente As String = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(flat), "CtlDM10_OK_OK.txt"))(0)
+        Assert.Equal("1" & New String(" "c, 76) & "00001", mittente.TrimEnd())
+    End Sub
+
+    ''' <summary>
+    ''' Job 13: con un errore bloccante del DM10 (codice inesistente, gravita 3) e uno forzabile,
+    ''' accettare LogGravita o ricontrollare dopo "Gestione DM10" senza correggere abilitava
+    ''' Continua: PresentiErroriBloccanti cercava gli errori nella denuncia invece che nel log.
+    ''' </summary>
+    <Fact>
+    Public Sub UtilGestDM10_ErroreBloccante_ContinuaRestaDisabilitato()
+        Dim flat As String = AiutoProve.Copia("CtlDM10_KO.txt")
+        Dim abilitato As New List(Of Boolean)
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.Util_GestDM10)(
+                Sub(f)
+                    f.ChKPrelevaCC.Checked = False
+                    f.btnOK.PerformClick()
+                    f.btn_ctrl1.PerformClick()
+                    f.Enabled = True
+                    abilitato.Add(f.btnContinua.Enabled)
+                    f.btn_Gest1.PerformClick()
+                    f.Enabled = True
+                    abilitato.Add(f.btnContinua.Enabled)
+                    f.btnEsci.PerformClick()
+                End Sub)
+            g.Passo(Of TORRAVO.LogGravita)(Sub(f) f.btnContinua.PerformClick())
+            g.Passo(Of TORRAVO.Util_ModifDM10)(
+                Sub(f)
+                    f.dgDM10.Rows(0).Selected = True
+                    AiutoProve.Clic(f.dgDM10)
+                    f.btnOK.PerformClick()
+                    f.btnControlla.PerformClick()
+                End Sub)
+            Call New TORRAVO.Util_GestDM10().Display(AiutoProve.UniEMensDaFlat(flat), flat)
+            Assert.Empty(g.Errori)
+        End Using
+        Assert.Equal({False, False}, abilitato.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' Job 14: Util_ModifDM10 non caricava Riga68NumDip nella casella e lo riscriveva da essa,
+    ''' cosi' confermando il DM10 il dato spariva.
+    ''' </summary>
+    <Fact>
+    Public Sub UtilModifDM10_Riga68NumDip_Conservato()
+        Dim uni As String = AiutoProve.Copia("CtlUniEMens_OK.xml")
+        Dim sCasella As String = "", sSalvato As String = ""
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.Util_ModifDM10)(
+                Sub(f)
+                    f.dgDM10.Rows(0).Selected = True
+                    AiutoProve.Clic(f.dgDM10)
+                    sCasella = f.txtNumDipRiga68.Text
+                    f.btnOK.PerformClick()
+                    f.btnControlla.PerformClick()
+                    sSalvato = f.NomeFileDaControllare
+                End Sub)
+            Call New TORRAVO.Util_ModifDM10().CaricaSource(uni)
+            Assert.Empty(g.Errori)
+        End Using
+        Dim doc As New XmlDocument
+        doc.Load(sSalvato)
+        Assert.Equal("3", sCasella)
+        Assert.Equal("3", doc.SelectSingleNode("//DM10/Riga68NumDip").InnerText)
+    End Sub
+
+    ''' <summary>
+    ''' Job 14: negli editor delle righe B e D il codice scritto in minuscolo era tenuto prima del
+    ''' maiuscolo, e "Forza" rifaceva i controlli invece di salvare la riga.
+    ''' </summary>
+    <Fact>
+    Public Sub RigheQBeQD_ForzaConCodiceMinuscolo_SalvaLaRiga()
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.Util_RigaQB)(
+                Sub(f)
+                    f.txtCodice.Text = "m010"
+                    f.txtRetribuzione.Text = "100"
+                    f.btnOK.PerformClick()
+                    f.btnContinua.PerformClick()
+                    If Not f.IsDisposed Then f.btnESC.PerformClick()
+                End Sub)
+            g.Passo(Of TORRAVO.Util_RigaQD)(
+                Sub(f)
+                    f.txtCodice.Text = "l001"
+                    f.btnOK.PerformClick()
+                    f.btnContinua.PerformClick()
+                    If Not f.IsDisposed Then f.btnESC.PerformClick()
+                End Sub)
+            Dim rb As TORRAVO.RigaQB = Nothing
+            Call New TORRAVO.Util_RigaQB().Display(rb, "07/2010", True)
+            Dim rd As TORRAVO.RigaQD = Nothing
+            Call New TORRAVO.Util_RigaQD().Display(rd, "07/2010", True)
+            Assert.Empty(g.Errori)
+            Assert.Equal("M010", rb?.CodiceQB)
+            Assert.Equal("L001", rd?.CodiceQD)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Job 14: l'aiuto di un errore della riga F si cercava in Errori.xml per NumAut invece che per
+    ''' codice, e si vedeva solo la descrizione breve.
+    ''' </summary>
+    <Fact>
+    Public Sub RigaQF_AiutoDellErrore_DaErrori()
+        Dim sAiuto As String = ""
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.Util_RigaQF)(
+                Sub(f)
+                    f.btnOK.PerformClick()
+                    f.dgErrori.Rows(0).Selected = True
+                    AiutoProve.Clic(f.dgErrori)
+                    sAiuto = f.lblHelpErr.Text
+                    f.btnESC.PerformClick()
+                End Sub)
+            Dim rf As TORRAVO.RigaQF = Nothing
+            Call New TORRAVO.Util_RigaQF().Display(rf, True)
+            Assert.Empty(g.Errori)
+        End Using
+        Assert.StartsWith("Numero autorizzazione assente: la riga del quadro F", sAiuto)
+    End Sub
+
+End Class
