@@ -107,19 +107,28 @@ Public Class FormLogTest
         File.Delete(sFile)
     End Sub
 
+    ''' <summary>
+    ''' Job 10: GestConn (da Utilita') scrive Conn.xml; GestAmbiente.Init crea le cartelle di lavoro
+    ''' e applica i parametri di collegamento come proxy.
+    ''' </summary>
     <Fact>
-    Public Sub GestAmbiente_Init_CreaLeCartelleDiLavoro()
+    Public Sub GestAmbiente_Init_CreaLeCartelleEApplicaConnXml()
         Dim sBase As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim sIndex As String = Path.Combine(sBase, "Controlli", "Index.xml")
-        Dim bIndexCreato As Boolean = Not File.Exists(sIndex)
-        For Each sSub As String In {"XSD", "XSLT", "XML"}
-            Directory.CreateDirectory(Path.Combine(sBase, "Controlli", sSub))
-        Next
-        If bIndexCreato Then File.WriteAllText(sIndex, "<Index/>")
+        Dim sConn As String = Path.Combine(sBase, "Conn.xml")
+        Dim ProxyPrima As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
         Dim cartelle As String() = {"Temp", "EMens_Val", "UNIEMens_Unif", "output", "backup"}
         For Each sDir As String In cartelle.Skip(1)
             If Directory.Exists(Path.Combine(sBase, sDir)) Then Directory.Delete(Path.Combine(sBase, sDir), True)
         Next
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.GestConn)(
+                Sub(f)
+                    f.txtServer.Text = "proxy.locale"
+                    f.txtPorta.Text = "3128"
+                    f.btnOK.PerformClick()
+                End Sub)
+            Call New TORRAVO.GestConn().Display(sConn, True)
+        End Using
         Try
             Dim amb As New TORRAVO.GestAmbiente
             amb.Init()
@@ -128,8 +137,10 @@ Public Class FormLogTest
             For Each sDir As String In cartelle
                 Assert.True(Directory.Exists(Path.Combine(sBase, sDir)), sDir)
             Next
+            Assert.Equal(New Uri("http://proxy.locale:3128/"), CType(Net.WebRequest.DefaultWebProxy, Net.WebProxy).Address)
         Finally
-            If bIndexCreato Then File.Delete(sIndex)
+            File.Delete(sConn)
+            Net.WebRequest.DefaultWebProxy = ProxyPrima
         End Try
     End Sub
 
