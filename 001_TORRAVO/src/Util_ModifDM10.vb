@@ -1899,12 +1899,13 @@ Public Class Util_ModifDM10
             With m_NodoDM10
                 ' GESTIONE DEL DM10
                 Dim stringa As String = ""
-                ' The date is checked and parsed with the current culture's date rules. It is
-                ' rewritten as YYYY-MM-DD only when it parses, so DD/MM/YYYY typed in a culture
-                ' that reads it that way is saved correctly.
+                ' The date is parsed with the Italian date rules, the same DD/MM/YYYY form that
+                ' CaricaDM10 shows, whatever the current culture. It is rewritten as YYYY-MM-DD
+                ' only when it parses.
+                Dim dataEsec As Date
                 If txtDataEsec.Text.Trim <> "" Then
-                    If IsDate(txtDataEsec.Text) Then
-                        stringa = Format(Year(CType(txtDataEsec.Text, Date)), "0000") & "-" & Format(Month(CType(txtDataEsec.Text, Date)), "00") & "-" & Format(Microsoft.VisualBasic.DateAndTime.Day(CType(txtDataEsec.Text, Date)), "00")
+                    If Date.TryParse(txtDataEsec.Text, New Globalization.CultureInfo("it-IT"), Globalization.DateTimeStyles.None, dataEsec) Then
+                        stringa = Format(dataEsec, "yyyy-MM-dd")
                     End If
                 End If
 

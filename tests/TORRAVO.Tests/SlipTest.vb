@@ -128,12 +128,15 @@ Public Class SlipTest
 
     ''' <summary>
     ''' Job 14: Util_ModifDM10 non caricava Riga68NumDip nella casella e lo riscriveva da essa,
-    ''' cosi' confermando il DM10 il dato spariva.
+    ''' cosi' confermando il DM10 il dato spariva; e rileggeva la data di esecutivita', mostrata
+    ''' GG/MM/AAAA, con la cultura corrente, che fuori da quella italiana la perdeva.
     ''' </summary>
     <Fact>
-    Public Sub UtilModifDM10_Riga68NumDip_Conservato()
+    Public Sub UtilModifDM10_Riga68NumDipEDataEsecutivita_Conservati()
         Dim uni As String = AiutoProve.Copia("CtlUniEMens_OK.xml")
         Dim sCasella As String = "", sSalvato As String = ""
+        Dim CulturaPrima As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
         Using g As New GuidaMaschere
             g.Passo(Of TORRAVO.Util_ModifDM10)(
                 Sub(f)
@@ -147,10 +150,12 @@ Public Class SlipTest
             Call New TORRAVO.Util_ModifDM10().CaricaSource(uni)
             Assert.Empty(g.Errori)
         End Using
+        Threading.Thread.CurrentThread.CurrentCulture = CulturaPrima
         Dim doc As New XmlDocument
         doc.Load(sSalvato)
         Assert.Equal("3", sCasella)
         Assert.Equal("3", doc.SelectSingleNode("//DM10/Riga68NumDip").InnerText)
+        Assert.Equal("2010-08-15", doc.SelectSingleNode("//DM10/DataEsecutivita").InnerText)
     End Sub
 
     ''' <summary>
