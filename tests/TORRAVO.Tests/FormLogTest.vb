@@ -3,8 +3,8 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' Log, LogGravita, AzSenzaCC (finestre modali: un Timer sul thread del test le guida mentre
-''' ShowDialog e' aperto) e GestAmbiente.Init.
+''' Log, LogGravita, AzSenzaCC (finestre modali guidate da GuidaMaschere mentre ShowDialog e'
+''' aperto) e GestAmbiente.Init.
 ''' </summary>
 Public Class FormLogTest
 
@@ -28,38 +28,25 @@ Public Class FormLogTest
         Return sFile
     End Function
 
-    ''' <summary>Esegue azione sul form appena e' visibile (dentro il suo ShowDialog).</summary>
-    Private Shared Sub QuandoVisibile(ByVal f As Form, ByVal azione As Action)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               If f.Visible Then
-                                   t.Stop()
-                                   Try
-                                       azione()
-                                   Finally
-                                       If Not f.IsDisposed Then f.Dispose()
-                                   End Try
-                               End If
-                           End Sub
-        t.Start()
-    End Sub
-
     <Fact>
     Public Sub Log_Fase1_MostraGliErroriDelLog()
         Dim sLog As String = FileTemp(LogErrori)
         Dim righe As New List(Of String)
         Dim sTitolo As String = "", sQuanti As String = ""
-        Dim f As New TORRAVO.Log
-        f.Text = "Visualizzazione errori"
-        QuandoVisibile(f, Sub()
-                              For Each r As ListViewItem In f.lvErrori.Items
-                                  righe.Add(String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
-                              Next
-                              sTitolo = f.Text
-                              sQuanti = f.lblQuanti.Text
-                              f.btnTorna.PerformClick()
-                          End Sub)
-        Assert.True(f.Display(sLog, 1, ""))
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.Log)(
+                Sub(f)
+                    For Each r As ListViewItem In f.lvErrori.Items
+                        righe.Add(String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
+                    Next
+                    sTitolo = f.Text
+                    sQuanti = f.lblQuanti.Text
+                    f.btnTorna.PerformClick()
+                End Sub)
+            Dim fLog As New TORRAVO.Log
+            fLog.Text = "Visualizzazione errori"
+            Assert.True(fLog.Display(sLog, 1, ""))
+        End Using
         Assert.Equal("Visualizzazione errori", sTitolo)
         Assert.Equal("Errori presenti: 3", sQuanti)
         Assert.Equal(3, righe.Count)
@@ -73,17 +60,20 @@ Public Class FormLogTest
     Public Sub LogGravita_MostraLaGravitaScelta_ContinuaSoloSeAccettato()
         Dim sLog As String = FileTemp(LogErrori)
         For Each bAccetta As Boolean In {True, False}
-            Dim f As New TORRAVO.LogGravita
+            Dim fGrav As New TORRAVO.LogGravita
             Dim matricole As New List(Of String)
-            QuandoVisibile(f, Sub()
-                                  For Each r As ListViewItem In f.lvErrori.Items
-                                      matricole.Add(r.SubItems(2).Text)
-                                  Next
-                                  If bAccetta Then f.btnContinua.PerformClick() Else f.btnAnnulla.PerformClick()
-                              End Sub)
-            f.Display(sLog, 2)
+            Using g As New GuidaMaschere
+                g.Passo(Of TORRAVO.LogGravita)(
+                    Sub(f)
+                        For Each r As ListViewItem In f.lvErrori.Items
+                            matricole.Add(r.SubItems(2).Text)
+                        Next
+                        If bAccetta Then f.btnContinua.PerformClick() Else f.btnAnnulla.PerformClick()
+                    End Sub)
+                fGrav.Display(sLog, 2)
+            End Using
             Assert.Equal({"Matricola: 9876543210"}, matricole.ToArray())
-            Assert.Equal(bAccetta, f.Continua)
+            Assert.Equal(bAccetta, fGrav.Continua)
         Next
         File.Delete(sLog)
     End Sub
@@ -92,17 +82,20 @@ Public Class FormLogTest
     Public Sub AzSenzaCC_ElencaLePosizioniSenzaCSC()
         Dim sFile As String = FileTemp(UniEMens)
         For Each bContinua As Boolean In {True, False}
-            Dim f As New TORRAVO.AzSenzaCC
+            Dim fAz As New TORRAVO.AzSenzaCC
             Dim righe As New List(Of String)
-            QuandoVisibile(f, Sub()
-                                  For Each r As ListViewItem In f.lvPosizioni.Items
-                                      righe.Add(r.Text & " " & r.SubItems(1).Text)
-                                  Next
-                                  If bContinua Then f.btnContinua.PerformClick() Else f.btnAnnulla.PerformClick()
-                              End Sub)
-            f.Display(sFile)
+            Using g As New GuidaMaschere
+                g.Passo(Of TORRAVO.AzSenzaCC)(
+                    Sub(f)
+                        For Each r As ListViewItem In f.lvPosizioni.Items
+                            righe.Add(r.Text & " " & r.SubItems(1).Text)
+                        Next
+                        If bContinua Then f.btnContinua.PerformClick() Else f.btnAnnulla.PerformClick()
+                    End Sub)
+                fAz.Display(sFile)
+            End Using
             Assert.Equal({"9876543210 2024-03"}, righe.ToArray())
-            Assert.Equal(bContinua, f.ContinuaElaborazione)
+            Assert.Equal(bContinua, fAz.ContinuaElaborazione)
         Next
         File.Delete(sFile)
     End Sub
