@@ -1,8 +1,8 @@
 #!/bin/bash
-# Avvio di TORRAVO sotto Mono con lo STAND-IN del servizio delle caratteristiche contributive
-# (stubs/CCUniEMensServer, su 127.0.0.1:8731 come negli indirizzi di App.config).
-# Non compila nulla: usa le uscite di `dotnet build` (bin/Debug di ciascun progetto).
-# Avvia il server in background, attende che ascolti, esegue il programma e, alla sua fine, ferma il server.
+# Starts TORRAVO under Mono with the STAND-IN of the contribution characteristics service
+# (stubs/CCUniEMensServer, on 127.0.0.1:8731 as in the App.config addresses).
+# Builds nothing: uses the outputs of `dotnet build` (bin/Debug of each project).
+# Starts the server in the background, waits until it listens, runs the program and, when it ends, stops the server.
 cd "$(dirname "$0")/.." || exit 1
 PORTA=8731
 mono stubs/CCUniEMensServer/bin/Debug/CCUniEMensServer.exe $PORTA &

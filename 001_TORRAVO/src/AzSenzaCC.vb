@@ -3,10 +3,10 @@ Option Explicit On
 Imports System.Xml.XPath
 
 ''' <summary>
-''' Finestra modale che elenca le posizioni contributive (Matricola, AnnoMeseDenuncia) del file
-''' UniEMens prive di CaratteristicheContributive/CSC, per le quali il prelievo non e' riuscito.
-''' "Continua elaborazione" imposta ContinuaElaborazione a True e il chiamante passa ai controlli
-''' estesi; "Ritorno" o la chiusura della finestra lasciano False.
+''' Modal window listing the contribution positions (Matricola, AnnoMeseDenuncia) of the UniEMens
+''' file that lack CaratteristicheContributive/CSC and for which the retrieval failed.
+''' "Continua elaborazione" sets ContinuaElaborazione to True and the caller moves on to the
+''' extended checks; "Ritorno" or closing the window leave it False.
 ''' </summary>
 Public Class AzSenzaCC
 
@@ -15,7 +15,7 @@ Public Class AzSenzaCC
     Public Sub New()
         MyBase.New()
 
-        'Chiamata richiesta da Progettazione Windows Form.
+        'This call is required by the Windows Form Designer.
         InitializeComponent()
     End Sub
 
@@ -29,8 +29,8 @@ Public Class AzSenzaCC
             Navig = New XPathDocument(sNomeFile).CreateNavigator()
             lvPosizioni.BeginUpdate()
             lvPosizioni.Items.Clear()
-            ' Stessa condizione usata per il prelievo delle caratteristiche contributive; il mese
-            ' e' quello dell'Azienda a cui la posizione appartiene.
+            ' Same condition used to retrieve the contribution characteristics; the month
+            ' is that of the Azienda the position belongs to.
             For Each Pos As XPathNavigator In Navig.Select("*//Azienda/PosContributiva[not(CaratteristicheContributive/CSC)]")
                 Dim Riga As New ListViewItem("")
                 Nodo = Pos.SelectSingleNode("Matricola")

@@ -5,12 +5,12 @@ Imports System.Net
 Imports System.Xml.XPath
 
 ''' <summary>
-''' Prepara l'ambiente di lavoro sotto la cartella del programma prima di ogni elaborazione:
-''' crea le cartelle che il resto del codice usa senza crearle (Temp, EMens_Val, UNIEMens_Unif,
-''' output, backup), verifica che l'albero Controlli sia presente e, se esiste Conn.xml (scritto da
-''' GestConn), imposta il proxy di rete con i suoi parametri. La password non e' salvata nel file:
-''' quando il file indica un Utente la chiede GestConn, mostrato fuori dal modo utility.
-''' ComponentiInizializzati vale True solo se tutto e' riuscito.
+''' Prepares the working environment under the program folder before each processing run:
+''' creates the folders the rest of the code uses without creating them (Temp, EMens_Val, UNIEMens_Unif,
+''' output, backup), checks that the Controlli tree is present and, if Conn.xml exists (written by
+''' GestConn), sets the network proxy with its parameters. The password is not saved in the file:
+''' when the file names a Utente, GestConn asks for it, shown outside utility mode.
+''' ComponentiInizializzati is True only if everything succeeded.
 ''' </summary>
 Public Class GestAmbiente
     Implements IDisposable
@@ -27,14 +27,14 @@ Public Class GestAmbiente
 
         m_bComponentiInizializzati = False
         Try
-            'cartelle di lavoro
+            'working folders
             For Each sCartella As String In New String() {"Temp", "EMens_Val", "UNIEMens_Unif", "output", "backup"}
                 If Not Directory.Exists(Path.Combine(sDirBase, sCartella)) Then
                     Directory.CreateDirectory(Path.Combine(sDirBase, sCartella))
                 End If
             Next
 
-            'archivi di controllo
+            'check archives
             sDirControlli = Path.Combine(sDirBase, "Controlli")
             If Not (Directory.Exists(Path.Combine(sDirControlli, "XSD")) _
                     AndAlso Directory.Exists(Path.Combine(sDirControlli, "XSLT")) _
@@ -44,7 +44,7 @@ Public Class GestAmbiente
                 Exit Sub
             End If
 
-            'parametri di collegamento
+            'connection parameters
             ImpostaProxy(Path.Combine(sDirBase, "Conn.xml"))
 
             m_bComponentiInizializzati = True
@@ -61,10 +61,10 @@ Public Class GestAmbiente
     End Property
 
     ''' <summary>
-    ''' Con Conn.xml presente imposta WebRequest.DefaultWebProxy (usato anche dal client del servizio
-    ''' delle caratteristiche contributive) su NomeServer:NumeroPorta, con le credenziali
-    ''' Utente/Dominio e la password chiesta da GestConn. Se in GestConn l'utente sceglie il
-    ''' collegamento diretto il file viene cancellato e il proxy non e' impostato.
+    ''' With Conn.xml present, sets WebRequest.DefaultWebProxy (also used by the client of the
+    ''' contribution characteristics service) to NomeServer:NumeroPorta, with the credentials
+    ''' Utente/Dominio and the password asked by GestConn. If in GestConn the user chooses the
+    ''' direct connection, the file is deleted and the proxy is not set.
     ''' </summary>
     Private Sub ImpostaProxy(ByVal sFileConn As String)
         Dim sUtente As String = ""
@@ -106,7 +106,7 @@ Public Class GestAmbiente
     End Sub
 
     ''' <summary>
-    ''' Legge i figli di /Connessione come li scrive GestConn.SalvaFile.
+    ''' Reads the children of /Connessione as GestConn.SalvaFile writes them.
     ''' </summary>
     Private Sub LeggiConn(ByVal sFileConn As String, ByRef sUtente As String, ByRef sDominio As String, ByRef sServer As String, ByRef sPorta As String)
         Dim NavDoc As XPathNavigator = New XPathDocument(sFileConn).CreateNavigator

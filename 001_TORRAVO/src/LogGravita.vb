@@ -2,9 +2,9 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Finestra modale che elenca gli errori del log di una data gravita (1 possibili errori, 2 errori
-''' forzabili) dopo i controlli estesi. "Continua" imposta Continua a True e chiude: il chiamante
-''' abilita allora la gestione/forzatura; "Annulla" o la chiusura della finestra lasciano False.
+''' Modal window listing the log errors of a given severity (1 possible errors, 2 forceable
+''' errors) after the extended checks. "Continua" sets Continua to True and closes: the caller
+''' then enables the management/forcing; "Annulla" or closing the window leave it False.
 ''' </summary>
 Public Class LogGravita
 
@@ -13,7 +13,7 @@ Public Class LogGravita
     Public Sub New()
         MyBase.New()
 
-        'Chiamata richiesta da Progettazione Windows Form.
+        'This call is required by the Windows Form Designer.
         InitializeComponent()
     End Sub
 

@@ -1616,8 +1616,8 @@ Public Class Util_ModifDM10
             If Not dmTrovato Then
                 If Not m_ArrayListQD Is Nothing Then
                     If m_ArrayListQD.Count > 0 Then
-                        ' With no renumbering for D rows, the Id is simply the count plus one. For
-                        ' example, two existing rows give Id 3.
+                        ' With no renumbering for D rows, the Riga is simply the count plus one. For
+                        ' example, two existing rows give Riga 3.
                         riga.Riga = m_ArrayListQD.Count + 1
                     Else
                         riga.Riga = 1

@@ -3,9 +3,9 @@ Imports System.Net
 Imports System.Xml
 
 ''' <summary>
-''' Client del servizio delle caratteristiche contributive (indirizzo esterno, impostazione
-''' "INPSTOOLS.CCEMENSonline" del programma). CCEmens restituisce Nothing se il servizio non ha dati
-''' per la matricola e il mese; se il servizio non risponde l'errore arriva al chiamante.
+''' Client of the contribution characteristics service (external address, program setting
+''' "INPSTOOLS.CCEMENSonline"). CCEmens returns Nothing if the service has no data
+''' for the matricola and month; if the service does not answer, the error reaches the caller.
 ''' </summary>
 Public Class CCEMENSonline
     Protected m_Url As String = ConfigurationManager.AppSettings("INPSTOOLS.CCEMENSonline")
@@ -35,7 +35,7 @@ Public Class CCEMENSonline
     End Function
 End Class
 
-''' <summary>Lo stesso client sull'indirizzo interno (impostazione "INPSTOOLS.CCEMENSonline_Int").</summary>
+''' <summary>The same client on the internal address (setting "INPSTOOLS.CCEMENSonline_Int").</summary>
 Public Class CCEMENSonline_Int
     Inherits CCEMENSonline
 
@@ -44,14 +44,14 @@ Public Class CCEMENSonline_Int
     End Sub
 End Class
 
-''' <summary>Caratteristiche contributive di una posizione: CSC, codici di autorizzazione accostati, tipo di cessazione.</summary>
+''' <summary>Contribution characteristics of a position: CSC, concatenated authorization codes, cessation type.</summary>
 Public Class CarContrEMens
     Public CSC As String
     Public StringaCA As String
     Public TipoCessazione As Integer
 End Class
 
-''' <summary>Tipo di cessazione della posizione; con _CessazioneDefArchiv le caratteristiche non si usano.</summary>
+''' <summary>Cessation type of the position; with _CessazioneDefArchiv the characteristics are not used.</summary>
 Public Enum TipoCessazioneAttuale
     _CessazioneDefArchiv = 3
 End Enum

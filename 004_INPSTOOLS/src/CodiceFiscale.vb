@@ -1,11 +1,11 @@
 ''' <summary>
-''' Controllo formale del codice fiscale: 16 caratteri (cognome, nome, anno, mese, giorno, comune,
-''' con le cifre sostituibili dalle lettere LMNPQRSTUV per omocodia, e il carattere di controllo)
-''' oppure 11 cifre (codice numerico di societa' ed enti, con la cifra di controllo).
+''' Formal check of the tax code: 16 characters (surname, name, year, month, day, municipality,
+''' with digits replaceable by the letters LMNPQRSTUV for omocodia, and the check character)
+''' or 11 digits (numeric code of companies and bodies, with the check digit).
 ''' </summary>
 Public Class CodiceFiscale
     Private m_CodiceFiscale As String = ""
-    ' Valore dei caratteri in posizione dispari: A o 0, B o 1, ... Z
+    ' Value of the characters in odd positions: A or 0, B or 1, ... Z
     Private Shared ReadOnly Dispari() As Integer = {1, 0, 5, 7, 9, 13, 15, 17, 19, 21, 2, 4, 18, 20, 11, 3, 6, 8, 12, 14, 16, 10, 22, 25, 24, 23}
 
     Public Property CodiceFiscale() As String
@@ -23,7 +23,7 @@ Public Class CodiceFiscale
             Dim Somma, v As Integer
             Const N As String = "[0-9LMNPQRSTUV]"
             If cf Like "###########" Then
-                ' Cifre pari raddoppiate (meno 9 se oltre 9), la undicesima completa la somma a un multiplo di 10
+                ' Even digits doubled (minus 9 if over 9), the eleventh completes the sum to a multiple of 10
                 For i As Integer = 1 To 10
                     v = CInt(Mid(cf, i, 1))
                     If i Mod 2 = 0 Then v = v * 2

@@ -2,11 +2,11 @@ Imports System.Xml
 Imports System.Xml.XPath
 
 ''' <summary>
-''' Controlli di compatibilita' e ricerche nelle tabelle di Controlli\XML. Qualifica e tipo
-''' contribuzione: TIPICONTRIB di QuadroB.xml; codici: QB e QD; CSC, CA e regole: Compatibilita.xml,
-''' dove ogni riga di INCOMP e' una combinazione non ammessa per la sua regola (i campi vuoti valgono
-''' per ogni valore; ca e' cercato fra i CA passati, csc e' l'inizio del CSC). strCC e' una stringa
-''' di CA da due caratteri accostati. Senza data i controlli valgono ad oggi.
+''' Compatibility checks and lookups in the Controlli\XML tables. Qualification and contribution
+''' type: TIPICONTRIB of QuadroB.xml; codes: QB and QD; CSC, CA and rules: Compatibilita.xml,
+''' where each INCOMP row is a combination not allowed by its rule (empty fields match any
+''' value; ca is searched among the given CAs, csc is the start of the CSC). strCC is a string
+''' of concatenated two-character CAs. Without a date the checks apply as of today.
 ''' </summary>
 Public Class GestoreControlli
     Private m_Tabelle As New Dictionary(Of String, DataSet)
@@ -42,7 +42,7 @@ Public Class GestoreControlli
     Public Function CompatibileTipoLav(ByVal TipoLav As String, ByVal Dal As String, ByVal strCC As String, ByVal Qual1 As String, ByVal Qual2 As String, ByVal TC As String) As Boolean
         Return Not Incompatibile("TIPOLAV", TipoLav, Data(Dal), Data(Dal), Qual1, Qual2, TC, strCC)
     End Function
-    ''' <summary>Da un foglio di stile strCC arriva come insieme di nodi: si accostano i loro valori.</summary>
+    ''' <summary>From a stylesheet strCC arrives as a node set: their values are concatenated.</summary>
     Public Function CompatibileTipoLav1(ByVal TipoLav As String, ByVal Dal As String, ByVal strCC As Object, ByVal Qual1 As String, ByVal Qual2 As String, ByVal TC As String) As Boolean
         If TypeOf strCC Is XPathNodeIterator Then
             Dim s As String = ""
@@ -77,7 +77,7 @@ Public Class GestoreControlli
         If r Is Nothing Then Return Nothing
         Return Nodo(r)
     End Function
-    ''' <summary>I quattro indicatori Mask1..Mask4 del codice accostati (es. "SSSN"), "" se non valido.</summary>
+    ''' <summary>The code's four flags Mask1..Mask4 concatenated (e.g. "SSSN"), "" if not valid.</summary>
     Public Function StringaCodUffQB(ByVal cod As String, ByVal data As DateTime) As String
         Dim r As DataRow = RigaQB(Tabella("QuadroB.xml", "QB").DataSet, cod, data, data)
         If r Is Nothing Then Return ""
@@ -88,7 +88,7 @@ Public Class GestoreControlli
         If r Is Nothing Then Return Nothing
         Return Nodo(r)
     End Function
-    ''' <summary>La descrizione del codice, "" se non valido.</summary>
+    ''' <summary>The code's description, "" if not valid.</summary>
     Public Function StringaCodUffQD(ByVal cod As String, ByVal data As DateTime) As String
         Dim r As DataRow = Prima(Righe(Tabella("QuadroD.xml", "QD"), "codice = '" & cod & "'", data, data))
         If r Is Nothing Then Return ""

@@ -1,13 +1,13 @@
 ''' <summary>
-''' Settimane e giorni di un mese. Le settimane del mese sono quelle da domenica a sabato che ne
-''' toccano almeno un giorno: la 1 contiene il giorno 1, l'ultima l'ultimo giorno (4, 5 o 6 in
-''' tutto). AnnoMese e' "YYYY-MM", assunzione e cessazione interi yyyymmdd, le altre date
-''' "YYYY-MM-DD". Con assunzione (o inizio commessa) valgono le settimane che finiscono da quel
-''' giorno in poi, con cessazione quelle che cominciano fino a quel giorno.
+''' Weeks and days of a month. The weeks of the month are the Sunday-to-Saturday weeks that touch
+''' at least one of its days: week 1 holds day 1, the last one the last day (4, 5 or 6 in
+''' all). AnnoMese is "YYYY-MM", hiring and cessation are yyyymmdd integers, the other dates
+''' "YYYY-MM-DD". With hiring (or job start) the weeks ending on that day or later count,
+''' with cessation those starting up to that day.
 ''' </summary>
 Public Class GestoreSettimane
 
-    ' Domenica con cui comincia la settimana IdSettimana del mese
+    ' Sunday on which week IdSettimana of the month starts
     Private Function Domenica(ByVal IdSettimana As Integer, ByVal AnnoMese As String) As Date
         Dim Primo As Date = Data(AnnoMese)
         Return Primo.AddDays(7 * (IdSettimana - 1) - Weekday(Primo) + 1)
@@ -33,7 +33,7 @@ Public Class GestoreSettimane
         Return SettimanaMeseConAss(IdSettimana, AnnoMese, AMG(Data(InizioCommessa)))
     End Function
 
-    ''' <summary>Le domeniche con cui cominciano le settimane del mese.</summary>
+    ''' <summary>The Sundays on which the weeks of the month start.</summary>
     Public Function SettimaneDelMese(ByVal AnnoMese As String) As Array
         Dim Settimane(QuanteSettimaneMese(AnnoMese) - 1) As Date
         For i As Integer = 0 To UBound(Settimane)
@@ -42,11 +42,11 @@ Public Class GestoreSettimane
         Return Settimane
     End Function
 
-    ''' <summary>Giorni da Dal ad Al, estremi compresi.</summary>
+    ''' <summary>Days from Dal to Al, both included.</summary>
     Public Function QuantiGiorni(ByVal Dal As String, ByVal Al As String) As Integer
         Return DateDiff(DateInterval.Day, Data(Dal), Data(Al)) + 1
     End Function
-    ''' <summary>Settimane (domenica-sabato) toccate dai giorni da Dal ad Al.</summary>
+    ''' <summary>Weeks (Sunday-Saturday) touched by the days from Dal to Al.</summary>
     Public Function QuanteSettimane(ByVal Dal As String, ByVal Al As String) As Integer
         Return (QuantiGiorni(Dal, Al) + Weekday(Data(Dal)) - 1 + 7 - Weekday(Data(Al))) \ 7
     End Function

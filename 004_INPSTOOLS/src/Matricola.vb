@@ -1,6 +1,6 @@
 ''' <summary>
-''' Matricola aziendale INPS: 10 cifre, le prime due sono la sede provinciale (mai "00"), che con
-''' la sede zonale forma la sede competente (INPSextXSLT.NodoUniEMensCC).
+''' INPS company Matricola: 10 digits, the first two are the provincial office (never "00"), which with
+''' the zonal office forms the competent office (INPSextXSLT.NodoUniEMensCC).
 ''' </summary>
 Public Class Matricola
     Private m_MatricolaValidata As String = ""

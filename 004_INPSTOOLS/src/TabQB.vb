@@ -3,8 +3,8 @@ Imports System.IO
 Imports System.Xml
 
 ''' <summary>
-''' Codici del quadro B (tabella QB di Controlli\XML\QuadroB.xml): CodUffQB da' le regole del codice
-''' valido nel periodo, Nothing se non ce n'e'.
+''' Quadro B codes (table QB of Controlli\XML\QuadroB.xml): CodUffQB gives the rules of the code
+''' valid in the period, Nothing if there is none.
 ''' </summary>
 Public Class TabQB
     Public Function CodUffQB(ByVal codice As String, ByVal dal As Date, ByVal al As Date) As CodUffQB
@@ -23,8 +23,8 @@ Public Class TabQB
 End Class
 
 ''' <summary>
-''' Regole di un codice del quadro B: per ogni importo "S" richiesto, "N" non ammesso, altro libero;
-''' i giorni per dipendente stanno fra TempoUnitarioMin e TempoUnitarioMax.
+''' Rules of a quadro B code: for each amount "S" required, "N" not allowed, anything else free;
+''' the days per employee lie between TempoUnitarioMin and TempoUnitarioMax.
 ''' </summary>
 Public Class CodUffQB
     Public NumDipendenti As String
@@ -36,8 +36,8 @@ Public Class CodUffQB
 End Class
 
 ''' <summary>
-''' Lettura delle tabelle di Controlli\XML (DataSet con schema in linea) sotto la cartella del
-''' programma e ricerca delle righe valide in un periodo.
+''' Reading of the Controlli\XML tables (DataSet with inline schema) under the program
+''' folder and lookup of the rows valid in a period.
 ''' </summary>
 Friend Module Tabelle
 
@@ -47,8 +47,8 @@ Friend Module Tabelle
     End Function
 
     ''' <summary>
-    ''' Righe che soddisfano il filtro e valgono per tutto il periodo (dal &lt;= Dal, al &gt;= Al);
-    ''' Al 31/12/9999 (nessuna fine) vale come Al = Dal, come in Util_ListaQB.dv4C.
+    ''' Rows that match the filter and are valid for the whole period (dal &lt;= Dal, al &gt;= Al);
+    ''' Al 31/12/9999 (no end) counts as Al = Dal, as in Util_ListaQB.dv4C.
     ''' </summary>
     Function Righe(ByVal Tab As DataTable, ByVal Filtro As String, ByVal Dal As Date, ByVal Al As Date) As DataRow()
         If Al = #12/31/9999# Then Al = Dal
@@ -61,9 +61,9 @@ Friend Module Tabelle
     End Function
 
     ''' <summary>
-    ''' Riga QB del codice; per un codice di 4 caratteri senza riga propria, quella dei primi tre
-    ''' (qualifica e tipo contribuzione) se il quarto carattere e' in QUARTOCAR e ne' INCOMPQ4C ne'
-    ''' INCOMPTC4C lo escludono, come lo propone Util_ListaQB.
+    ''' QB row of the code; for a 4-character code without its own row, that of the first three
+    ''' (qualification and contribution type) if the fourth character is in QUARTOCAR and neither
+    ''' INCOMPQ4C nor INCOMPTC4C excludes it, as Util_ListaQB offers it.
     ''' </summary>
     Function RigaQB(ByVal ds As DataSet, ByVal Cod As String, ByVal Dal As Date, ByVal Al As Date) As DataRow
         Dim c4 As String = "codice = '" & Right(Cod, 1) & "'"
@@ -75,7 +75,7 @@ Friend Module Tabelle
         End If
     End Function
 
-    ''' <summary>La riga come elemento XML (nome della tabella, un figlio per colonna).</summary>
+    ''' <summary>The row as an XML element (table name, one child per column).</summary>
     Function Nodo(ByVal Riga As DataRow) As XmlNode
         Dim Tab As DataTable = Riga.Table.Clone
         Dim sw As New StringWriter
@@ -86,7 +86,7 @@ Friend Module Tabelle
         Return Doc.DocumentElement.FirstChild
     End Function
 
-    ''' <summary>Data da "YYYY-MM-DD", o da "YYYY-MM" (il primo del mese); vuota e' oggi.</summary>
+    ''' <summary>Date from "YYYY-MM-DD", or from "YYYY-MM" (the first of the month); empty is today.</summary>
     Function Data(ByVal s As String) As Date
         If s = "" Then Return Today
         Return DateSerial(Left(s, 4), Mid(s, 6, 2), If(Len(s) > 7, CInt(Mid(s, 9, 2)), 1))

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Codici del quadro D (tabella QD di Controlli\XML\QuadroD.xml): CodUffQD e' Nothing se il codice
-''' non e' valido nel periodo.
+''' Quadro D codes (table QD of Controlli\XML\QuadroD.xml): CodUffQD is Nothing if the code
+''' is not valid in the period.
 ''' </summary>
 Public Class TabQD
     Public Function CodUffQD(ByVal codice As String, ByVal dal As Date, ByVal al As Date) As CodUffQD

@@ -1,6 +1,6 @@
 ''' <summary>
-''' Funzioni di utilita' comuni ai controlli: un valore e' numerico quando e' una stringa non vuota
-''' di sole cifre, di qualunque lunghezza.
+''' Utility functions shared by the checks: a value is numeric when it is a non-empty string
+''' of digits only, of any length.
 ''' </summary>
 Public Class Utility
 

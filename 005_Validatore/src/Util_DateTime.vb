@@ -1,7 +1,7 @@
 Namespace Global.Validatore_UNIEMENS
 
     ''' <summary>
-    ''' Tipo dichiarato da Util_ListaQB; nessun membro e' usato.
+    ''' Type declared by Util_ListaQB; no member is used.
     ''' </summary>
     Public Class Util_DateTime
     End Class

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Nome e valore di un parametro da passare a un foglio XSLT.
+''' Name and value of a parameter to pass to an XSLT stylesheet.
 ''' </summary>
 Public Structure XSLTArgument
     Public Name As String

@@ -3,8 +3,8 @@ Imports System.IO
 Imports System.Security.Cryptography
 
 ''' <summary>
-''' Cifratura AES-256 (CBC, PKCS7) con la chiave ChiaveCifratura delle impostazioni del programma.
-''' Il dato cifrato e' preceduto dal vettore di inizializzazione (16 byte), nuovo ad ogni cifratura.
+''' AES-256 encryption (CBC, PKCS7) with the ChiaveCifratura key from the program settings.
+''' The encrypted data is preceded by the initialization vector (16 bytes), new for each encryption.
 ''' </summary>
 Public Class CryptClass
 
@@ -36,7 +36,7 @@ Public Class CryptClass
         Return oAes
     End Function
 
-    'Contenuto dello stream dall'inizio
+    'Content of the stream from the start
     Private Function LeggiTutto(ByVal src As Stream) As Byte()
         Dim ms As New MemoryStream
         src.Seek(0, SeekOrigin.Begin)

@@ -3,12 +3,12 @@ Imports System.IO
 Imports System.Security.Cryptography
 
 ''' <summary>
-''' Firma RSA (SHA-256, PKCS#1 v1.5) dei dati con la chiave ChiaveFirma delle impostazioni del
-''' programma (formato XML RSAKeyValue); la verifica usa la parte pubblica della stessa chiave.
+''' RSA signature (SHA-256, PKCS#1 v1.5) of the data with the ChiaveFirma key from the program
+''' settings (XML RSAKeyValue format); verification uses the public part of the same key.
 ''' </summary>
 Public Class SignClass
 
-    'Scrive in sig la firma di tutto il contenuto di data
+    'Writes into sig the signature of the whole content of data
     Public Function ExecuteSign(ByVal data As Stream, ByVal sig As Stream) As Boolean
         Using oRsa As RSA = ChiaveFirma()
             data.Seek(0, SeekOrigin.Begin)
@@ -18,7 +18,7 @@ Public Class SignClass
         Return True
     End Function
 
-    'True se sig e' la firma di tutto il contenuto di data
+    'True if sig is the signature of the whole content of data
     Public Function VerifySign(ByVal data As Stream, ByVal sig As Stream) As Boolean
         Dim firma As New MemoryStream
         sig.Seek(0, SeekOrigin.Begin)

@@ -2,17 +2,17 @@ Imports System.IO
 Imports System.IO.Compression
 
 ''' <summary>
-''' Compressione ZIP degli elementi di un pacchetto ed estrazione di un singolo elemento. Gli stream
-''' di ingresso sono sempre letti dall'inizio; quelli di uscita restano aperti al chiamante.
+''' ZIP compression of the entries of a package and extraction of a single entry. Input streams
+''' are always read from the start; output streams stay open for the caller.
 ''' </summary>
 Public Class ZipClass
 
-    'Comprime src in dest come unico elemento, con il solo nome file di entryName
+    'Compresses src into dest as the only entry, with just the file name of entryName
     Public Function ExecuteZip(ByVal entryName As String, ByVal src As Stream, ByVal dest As Stream) As Boolean
         Return ExecuteZip(New String() {entryName}, New Stream() {src}, dest)
     End Function
 
-    'Comprime in dest un elemento names(i) per ogni stream srcs(i)
+    'Compresses into dest one entry names(i) for each stream srcs(i)
     Public Function ExecuteZip(ByVal names() As String, ByVal srcs() As Stream, ByVal dest As Stream) As Boolean
         Using oZip As New ZipArchive(dest, ZipArchiveMode.Create, True)
             For i As Integer = 0 To names.Length - 1
@@ -25,7 +25,7 @@ Public Class ZipClass
         Return True
     End Function
 
-    'Estrae in dest l'elemento di posizione index e ne restituisce il nome in entryName
+    'Extracts into dest the entry at position index and returns its name in entryName
     Public Function ExecuteSingleUnZip(ByVal src As Stream, ByVal dest As Stream, ByRef entryName As String, ByVal index As Integer) As Boolean
         src.Seek(0, SeekOrigin.Begin)
         Using oZip As New ZipArchive(src, ZipArchiveMode.Read, True)

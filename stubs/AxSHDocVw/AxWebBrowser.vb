@@ -1,5 +1,5 @@
-' STAND-IN: sostituisce il controllo ActiveX del browser (AxSHDocVw.AxWebBrowser), che qui non esiste.
-' Non e' un browser: Navigate legge la pagina indicata e ne mostra il contenuto come testo.
+' STAND-IN: replaces the browser ActiveX control (AxSHDocVw.AxWebBrowser), which does not exist here.
+' It is not a browser: Navigate reads the given page and shows its content as text.
 Imports System.ComponentModel
 Imports System.IO
 Imports System.Text.RegularExpressions
@@ -19,7 +19,7 @@ Public Class AxWebBrowser
         Me.TabStop = False
     End Sub
 
-    ''' <summary>Stato del controllo ActiveX: conservato e non usato.</summary>
+    ''' <summary>State of the ActiveX control: kept and not used.</summary>
     Public Property OcxState() As AxHost.State
         Get
             Return m_OcxState
@@ -29,10 +29,10 @@ Public Class AxWebBrowser
         End Set
     End Property
 
-    ''' <summary>Mostra il testo della pagina, senza i tag e con una riga per blocco.</summary>
+    ''' <summary>Shows the text of the page, without tags and with one line per block.</summary>
     Public Sub Navigate(ByVal url As String)
         Dim sHtml As String
-        ' FileShare.ReadWrite: la pagina puo' essere ancora aperta dal writer che l'ha prodotta.
+        ' FileShare.ReadWrite: the page may still be open in the writer that produced it.
         Using Lettore As New StreamReader(New FileStream(url, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), True)
             sHtml = Lettore.ReadToEnd()
         End Using

@@ -1,8 +1,8 @@
-' STAND-IN: sostituisce il servizio remoto delle caratteristiche contributive, che qui non si puo' avere.
-' Server SOAP 1.1 minimo su HttpListener, solo 127.0.0.1 (porta dalla riga di comando, predefinita 8731).
-' Metodi: CarContrAziendeHost e CarContrAziende (DataSet -> DataSet, usati da TORRAVO.CCUniEMens.WS_UniEMensCC)
-' e CCEmens (Matr, AnnoMeseGiorno -> CSC, StringaCA, TipoCessazione, usato da INPSTOOLS.CCEMENSonline).
-' Le risposte sono cercate per Matricola e mese in PosizioniCC.xml, accanto all'eseguibile.
+' STAND-IN: replaces the remote contribution characteristics service, which is not available here.
+' Minimal SOAP 1.1 server on HttpListener, 127.0.0.1 only (port from the command line, default 8731).
+' Methods: CarContrAziendeHost and CarContrAziende (DataSet -> DataSet, used by TORRAVO.CCUniEMens.WS_UniEMensCC)
+' and CCEmens (Matr, AnnoMeseGiorno -> CSC, StringaCA, TipoCessazione, used by INPSTOOLS.CCEMENSonline).
+' Responses are looked up by Matricola and month in PosizioniCC.xml, next to the executable.
 Imports System.Net
 Imports System.Xml
 Imports System.Xml.Serialization
@@ -35,7 +35,7 @@ Module Principale
         Loop
     End Sub
 
-    ''' <summary>Legge la busta SOAP e risponde secondo il metodo (primo elemento del Body).</summary>
+    ''' <summary>Reads the SOAP envelope and answers according to the method (first element of the Body).</summary>
     Private Sub Rispondi(ByVal Ctx As HttpListenerContext)
         Dim Doc As New XmlDocument
         Doc.Load(Ctx.Request.InputStream)
@@ -69,7 +69,7 @@ Module Principale
         Scrivi(Ctx, 200, sw.ToString)
     End Sub
 
-    ''' <summary>Una riga PosContributiva per ogni richiesta (Matricola, AnnoMeseGiorno) trovata in archivio.</summary>
+    ''' <summary>One PosContributiva row for each request (Matricola, AnnoMeseGiorno) found in the archive.</summary>
     Private Function CarContr(ByVal Richieste As DataTable) As DataSet
         Dim ds As New DataSet("CarContr")
         Dim tab As DataTable = ds.Tables.Add("PosContributiva")
@@ -90,7 +90,7 @@ Module Principale
         Return ds
     End Function
 
-    ''' <summary>La posizione della matricola valida nel mese YYYY-MM, Nothing se non c'e'.</summary>
+    ''' <summary>The position of the matricola valid in month YYYY-MM, Nothing if there is none.</summary>
     Private Function Cerca(ByVal Matr As String, ByVal Mese As String) As DataRow
         For Each Pos As DataRow In m_Posizioni.Select("Matricola = '" & Replace(Matr, "'", "''") & "' AND Dal <= '" & Mese & "'")
             If Pos("Al") & "" = "" OrElse Pos("Al") >= Mese Then Return Pos
@@ -98,7 +98,7 @@ Module Principale
         Return Nothing
     End Function
 
-    ''' <summary>Da yyyyMMdd (intero) a YYYY-MM, il formato di AnnoMeseDenuncia.</summary>
+    ''' <summary>From yyyyMMdd (integer) to YYYY-MM, the AnnoMeseDenuncia format.</summary>
     Private Function AnnoMese(ByVal AnnoMeseGiorno As Integer) As String
         Return Left(CStr(AnnoMeseGiorno), 4) & "-" & Mid(CStr(AnnoMeseGiorno), 5, 2)
     End Function

@@ -2,9 +2,9 @@ Namespace My
 
     Partial Friend Class MyApplication
 
-        ' Sotto Mono una finestra modale chiusa con Dispose, come fanno le maschere del programma,
-        ' lascia disabilitata la finestra da cui era stata aperta: quando il programma e' inattivo
-        ' l'ultima finestra aperta torna abilitata.
+        ' Under Mono a modal window closed with Dispose, as the program's forms do, leaves
+        ' the window it was opened from disabled: when the program is idle
+        ' the last open window is enabled again.
         Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             AddHandler System.Windows.Forms.Application.Idle, AddressOf RiabilitaUltimaFinestra
         End Sub

@@ -4,8 +4,8 @@ Imports System.Xml.Xsl
 Namespace New2005
 
     ''' <summary>
-    ''' Applica un foglio XSLT. Le funzioni di INPSextXSLT sono a disposizione del foglio sotto lo
-    ''' spazio dei nomi urn:INPSextXSLT (xmlns:ext="urn:INPSextXSLT").
+    ''' Applies an XSLT stylesheet. The INPSextXSLT functions are available to the stylesheet under
+    ''' the namespace urn:INPSextXSLT (xmlns:ext="urn:INPSextXSLT").
     ''' </summary>
     Public Class Transform
         Implements IDisposable
@@ -16,11 +16,11 @@ Namespace New2005
 
         Public Sub New(ByVal xsltPath As String)
             m_xslt = New XslCompiledTransform
-            'document() abilitato, script disabilitati
+            'document() enabled, scripts disabled
             m_xslt.Load(xsltPath, New XsltSettings(True, False), New XmlUrlResolver)
         End Sub
 
-        'Trasforma il file xmlPath nel writer output; in caso di errore l'eccezione passa al chiamante
+        'Transforms the file xmlPath into the writer output; on error the exception goes to the caller
         Public Function TransformXML(ByVal xmlPath As String, ByVal output As XmlWriter, ByVal args As XsltArgumentList) As Boolean
             Dim oExt As New INPSEXTXSLT.INPSextXSLT
 

@@ -4,8 +4,8 @@ Imports System.Xml.Schema
 Namespace New2005
 
     ''' <summary>
-    ''' Valida un file XML rispetto a uno schema XSD e scrive gli errori trovati come documento di
-    ''' log: radice Log, un elemento Errore (gravita 3, contesto Validazione) per ogni errore.
+    ''' Validates an XML file against an XSD schema and writes the errors found as a log
+    ''' document: root Log, one Errore element (gravita 3, contesto Validazione) per error.
     ''' </summary>
     Public Class Validatore
         Implements IDisposable
@@ -18,7 +18,7 @@ Namespace New2005
             m_xsd = xsdPath
         End Sub
 
-        'Restituisce True se il file e' conforme allo schema; il writer del log viene chiuso in ogni caso
+        'Returns True if the file conforms to the schema; the log writer is closed in any case
         Public Function Validate(ByVal xmlPath As String, ByVal log As XmlWriter) As Boolean
             Dim settings As New XmlReaderSettings
 
@@ -36,7 +36,7 @@ Namespace New2005
                     End While
                 End Using
             Catch ex As XmlException
-                'file non ben formato: la lettura si ferma al primo errore
+                'file not well-formed: reading stops at the first error
                 ScriviErrore(ex.Message)
             End Try
             m_Log.WriteEndElement()

@@ -1,13 +1,13 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!--
-  Unificazione DM10 + EMens in UniEMens (bsFusioneFile.GeneraUniemens).
-  Ingresso: Temp\AppoUNI.tmp, cioe' <DenunceMensili> che racchiude il DM10 XML di cFlat_XML
-  (radice DenunceContributiveMensili) e/o la denuncia EMens validata (DenunceRetributiveMensili).
-  Uscita: UNIEMens_Unif\UNiEMens.xml nella struttura di UNIEMens.xsd:
-  - DatiMittente: per ogni dato il primo valorizzato fra EMens e DM10;
-  - una Azienda per coppia CFAzienda + AnnoMeseDenuncia, nell'ordine in cui compare la prima volta,
-    con le PosContributiva del DM10, poi i Collaboratore dell'EMens in un'unica ListaCollaboratori,
-    poi le DenunciaIndividuale dell'EMens.
+  Merging of DM10 + EMens into UniEMens (bsFusioneFile.GeneraUniemens).
+  Input: Temp\AppoUNI.tmp, i.e. <DenunceMensili> wrapping the DM10 XML from cFlat_XML
+  (root DenunceContributiveMensili) and/or the validated EMens return (DenunceRetributiveMensili).
+  Output: UNIEMens_Unif\UNiEMens.xml in the structure of UNIEMens.xsd:
+  - DatiMittente: for each item the first one filled in between EMens and DM10;
+  - one Azienda per CFAzienda + AnnoMeseDenuncia pair, in order of first appearance,
+    with the PosContributiva of the DM10, then the Collaboratore of the EMens in a single ListaCollaboratori,
+    then the DenunciaIndividuale of the EMens.
 -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform">
 
@@ -37,7 +37,7 @@
           <xsl:call-template name="DatoMittente"><xsl:with-param name="nome" select="'SedeINPS'"/></xsl:call-template>
         </DatiMittente>
       </xsl:if>
-      <!-- una Azienda per gruppo, alla prima comparsa (il DM10 precede l'EMens nel file) -->
+      <!-- one Azienda per group, at its first appearance (the DM10 precedes the EMens in the file) -->
       <xsl:for-each select="*/Azienda">
         <xsl:variable name="gruppo" select="key('Aziende', concat(normalize-space(CFAzienda), '|', normalize-space(AnnoMeseDenuncia)))"/>
         <xsl:if test="generate-id(.) = generate-id($gruppo[1])">
@@ -70,7 +70,7 @@
     </xsl:element>
   </xsl:template>
 
-  <!-- il primo valore non vuoto, prima dall'EMens poi dal DM10 -->
+  <!-- the first non-empty value, first from the EMens then from the DM10 -->
   <xsl:template name="Primo">
     <xsl:param name="em"/>
     <xsl:param name="dm"/>

@@ -1,8 +1,8 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!--
-  Normalizzazione (TCTL) della denuncia EMens prima della validazione con EMens.xsd:
-  copia identica, salvo che il testo di ogni elemento perde gli spazi in testa, in coda e doppi,
-  e gli elementi rimasti vuoti (senza testo e senza attributi, anche nei discendenti) sono tolti.
+  Normalization (TCTL) of the EMens return before validation with EMens.xsd:
+  identical copy, except that the text of each element loses leading, trailing and double spaces,
+  and the elements left empty (no text and no attributes, also in descendants) are removed.
 -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform">
 

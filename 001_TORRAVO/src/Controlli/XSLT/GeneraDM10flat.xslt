@@ -1,17 +1,17 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!--
-  DM10 flat (fase 4 di Util_GestDM10): denuncia UniEMens controllata -> record di 120 colonne
-  chiusi da CR LF, nel tracciato che IXSAREN.cFlat_XML rilegge.
-    1 mittente : 24-53 RagSocMittente, 54-69 CFPersonaMittente, 78-81 SedeINPS, 82 Tipo
-    2 posizione: 2-11 Matricola, 12-17 MMAAAA, 34-49 CFAzienda, 50-69 RagSocAzienda, 70-74 CSC,
-                 75-90 CA, 93-100 DataEsecutivita GGMMAAAA (00000000 se assente),
+  Flat DM10 (phase 4 of Util_GestDM10): checked UniEMens return -> 120-column records
+  ended by CR LF, in the layout that IXSAREN.cFlat_XML reads back.
+    1 sender   : 24-53 RagSocMittente, 54-69 CFPersonaMittente, 78-81 SedeINPS, 82 Tipo
+    2 position : 2-11 Matricola, 12-17 MMAAAA, 34-49 CFAzienda, 50-69 RagSocAzienda, 70-74 CSC,
+                 75-90 CA, 93-100 DataEsecutivita GGMMAAAA (00000000 if absent),
                  103 TrattQuotaLav (1 = S, 0 = N), 104 RecPassivo (1 = C, 0 = R)
-    3 riga     : 2-17 come il record 2, 34 quadro (A, B, D, F), 35-38 codice, importi di 12 cifre
-                 in 39-50, 51-62, 63-74, 75-86 (spazi se assenti)
-                 A: dipendenti occupati, a tempo determinato
+    3 row      : 2-17 as in record 2, 34 quadro (A, B, D, F), 35-38 code, 12-digit amounts
+                 in 39-50, 51-62, 63-74, 75-86 (spaces if absent)
+                 A: employees in service, fixed-term employees
                  B: NumDip, NumGG/NumSett/NumOre, Retribuzioni, SommeADebito
                  D: SommeACredito in 75-86
-                 F: NumAutorizzazione, ore ordinarie, ore straordinarie; codice **68: Riga68NumDip
+                 F: NumAutorizzazione, ordinary hours, overtime hours; code **68: Riga68NumDip
 -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform">
   <xsl:output method="text" encoding="utf-8"/>
@@ -19,14 +19,14 @@
   <xsl:variable name="spazi" select="'                                                                                                                        '"/>
   <xsl:variable name="fine" select="'&#13;&#10;'"/>
 
-  <!-- testo allineato a sinistra su n colonne -->
+  <!-- text left-aligned on n columns -->
   <xsl:template name="txt">
     <xsl:param name="v"/>
     <xsl:param name="n"/>
     <xsl:value-of select="substring(concat(normalize-space($v), $spazi), 1, $n)"/>
   </xsl:template>
 
-  <!-- importo di 12 cifre; spazi se assente, zeri se $zero -->
+  <!-- 12-digit amount; spaces if absent, zeros if $zero -->
   <xsl:template name="num">
     <xsl:param name="v"/>
     <xsl:param name="zero" select="false()"/>

@@ -1,5 +1,5 @@
 <?xml version="1.0" encoding="utf-8"?>
-<!-- Guida agli errori DM10: Controlli\XML\Errori.xml -> pagina HTML (HelpErrori) -->
+<!-- DM10 error guide: Controlli\XML\Errori.xml -> HTML page (HelpErrori) -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform">
   <xsl:output method="html" encoding="utf-8"/>
 

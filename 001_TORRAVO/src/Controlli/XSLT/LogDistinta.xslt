@@ -1,9 +1,9 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!--
-  Distinta del contenuto di una denuncia (Log fase 2: DatiRiassuntivi "Distinta", GestUniEMens,
-  Utility "Distinta" di un pacchetto): mittente, totali, e per ogni azienda le posizioni
-  contributive con i totali del DM10. Ingresso UniEMens (DenunceMensili); vale anche per EMens
-  e DM10 XML, che hanno gli stessi elementi. Uscita HTML.
+  Summary of the content of a return (Log phase 2: DatiRiassuntivi "Distinta", GestUniEMens,
+  Utility "Distinta" of a package): sender, totals, and for each company the contribution
+  positions with the DM10 totals. Input UniEMens (DenunceMensili); also works for EMens
+  and DM10 XML, which have the same elements. Output HTML.
 -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform">
 

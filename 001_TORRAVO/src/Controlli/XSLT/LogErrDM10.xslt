@@ -1,7 +1,7 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!--
-  Errori di un DM10 (GestGravita): log dei controlli (Temp\LogVal.xml) -> pagina HTML con gli
-  errori della matricola $matr nel periodo $periodo.
+  Errors of a DM10 (GestGravita): check log (Temp\LogVal.xml) -> HTML page with the
+  errors of matricola $matr in period $periodo.
 -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform">
   <xsl:output method="html" encoding="utf-8"/>

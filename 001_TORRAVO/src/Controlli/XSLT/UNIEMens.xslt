@@ -1,12 +1,12 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!--
-  Controlli estesi della denuncia UniEMens (fase 3 di GestUniEMens e Util_GestDM10) -> log:
+  Extended checks of the UniEMens return (phase 3 of GestUniEMens and Util_GestDM10) -> log:
     <Log><Errore gravita="1|2|3" contesto="..."><chiave valore="Matricola">..</chiave>
     <chiave valore="AnnoMeseDenuncia">..</chiave><chiave valore="CFAzienda">..</chiave>
     <chiave valore="Cod. Errore">..</chiave><Msg>..</Msg><arg valore="campo">..</arg></Errore></Log>
-  gravita 1 segnalazione, 2 errore forzabile, 3 errore bloccante (in Errori.xml 10, 20, 30).
-  Gli errori dei contesti DM10-QuadroA/B/D/F si correggono o si forzano sul DM10; i codici 4-17
-  sono quelli degli editor delle righe (Util_RigaQB, Util_RigaQD, Util_RigaQF).
+  gravita 1 warning, 2 forceable error, 3 blocking error (in Errori.xml 10, 20, 30).
+  Errors of the DM10-QuadroA/B/D/F contexts are corrected or forced on the DM10; codes 4-17
+  are those of the row editors (Util_RigaQB, Util_RigaQD, Util_RigaQF).
 -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform"
                 xmlns:ext="urn:INPSextXSLT" exclude-result-prefixes="ext">
@@ -87,7 +87,7 @@
       </xsl:call-template>
     </xsl:for-each>
 
-    <!-- quadro B: regole del codice (Mask1..4 = dipendenti, giornate, retribuzioni, somma a debito: S richiesto, N non ammesso) -->
+    <!-- quadro B: code rules (Mask1..4 = employees, days, wages, amount due: S required, N not allowed) -->
     <xsl:for-each select="RigaQB">
       <xsl:variable name="mask" select="ext:StringaCodUffQB(string(CodiceQB), $am)"/>
       <xsl:variable name="gg" select="NumGG | NumSett | NumOre"/>

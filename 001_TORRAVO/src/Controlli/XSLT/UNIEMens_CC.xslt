@@ -1,9 +1,9 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!--
-  Fase 2 di GestUniEMens e Util_GestDM10: copia la denuncia UniEMens aggiungendo le
-  CaratteristicheContributive alle PosContributiva che ne sono prive (senza CSC), prese da
-  CarContr\CarContr.xml con ext:NodoUniEMensCC(Matricola, AnnoMeseDenuncia).
-  Se la cache non ha la posizione, la PosContributiva resta com'era (AzSenzaCC la elenca).
+  Phase 2 of GestUniEMens and Util_GestDM10: copies the UniEMens return adding the
+  CaratteristicheContributive to the PosContributiva that lack them (no CSC), taken from
+  CarContr\CarContr.xml with ext:NodoUniEMensCC(Matricola, AnnoMeseDenuncia).
+  If the cache does not have the position, the PosContributiva stays as it was (AzSenzaCC lists it).
 -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform"
                 xmlns:ext="urn:INPSextXSLT" exclude-result-prefixes="ext">

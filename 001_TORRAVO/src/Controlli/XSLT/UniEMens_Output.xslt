@@ -1,8 +1,8 @@
 <?xml version="1.0" encoding="utf-8"?>
 <!--
-  File da trasmettere (fase 4 di GestUniEMens): copia della denuncia controllata, con la versione
-  dei controlli ($vers), del protocollo ($versprot) e la data dell'elaborazione ($oggi) come
-  attributi della radice.
+  File to transmit (phase 4 of GestUniEMens): copy of the checked return, with the version
+  of the checks ($vers), of the protocol ($versprot) and the processing date ($oggi) as
+  attributes of the root.
 -->
 <xsl:stylesheet version="1.0" xmlns:xsl="http://www.w3.org/1999/XSL/Transform">
   <xsl:output method="xml" encoding="utf-8" indent="yes"/>

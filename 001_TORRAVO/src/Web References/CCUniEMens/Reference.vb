@@ -1,6 +1,6 @@
 '------------------------------------------------------------------------------
-' Riferimento web CCUniEMens: client SOAP del servizio delle caratteristiche contributive.
-' L'indirizzo e' letto dall'impostazione "TORRAVO.CCUniEMens.WS_UniEMensCC" di App.config.
+' CCUniEMens web reference: SOAP client of the contribution characteristics service.
+' The address is read from the "TORRAVO.CCUniEMens.WS_UniEMensCC" setting in App.config.
 '------------------------------------------------------------------------------
 Imports System.Web.Services
 Imports System.Web.Services.Protocols
