@@ -5,11 +5,11 @@ Imports System.Xml
 Imports System.Xml.XPath
 
 ''' <summary>
-''' Finestra modale che mostra un log o la distinta di un file. Il chiamante imposta Text (il
-''' titolo) e chiama Display, che riempie la finestra e si ferma in ShowDialog fino a "Ritorno".
-''' Fase 1 (validazione con lo schema) e fase 3 (controlli estesi): elenca gli elementi Errore del
-''' log (gravita, contesto, chiavi, messaggio, argomenti). Fase 2: trasforma il file con
-''' Controlli\XSLT\LogDistinta.xslt in Temp\LogDistinta.html e ne mostra il contenuto.
+''' Modal window showing a log or the summary (distinta) of a file. The caller sets Text (the
+''' title) and calls Display, which fills the window and waits in ShowDialog until "Ritorno".
+''' Phase 1 (schema validation) and phase 3 (extended checks): lists the Errore elements of the
+''' log (severity, context, keys, message, arguments). Phase 2: transforms the file with
+''' Controlli\XSLT\LogDistinta.xslt into Temp\LogDistinta.html and shows its content.
 ''' </summary>
 Public Class Log
 
@@ -20,13 +20,13 @@ Public Class Log
     Public Sub New()
         MyBase.New()
 
-        'Chiamata richiesta da Progettazione Windows Form.
+        'This call is required by the Windows Form Designer.
         InitializeComponent()
     End Sub
 
     ''' <summary>
-    ''' sNomeFileOrig, quando non vuoto, e' il file scelto dall'utente (il pacchetto da cui e' stato
-    ''' estratto sNomeFile) ed e' il nome mostrato nella distinta.
+    ''' sNomeFileOrig, when not empty, is the file chosen by the user (the package sNomeFile was
+    ''' extracted from) and is the name shown in the summary.
     ''' </summary>
     Public Function Display(ByVal sNomeFile As String, ByVal iFase As Integer, ByVal sNomeFileOrig As String) As Boolean
         Dim sDirBase As String = AppDomain.CurrentDomain.BaseDirectory
@@ -38,9 +38,8 @@ Public Class Log
                 Dim sFileHtml As String = Path.Combine(sDirBase, "Temp\LogDistinta.html")
                 Dim myTransf As New Validatore.New2005.Transform(Path.Combine(sDirBase, "Controlli\XSLT\LogDistinta.xslt"))
                 Dim myWriter As XmlWriter = New XmlTextWriter(sFileHtml, System.Text.Encoding.UTF8)
-                Dim bOk As Boolean
                 Try
-                    bOk = myTransf.TransformXML(sNomeFile, myWriter, Nothing)
+                    myTransf.TransformXML(sNomeFile, myWriter, Nothing)
                 Finally
                     myWriter.Close()
                     myTransf.Dispose()
@@ -50,11 +49,7 @@ Public Class Log
                 lblQuanti.Visible = False
                 lvErrori.Visible = False
                 wbLog.Visible = True
-                If bOk Then
-                    wbLog.Navigate(sFileHtml)
-                Else
-                    wbLog.Text = "Impossibile produrre la distinta del file."
-                End If
+                wbLog.Navigate(sFileHtml)
             Else
                 If iFase = cstFaseValidazione Then
                     lblMsg.Text = "Errori rilevati nella validazione del file con lo schema"
@@ -79,9 +74,9 @@ Public Class Log
     End Function
 
     ''' <summary>
-    ''' Riempie lv con gli elementi Errore del log, uno per riga: gravita, contesto, le chiavi come
-    ''' "valore: testo" separate da "; ", Msg e gli arg. Con iGravita maggiore di 0 prende solo gli
-    ''' errori di quella gravita. Restituisce il numero di righe.
+    ''' Fills lv with the Errore elements of the log, one per row: severity, context, the keys as
+    ''' "valore: testo" separated by "; ", Msg and the args. With iGravita greater than 0 it takes only
+    ''' the errors of that severity and above, as the callers count them. Returns the number of rows.
     ''' </summary>
     Friend Shared Function CaricaErrori(ByVal lv As ListView, ByVal sNomeFile As String, ByVal iGravita As Integer) As Integer
         Dim Navig As XPathNavigator = New XPathDocument(sNomeFile).CreateNavigator()
@@ -89,7 +84,7 @@ Public Class Log
         Dim sChiavi As String
         Dim sArg As String
 
-        If iGravita > 0 Then sEspressione = "//Errore[@gravita='" & iGravita & "']"
+        If iGravita > 0 Then sEspressione = "//Errore[@gravita >= " & iGravita & "]"
 
         lv.BeginUpdate()
         lv.Items.Clear()

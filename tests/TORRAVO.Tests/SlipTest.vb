@@ -99,6 +99,7 @@ Public Class SlipTest
     Public Sub UtilGestDM10_ErroreBloccante_ContinuaRestaDisabilitato()
         Dim flat As String = AiutoProve.Copia("CtlDM10_KO.txt")
         Dim abilitato As New List(Of Boolean)
+        Dim elencati As New List(Of String)
         Using g As New GuidaMaschere
             g.Passo(Of TORRAVO.Util_GestDM10)(
                 Sub(f)
@@ -112,7 +113,13 @@ Public Class SlipTest
                     abilitato.Add(f.btnContinua.Enabled)
                     f.btnEsci.PerformClick()
                 End Sub)
-            g.Passo(Of TORRAVO.LogGravita)(Sub(f) f.btnContinua.PerformClick())
+            g.Passo(Of TORRAVO.LogGravita)(
+                Sub(f)
+                    For Each r As ListViewItem In f.lvErrori.Items
+                        elencati.Add(r.Text & " " & r.SubItems(2).Text)
+                    Next
+                    f.btnContinua.PerformClick()
+                End Sub)
             g.Passo(Of TORRAVO.Util_ModifDM10)(
                 Sub(f)
                     f.dgDM10.Rows(0).Selected = True
@@ -124,6 +131,8 @@ Public Class SlipTest
             Assert.Empty(g.Errori)
         End Using
         Assert.Equal({False, False}, abilitato.ToArray())
+        Assert.Equal(2, elencati.Count)
+        Assert.Contains(elencati, Function(s) s.StartsWith("3 ") AndAlso s.Contains("Cod. Errore: 14"))
     End Sub
 
     ''' <summary>
