@@ -513,6 +513,14 @@ Public Class GestEMens
 
     End Function
 
+    ' Under Mono the wide label lbl_F_EM, created after the "Continua" button it overlaps, lies above
+    ' it: once the form is shown, the button is brought to the front (sent back first, as Mono does
+    ' nothing for a control already first).
+    Private Sub GestEMens_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        btnOK_EM.SendToBack()
+        btnOK_EM.BringToFront()
+    End Sub
+
     ''' <summary>
     ''' Continua on the first panel: switches to validation state 0 and runs phase 1. Errors not
     ''' handled inside are written straight to the message panel.

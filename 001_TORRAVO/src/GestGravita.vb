@@ -349,8 +349,9 @@ Public Class GestGravita
     ''' Keeps the message centred and lines the buttons up from the right edge with 40-pixel gaps.
     ''' With a width of 1000, btnContinua sits at 822, btnAnnulla at 822 - 165 - 40 = 617, and
     ''' btnEsc at 617 - 75 - 40 = 502.
+    ''' Under Mono it runs again once the form is shown, after the font autoscaling has moved the controls.
     ''' </summary>
-    Private Sub GestGravita_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub GestGravita_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize, Me.Shown
         lblMsg.Left = CInt((Me.Width - lblMsg.Width) / 2)
         lblSpace.Left = lblMsg.Left
         lblQuanti.Left = lblMsg.Left

@@ -1787,7 +1787,8 @@ Uscita:
 
     End Sub
 
-    Private Sub GestUNIEMens_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    ' Under Mono it runs again once the form is shown, after the font autoscaling has moved the panel.
+    Private Sub GestUNIEMens_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize, Me.Shown
         ' Centres Panel1 horizontally. For example, Width 880 with a panel 832 wide gives Left 24;
         ' the division yields a Double that is rounded to even on assignment, so a width of 881
         ' gives 24.5, which becomes 24.

@@ -20,6 +20,7 @@ Public Class ControlliUniEMensTest
     Public Sub Job7_GestUniEMens_DenunciaValida_Impacchettata()
         Dim uni As String = AiutoProve.Copia("CtlUniEMens_OK.xml")
         Dim sControllo As String = ""
+        Dim bPannelloNellaFinestra As Boolean
         For Each f As String In Directory.GetFiles(AiutoProve.Cartella("output"), "CtlUniEMens_OK_*")
             File.Delete(f)
         Next
@@ -27,6 +28,7 @@ Public Class ControlliUniEMensTest
         Using g As New GuidaMaschere
             g.Passo(Of TORRAVO.GestUniEMens)(
                 Sub(f)
+                    bPannelloNellaFinestra = f.Panel1.Left >= 0 AndAlso f.Panel1.Right <= f.ClientSize.Width
                     f.ChKPrelevaCC.Checked = False
                     f.btnOK.PerformClick()
                     f.Enabled = True
@@ -38,6 +40,7 @@ Public Class ControlliUniEMensTest
             Assert.Empty(g.Errori)
         End Using
         Assert.Equal(": esito positivo.", sControllo)
+        Assert.True(bPannelloNellaFinestra)
         Assert.Equal(0, AiutoProve.Log().SelectNodes("/Log/Errore").Count)
         Dim ok As New XmlDocument
         ok.Load(Path.Combine(AiutoProve.Cartella("Temp"), "CtlUniEMens_OK_OK.xml"))
@@ -56,6 +59,7 @@ Public Class ControlliUniEMensTest
     Public Sub Job9_ErroriForzabili_GestGravitaForzaIlDM10()
         Dim uni As String = AiutoProve.Copia("CtlUniEMens_KO.xml")
         Dim sControllo As String = "", sPagina As String = "", sQuanti As String = ""
+        Dim bPulsantiNellaFinestra As Boolean
         For Each f As String In Directory.GetFiles(AiutoProve.Cartella("output"), "CtlUniEMens_KO_*")
             File.Delete(f)
         Next
@@ -77,6 +81,7 @@ Public Class ControlliUniEMensTest
                 Sub(f)
                     sPagina = f.wbLog.Text
                     sQuanti = f.lblQuanti.Text
+                    bPulsantiNellaFinestra = {f.btnContinua, f.btnAnnulla, f.btnEsc}.All(Function(b) f.ClientRectangle.Contains(b.Bounds))
                     f.btnContinua.PerformClick()
                 End Sub)
             g.PassoDialogoFile()
@@ -87,6 +92,7 @@ Public Class ControlliUniEMensTest
         Dim log As XmlDocument = AiutoProve.Log()
         Assert.Equal("5,15", String.Join(",", log.SelectNodes("/Log/Errore[@gravita='2']/chiave[@valore='Cod. Errore']").Cast(Of XmlNode).Select(Function(n) n.InnerText)))
         Assert.Equal("Forzatura del DM10 n. 1 di 1 errati", sQuanti)
+        Assert.True(bPulsantiNellaFinestra)
         Assert.Contains("Errori del DM10 - matricola 1234567890 - periodo 2010-07", sPagina)
         Assert.Contains("Assente Somma a credito", sPagina)
         Dim forz As New XmlDocument
