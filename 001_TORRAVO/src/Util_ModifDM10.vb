@@ -1043,7 +1043,9 @@ Public Class Util_ModifDM10
                     End If
                 End If
 
-                If Not dmNode.SelectSingleNode("Riga68NumDip") Is Nothing Then txtNumDipRiga68.Text = dmNode.SelectSingleNode("Riga68NumDip").InnerXml
+                If Not dmNode.SelectSingleNode("Riga68NumDip") Is Nothing Then
+                    txtNumDipRiga68.Text = dmNode.SelectSingleNode("Riga68NumDip").InnerXml
+                End If
                 If Not m_NodoAzienda Is Nothing Then
                     dmNodeAzienda = m_NodoAzienda
                     txtCFAz.Text = dmNodeAzienda.SelectSingleNode("CFAzienda").InnerXml

@@ -4,9 +4,9 @@ Imports System.Xml
 Imports Xunit
 
 ''' <summary>
-''' Il ramo Controlli (schemi e fogli di stile) come lo usano le schermate: GestEMens "Continua"
-''' (EMENS_TCTL + EMens.xsd), GestEMens_Zip su un pacchetto .INPS, la Distinta (LogDistinta.xslt).
-''' I dati di prova sono in Dati\.
+''' The Controlli branch (schemas and stylesheets) as the forms use it: GestEMens "Continua"
+''' (EMENS_TCTL + EMens.xsd), GestEMens_Zip on an .INPS package, the summary (LogDistinta.xslt).
+''' The test data are in Dati\.
 ''' </summary>
 <Collection("Cartelle dell'eseguibile")>
 Public Class ControlliTest
@@ -18,9 +18,9 @@ Public Class ControlliTest
     End Function
 
     ''' <summary>
-    ''' Job 2: GestEMens "Continua" (senza ShowDialog: si chiamano CartelleOK_EM e il gestore del
-    ''' pulsante). L'EMens valido, normalizzato, va in EMens_Val\&lt;nome&gt;_EMensOK.xml; quello
-    ''' errato no, e Temp\LogVal.xml ne riporta gli errori.
+    ''' Job 2: GestEMens "Continua" (without ShowDialog: CartelleOK_EM and the button's handler are
+    ''' called). The valid EMens, normalised, goes to EMens_Val\&lt;name&gt;_EMensOK.xml; the wrong
+    ''' one does not, and Temp\LogVal.xml reports its errors.
     ''' </summary>
     <Fact>
     Public Sub GestEMens_Continua_EMensValidoENonValido()
@@ -48,8 +48,8 @@ Public Class ControlliTest
     End Sub
 
     ''' <summary>
-    ''' Job 3: un pacchetto .INPS fatto da Security.GeneraEMens passa per GestEMens_Zip (firma,
-    ''' estrazione, EMENS_TCTL, EMens.xsd) fino a EMens_Val\&lt;nome&gt;_EMensOK.xml.
+    ''' Job 3: an .INPS package made by Security.GeneraEMens goes through GestEMens_Zip (signature,
+    ''' extraction, EMENS_TCTL, EMens.xsd) up to EMens_Val\&lt;name&gt;_EMensOK.xml.
     ''' </summary>
     <Fact>
     Public Sub GestEMensZip_Pacchetto_Validato()
@@ -75,34 +75,42 @@ Public Class ControlliTest
     End Sub
 
     ''' <summary>
-    ''' Job 6: la Distinta (Log fase 2) di UNiEMens.xml fatto da DM10 + EMens: mittente, aziende,
-    ''' posizioni e totali, attraverso Transform come ogni foglio del programma.
+    ''' Job 6: DatiRiassuntivi on UNiEMens.xml made from DM10 + EMens counts the positions, and
+    ''' "Visualizza" shows the summary (Log phase 2, LogDistinta.xslt): sender, companies,
+    ''' positions and totals.
     ''' </summary>
     <Fact>
-    Public Sub LogDistinta_RiassumeLaDenuncia()
+    Public Sub Job6_DatiRiassuntivi_Distinta()
         Dim uni As String = Dati.Unisci(Dati.DM10XML(Dati.Percorso("DM10_OK.txt")), Dati.TCTL(Dati.Percorso("EMens_OK.xml"), "EMENS_TCTL.xslt"))
-        Dim testo As New StringWriter
-        Dim tr As New Validatore.New2005.Transform(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Controlli\XSLT\LogDistinta.xslt"))
-        Using w As XmlWriter = XmlWriter.Create(testo, New XmlWriterSettings With {.ConformanceLevel = ConformanceLevel.Fragment})
-            Assert.True(tr.TransformXML(uni, w, Nothing))
+        Dim sPosizioni As String = "", sPagina As String = ""
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.DatiRiassuntivi)(
+                Sub(f)
+                    sPosizioni = f.TxtPosContr.Text
+                    f.btnVis.PerformClick()
+                    f.Enabled = True
+                    f.btnEsc.PerformClick()
+                End Sub)
+            g.Passo(Of TORRAVO.Log)(
+                Sub(f)
+                    sPagina = f.wbLog.Text
+                    f.btnTorna.PerformClick()
+                End Sub)
+            Call New TORRAVO.DatiRiassuntivi().Display(uni, "DM10_OK", "EMens_OK")
+            Assert.Empty(g.Errori)
         End Using
-        tr.Dispose()
-        Dim html As New XmlDocument
-        html.LoadXml(testo.ToString())
-        Dim Valore = Function(voce As String) html.SelectSingleNode("//tr[th='" & voce & "']/td").InnerText
-        Assert.Equal("STUDIO ROSSI SRL", Valore("Ragione sociale mittente"))
-        Assert.Equal("1", Valore("Aziende"))
-        Assert.Equal("2", Valore("Posizioni contributive"))
-        Assert.Equal("1", Valore("Denunce individuali"))
-        Assert.Equal("4200", Valore("Totale somme a debito (quadro B)"))
-        Assert.Equal("500", Valore("Totale somme a credito (quadro D)"))
-        Assert.Equal("11802", html.SelectSingleNode("//tr[td='1234567890']/td[2]").InnerText)
+        Assert.Equal("2", sPosizioni)
+        Assert.Contains("Ragione sociale mittente" & vbTab & "STUDIO ROSSI SRL", sPagina)
+        Assert.Contains("Posizioni contributive" & vbTab & "2", sPagina)
+        Assert.Contains("Totale somme a debito (quadro B)" & vbTab & "4200", sPagina)
+        Assert.Contains("Totale somme a credito (quadro D)" & vbTab & "500", sPagina)
+        Assert.Contains("1234567890" & vbTab & "11802", sPagina)
     End Sub
 
 End Class
 
 ''' <summary>
-''' I passi del programma che le prove ripetono, sulle cartelle sotto l'eseguibile.
+''' The program's steps that the tests repeat, on the folders under the executable.
 ''' </summary>
 Friend Module Dati
 
@@ -112,7 +120,7 @@ Friend Module Dati
         Return Path.Combine(Base, "Dati", nome)
     End Function
 
-    ''' <summary>Cartella di lavoro sotto l'eseguibile (come la prepara GestAmbiente).</summary>
+    ''' <summary>Working folder under the executable (as GestAmbiente prepares it).</summary>
     Public Function Cartella(ByVal nome As String) As String
         Dim d As String = Path.Combine(Base, nome)
         Directory.CreateDirectory(d)
@@ -123,20 +131,20 @@ Friend Module Dati
         Return New List(Of String)(File.ReadAllLines(Percorso(nome)))
     End Function
 
-    ''' <summary>La riga con valore scritto dalla colonna col (da 1) in avanti.</summary>
+    ''' <summary>The line with valore written from column col (from 1) on.</summary>
     Public Function Campo(ByVal riga As String, ByVal col As Integer, ByVal valore As String) As String
         riga = riga.PadRight(col - 1 + valore.Length)
         Return riga.Substring(0, col - 1) & valore & riga.Substring(col - 1 + valore.Length)
     End Function
 
-    ''' <summary>Un DM10 piatto a righe CR LF in Temp.</summary>
+    ''' <summary>A flat DM10 with CR LF lines in Temp.</summary>
     Public Function Scrivi(ByVal nome As String, ByVal righe As List(Of String)) As String
         Dim f As String = Path.Combine(Cartella("Temp"), nome)
         File.WriteAllText(f, String.Join(vbCrLf, righe) & vbCrLf)
         Return f
     End Function
 
-    ''' <summary>Come GestDM10Flat.Flat_XML: Temp\&lt;nome&gt;_DM10XML.xml.</summary>
+    ''' <summary>As GestDM10Flat.Flat_XML: Temp\&lt;name&gt;_DM10XML.xml.</summary>
     Public Function DM10XML(ByVal flat As String) As String
         Dim msg As String = ""
         Dim f As String = Path.Combine(Cartella("Temp"), Path.GetFileNameWithoutExtension(flat) & "_DM10XML.xml")
@@ -145,8 +153,8 @@ Friend Module Dati
     End Function
 
     ''' <summary>
-    ''' Come GestEMens.ImpostaTCTL_EM e GestUniEMens.ImpostaTCTL: la normalizzazione (EMENS_TCTL o
-    ''' UNIEMens_TCTL) in Temp\&lt;nome&gt;_TCTL.xml.
+    ''' As GestEMens.ImpostaTCTL_EM and GestUniEMens.ImpostaTCTL: the normalisation (EMENS_TCTL or
+    ''' UNIEMens_TCTL) into Temp\&lt;name&gt;_TCTL.xml.
     ''' </summary>
     Public Function TCTL(ByVal xml As String, ByVal xslt As String) As String
         Dim f As String = Path.Combine(Cartella("Temp"), Path.GetFileNameWithoutExtension(xml) & "_TCTL.xml")
@@ -159,7 +167,7 @@ Friend Module Dati
         Return f
     End Function
 
-    ''' <summary>Come GestEMens.UnisciFile_Uni: UNIEMens_Unif\UNiEMens.xml con DM_EM_UniEMens.xslt.</summary>
+    ''' <summary>As GestEMens.UnisciFile_Uni: UNIEMens_Unif\UNiEMens.xml with DM_EM_UniEMens.xslt.</summary>
     Public Function Unisci(ByVal dm10 As String, ByVal emens As String) As String
         Dim f As String = Path.Combine(Cartella("UNIEMens_Unif"), "UNiEMens.xml")
         Cartella("Temp")
@@ -167,7 +175,7 @@ Friend Module Dati
         Return f
     End Function
 
-    ''' <summary>Validazione come GestUniEMens.SchemaOK; restituisce i messaggi del log, "" se valido.</summary>
+    ''' <summary>Validation as GestUniEMens.SchemaOK; returns the log's messages, "" when valid.</summary>
     Public Function Valida(ByVal xml As String, ByVal xsd As String) As String
         Dim fileLog As String = Path.Combine(Cartella("Temp"), "LogVal.xml")
         Dim vv As New Validatore.New2005.Validatore(Path.Combine(Base, "Controlli\XSD", xsd))

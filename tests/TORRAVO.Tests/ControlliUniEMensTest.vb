@@ -5,16 +5,17 @@ Imports System.Xml
 Imports Xunit
 
 ''' <summary>
-''' I fogli di Controlli scritti per i controlli estesi e le uscite (UNIEMens.xslt, UniEMens_Output,
-''' LogErrDM10, HelpErrori, GeneraDM10flat, Errori.xml), provati dalle schermate che li usano:
-''' una prova per lavoro (JOBS.md 7, 9, 12, 13, 14). Le finestre modali si guidano con GuidaMaschere.
+''' The Controlli stylesheets of the extended checks and the outputs (UNIEMens.xslt, UniEMens_Output,
+''' LogErrDM10, HelpErrori, GeneraDM10flat, Errori.xml), through the forms that use them: one test a
+''' job (7, 9, 12, 13, 14). The modal windows are driven by GuidaMaschere.
 ''' </summary>
 <Collection("Cartelle dell'eseguibile")>
 Public Class ControlliUniEMensTest
 
     ''' <summary>
-    ''' Job 7: la denuncia valida passa le quattro fasi di GestUniEMens; la fase 4 scrive
-    ''' Temp\&lt;nome&gt;_OK.xml con le versioni (UniEMens_Output) e il pacchetto in output\.
+    ''' Job 7: the valid return passes the four phases of GestUniEMens; phase 4 writes
+    ''' Temp\&lt;name&gt;_OK.xml with the versions (UniEMens_Output) and the package in output\.
+    ''' The panel lies inside the form (under Mono too).
     ''' </summary>
     <Fact>
     Public Sub Job7_GestUniEMens_DenunciaValida_Impacchettata()
@@ -51,9 +52,9 @@ Public Class ControlliUniEMensTest
     End Sub
 
     ''' <summary>
-    ''' Job 9: gli errori forzabili (gravita 2, contesto DM10-Quadro) sospendono la fase 3;
-    ''' LogGravita li elenca, GestGravita mostra quelli del DM10 (LogErrDM10) e "Forza DM10"
-    ''' scrive &lt;cc&gt;_Forz.xml, che la fase 4 impacchetta col nome _FZ_.
+    ''' Job 9: forceable errors (gravita 2, context DM10-Quadro) suspend phase 3; LogGravita lists
+    ''' them, GestGravita shows those of the DM10 (LogErrDM10) with its buttons inside the form, and
+    ''' "Forza DM10" writes &lt;cc&gt;_Forz.xml, which phase 4 packages under the name _FZ_.
     ''' </summary>
     <Fact>
     Public Sub Job9_ErroriForzabili_GestGravitaForzaIlDM10()
@@ -101,7 +102,7 @@ Public Class ControlliUniEMensTest
         Assert.Single(Directory.GetFiles(AiutoProve.Cartella("output"), "CtlUniEMens_KO_FZ_*.INPSu1"))
     End Sub
 
-    ''' <summary>Job 12: HelpErrori mostra Errori.xml attraverso HelpErrori.xslt.</summary>
+    ''' <summary>Job 12: HelpErrori shows Errori.xml through HelpErrori.xslt.</summary>
     <Fact>
     Public Sub Job12_HelpErrori_MostraICodici()
         Dim sPagina As String = ""
@@ -120,12 +121,15 @@ Public Class ControlliUniEMensTest
     End Sub
 
     ''' <summary>
-    ''' Job 13: il DM10 piatto valido passa le fasi 1-3 di Util_GestDM10 e "Continua" scrive
-    ''' &lt;nome&gt;_OK&lt;ext&gt; accanto: gli stessi record di 120 colonne, che cFlat_XML rilegge.
+    ''' Job 13: a valid flat DM10 without the sender record passes phases 1-3 of Util_GestDM10 and
+    ''' "Continua" writes &lt;name&gt;_OK&lt;ext&gt; beside it: the same 120-column records, which
+    ''' cFlat_XML reads again, after a sender record from which phase 4 has removed the placeholders
+    ''' Util_SceltaFile put in (tax code XYZABC80A01H501K, company name, office).
     ''' </summary>
     <Fact>
     Public Sub Job13_ControlloDM_GeneraIlDM10Piatto()
         Dim flat As String = AiutoProve.Copia("CtlDM10_OK.txt")
+        File.WriteAllText(flat, String.Join(vbCrLf, File.ReadAllLines(flat).Skip(1)) & vbCrLf)
         Dim sControllo As String = ""
         Using g As New GuidaMaschere
             g.Passo(Of TORRAVO.Util_GestDM10)(
@@ -141,7 +145,8 @@ Public Class ControlliUniEMensTest
         End Using
         Assert.Equal(" esito positivo.", sControllo)
         Dim uscita As String = Path.Combine(Path.GetDirectoryName(flat), "CtlDM10_OK_OK.txt")
-        Assert.Equal(File.ReadAllLines(flat), File.ReadAllLines(uscita))
+        Assert.Equal("1" & New String(" "c, 76) & "00001", File.ReadAllLines(uscita)(0).TrimEnd())
+        Assert.Equal(File.ReadAllLines(flat), File.ReadAllLines(uscita).Skip(1))
         Dim msg As String = ""
         Dim xml As String = Path.Combine(AiutoProve.Cartella("Temp"), "CtlDM10_OK_OK.xml")
         Assert.True(New IXSAREN.cFlat_XML().CreaFileXML(uscita, xml, msg), msg)
@@ -152,9 +157,9 @@ Public Class ControlliUniEMensTest
     End Sub
 
     ''' <summary>
-    ''' Job 14: da Util_GestDM10 "Gestione DM10" si corregge il DM10 in Util_ModifDM10: le righe dei
-    ''' quadri B, D e F sono numerate e mostrate, una riga B nuova prende il numero seguente, e
-    ''' "Ricontrolla" rifà la fase 3 sul file corretto, ora senza errori.
+    ''' Job 14: from Util_GestDM10 "Gestione DM10" the DM10 is corrected in Util_ModifDM10: the rows
+    ''' of quadri B, D and F are numbered and shown, a new B row takes the next number, and
+    ''' "Ricontrolla" runs phase 3 again on the corrected file, now without errors.
     ''' </summary>
     <Fact>
     Public Sub Job14_ModificaDM10_NumeraLeRigheERicontrolla()
@@ -230,12 +235,11 @@ Public Class ControlliUniEMensTest
 End Class
 
 ''' <summary>
-''' Guida le finestre modali nelle prove: un Timer sul thread della prova esegue in ordine ogni
-''' passo quando e' visibile una finestra del tipo atteso, aperta su quel thread. Prima di ogni
-''' passo parte un Timer nuovo (sotto Mono un Timer non scatta mentre il suo gestore e' in corso),
-''' cosi' i passi seguenti girano anche dentro gli ShowDialog aperti dal passo. Le eccezioni dei
-''' gestori e le attese troppo lunghe finiscono in Errori; dopo un'eccezione o 30 s di attesa le
-''' finestre aperte si chiudono.
+''' Drives the modal windows in the tests: a Timer on the test's thread runs each step in order
+''' when a window of the expected type, opened on that thread, is visible. A new Timer starts before
+''' each step (under Mono a Timer does not fire while its handler runs), so the following steps run
+''' inside the ShowDialog calls the step opens too. Handler exceptions and overlong waits go into
+''' Errori; after an exception or 30 s of waiting the open windows are closed.
 ''' </summary>
 Friend Class GuidaMaschere
     Implements IDisposable
@@ -254,7 +258,7 @@ Friend Class GuidaMaschere
         m_Passi.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(f) TypeOf f Is T, Sub(f) azione(CType(f, T))))
     End Sub
 
-    ''' <summary>Il dialogo di salvataggio (fase 4 di GestUniEMens), finestra interna di Mono, si annulla.</summary>
+    ''' <summary>The save dialog (phase 4 of GestUniEMens), a Mono internal window, is cancelled.</summary>
     Public Sub PassoDialogoFile()
         m_Passi.Enqueue(New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
                         Function(f) f.GetType().Namespace = "System.Windows.Forms", Sub(f) f.DialogResult = DialogResult.Cancel))
@@ -307,7 +311,7 @@ Friend Class GuidaMaschere
     End Sub
 End Class
 
-''' <summary>Passi comuni alle prove di questo file, sulle cartelle sotto l'eseguibile.</summary>
+''' <summary>Steps shared by the tests, on the folders under the executable.</summary>
 Friend NotInheritable Class AiutoProve
 
     Public Shared ReadOnly Base As String = AppDomain.CurrentDomain.BaseDirectory
@@ -318,7 +322,7 @@ Friend NotInheritable Class AiutoProve
         Return d
     End Function
 
-    ''' <summary>Copia Dati\nome in una cartella nuova (i lavori scrivono accanto al file).</summary>
+    ''' <summary>Copies Dati\name into a new folder (the jobs write beside the file).</summary>
     Public Shared Function Copia(ByVal nome As String) As String
         Dim d As String = Path.Combine(Cartella("Temp"), "Ctl" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(d)
@@ -331,7 +335,7 @@ Friend NotInheritable Class AiutoProve
         Log.Load(Path.Combine(Cartella("Temp"), "LogVal.xml"))
     End Function
 
-    ''' <summary>I controlli estesi come in GestUniEMens.ControlliOK: UNIEMens.xslt per Transform, log accanto.</summary>
+    ''' <summary>The extended checks as in GestUniEMens.ControlliOK: UNIEMens.xslt through Transform, log beside.</summary>
     Public Shared Function Controlla(ByVal uni As String) As String
         Dim log As String = Path.ChangeExtension(uni, ".log.xml")
         Dim args As New Xsl.XsltArgumentList
@@ -345,20 +349,20 @@ Friend NotInheritable Class AiutoProve
         Return log
     End Function
 
-    ''' <summary>Un clic dell'utente su un controllo senza PerformClick (griglie).</summary>
+    ''' <summary>A user's click on a control without PerformClick (grids).</summary>
     Public Shared Sub Clic(ByVal c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, {EventArgs.Empty})
     End Sub
 
-    ''' <summary>Le prime due colonne di una griglia, "riga codice|riga codice".</summary>
+    ''' <summary>The first two columns of a grid, "row code|row code".</summary>
     Public Shared Function Colonne(ByVal dg As DataGridView) As String
         Return String.Join("|", dg.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) r.Cells(0).Value & " " & r.Cells(1).Value))
     End Function
 
     ''' <summary>
-    ''' I passi di Util_SceltaFile.Elabora (CartelleOK, Flat_XML, la fusione, CompilaXMLDatiMittente)
-    ''' fino a UNIEMens_Unif\UNiEMens.xml. La fusione si chiama qui con il percorso unito da
-    ''' Path.Combine: sotto xunit BaseDirectory non finisce col separatore, che UnisciFile_Uni presume.
+    ''' The steps of Util_SceltaFile.Elabora (CartelleOK, Flat_XML, the merge, CompilaXMLDatiMittente)
+    ''' up to UNIEMens_Unif\UNiEMens.xml. The merge is called here with the path joined by
+    ''' Path.Combine: under xunit BaseDirectory does not end with the separator UnisciFile_Uni assumes.
     ''' </summary>
     Public Shared Function UniEMensDaFlat(ByVal flat As String) As String
         Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic

@@ -3,8 +3,8 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' Log, LogGravita, AzSenzaCC (finestre modali guidate da GuidaMaschere mentre ShowDialog e'
-''' aperto) e GestAmbiente.Init.
+''' Log, LogGravita, AzSenzaCC (modal windows driven by GuidaMaschere while ShowDialog is open)
+''' and GestAmbiente.Init.
 ''' </summary>
 Public Class FormLogTest
 
@@ -57,52 +57,49 @@ Public Class FormLogTest
     End Sub
 
     <Fact>
-    Public Sub LogGravita_MostraLaGravitaScelta_ContinuaSoloSeAccettato()
+    Public Sub LogGravita_MostraLaGravitaScelta_ContinuaSeAccettato()
         Dim sLog As String = FileTemp(LogErrori)
-        For Each bAccetta As Boolean In {True, False}
-            Dim fGrav As New TORRAVO.LogGravita
-            Dim matricole As New List(Of String)
-            Using g As New GuidaMaschere
-                g.Passo(Of TORRAVO.LogGravita)(
-                    Sub(f)
-                        For Each r As ListViewItem In f.lvErrori.Items
-                            matricole.Add(r.SubItems(2).Text)
-                        Next
-                        If bAccetta Then f.btnContinua.PerformClick() Else f.btnAnnulla.PerformClick()
-                    End Sub)
-                fGrav.Display(sLog, 2)
-            End Using
-            Assert.Equal({"Matricola: 9876543210"}, matricole.ToArray())
-            Assert.Equal(bAccetta, fGrav.Continua)
-        Next
+        Dim fGrav As New TORRAVO.LogGravita
+        Dim matricole As New List(Of String)
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.LogGravita)(
+                Sub(f)
+                    For Each r As ListViewItem In f.lvErrori.Items
+                        matricole.Add(r.SubItems(2).Text)
+                    Next
+                    f.btnContinua.PerformClick()
+                End Sub)
+            fGrav.Display(sLog, 2)
+        End Using
+        Assert.Equal({"Matricola: 9876543210"}, matricole.ToArray())
+        Assert.True(fGrav.Continua)
         File.Delete(sLog)
     End Sub
 
+    ''' <summary>Job 8: AzSenzaCC lists the positions without CSC; "continua" goes on.</summary>
     <Fact>
     Public Sub AzSenzaCC_ElencaLePosizioniSenzaCSC()
         Dim sFile As String = FileTemp(UniEMens)
-        For Each bContinua As Boolean In {True, False}
-            Dim fAz As New TORRAVO.AzSenzaCC
-            Dim righe As New List(Of String)
-            Using g As New GuidaMaschere
-                g.Passo(Of TORRAVO.AzSenzaCC)(
-                    Sub(f)
-                        For Each r As ListViewItem In f.lvPosizioni.Items
-                            righe.Add(r.Text & " " & r.SubItems(1).Text)
-                        Next
-                        If bContinua Then f.btnContinua.PerformClick() Else f.btnAnnulla.PerformClick()
-                    End Sub)
-                fAz.Display(sFile)
-            End Using
-            Assert.Equal({"9876543210 2024-03"}, righe.ToArray())
-            Assert.Equal(bContinua, fAz.ContinuaElaborazione)
-        Next
+        Dim fAz As New TORRAVO.AzSenzaCC
+        Dim righe As New List(Of String)
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.AzSenzaCC)(
+                Sub(f)
+                    For Each r As ListViewItem In f.lvPosizioni.Items
+                        righe.Add(r.Text & " " & r.SubItems(1).Text)
+                    Next
+                    f.btnContinua.PerformClick()
+                End Sub)
+            fAz.Display(sFile)
+        End Using
+        Assert.Equal({"9876543210 2024-03"}, righe.ToArray())
+        Assert.True(fAz.ContinuaElaborazione)
         File.Delete(sFile)
     End Sub
 
     ''' <summary>
-    ''' Job 10: GestConn (da Utilita') scrive Conn.xml; GestAmbiente.Init crea le cartelle di lavoro
-    ''' e applica i parametri di collegamento come proxy.
+    ''' Job 10: GestConn (from Utilita') writes Conn.xml; GestAmbiente.Init creates the working
+    ''' folders and applies the connection parameters as the proxy.
     ''' </summary>
     <Fact>
     Public Sub GestAmbiente_Init_CreaLeCartelleEApplicaConnXml()

@@ -2,15 +2,15 @@ Imports System.ComponentModel
 Imports System.Windows.Forms
 Imports Xunit
 
-' Le maschere di Mono disegnano con libgdiplus, che non regge due thread insieme: con le classi di
-' test in parallelo il processo cade (SIGSEGV in libpangocairo). Tutti i test vanno uno alla volta.
+' Mono's forms draw with libgdiplus, which does not bear two threads at once: with test classes in
+' parallel the process crashes (SIGSEGV in libpangocairo). All the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class FormeTest
 
     ''' <summary>
-    ''' Ogni maschera che ha un file Designer si costruisce, si mostra e si chiude: il suo .resx
-    ''' e' incorporato col nome cercato da ComponentResourceManager e le icone e immagini si leggono.
+    ''' Every form with a Designer file is built, shown and closed: its .resx is embedded under the
+    ''' name ComponentResourceManager looks for, and the icons and images are read.
     ''' </summary>
     <Fact>
     Public Sub OgniMaschera_SiApre()
@@ -23,7 +23,7 @@ Public Class FormeTest
             GetType(TORRAVO.Util_RigaQF), GetType(TORRAVO.Util_SceltaFile), GetType(TORRAVO.Utility)}
         Dim errori As New List(Of String)
         Dim corrente As String = ""
-        ' Mono passa a ThreadException le eccezioni dei gestori (Load): contano anch'esse.
+        ' Mono hands the handlers' exceptions (Load) to ThreadException: they count too.
         Dim gestore As Threading.ThreadExceptionEventHandler = Sub(s, e) errori.Add(corrente & ": " & e.Exception.ToString())
         AddHandler Application.ThreadException, gestore
 

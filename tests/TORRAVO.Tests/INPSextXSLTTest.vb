@@ -4,8 +4,8 @@ Imports System.Xml
 Imports Xunit
 
 ''' <summary>
-''' INPSextXSLT come lo chiamano i fogli di stile: codice fiscale, matricola, settimane, controlli
-''' di compatibilita' e ricerche nelle tabelle di Controlli\XML (INPSTOOLS), piu' le sviste corrette.
+''' INPSextXSLT as the stylesheets call it: tax code, employer number, weeks, compatibility checks
+''' and look-ups in the Controlli\XML tables (INPSTOOLS), and its YYYY-MM date helpers.
 ''' </summary>
 Public Class INPSextXSLTTest
     Private ext As New INPSEXTXSLT.INPSextXSLT
@@ -13,7 +13,7 @@ Public Class INPSextXSLTTest
     <Fact>
     Public Sub CodiceFiscaleEMatricola()
         Assert.Equal("RSSMRA80A01H501U", ext.CodiceFiscaleEsatto("rssmra80a01h501u"))
-        Assert.Equal("RSSMRA80A01H5LMX", ext.CodiceFiscaleEsatto("RSSMRA80A01H5LMX")) ' omocodia
+        Assert.Equal("RSSMRA80A01H5LMX", ext.CodiceFiscaleEsatto("RSSMRA80A01H5LMX")) ' omocodia (substituted digits)
         Assert.Equal("01234567897", ext.CodiceFiscaleEsatto("01234567897"))
         Assert.Equal("", ext.CodiceFiscaleEsatto("RSSMRA80A01H501A"))
         Assert.Equal("", ext.CodiceFiscaleEsatto("01234567890"))
@@ -25,7 +25,7 @@ Public Class INPSextXSLTTest
 
     <Fact>
     Public Sub Settimane()
-        ' luglio 2010: dal giovedi' 1 al sabato 31, settimane 27/6, 4/7, 11/7, 18/7, 25/7
+        ' July 2010: from Thursday 1 to Saturday 31, weeks 27/6, 4/7, 11/7, 18/7, 25/7
         Assert.Equal(5, ext.QuanteSettimaneMese("2010-07"))
         Assert.Equal(6, ext.QuanteSettimaneMese("2010-05"))
         Assert.Equal(4, ext.QuanteSettimaneMese("2015-02"))
@@ -91,13 +91,13 @@ Public Class INPSextXSLTTest
         Assert.True(ext.CompatibilitaCACSC("4L", "10101", "2010-07"))
     End Sub
 
-    ''' <summary>SLIPS INPSextXSLT:586: "YYYY-MM" dava 1007 invece di 20100701.</summary>
+    ''' <summary>"YYYY-MM" gives the first day of the month as yyyymmdd.</summary>
     <Fact>
     Public Sub Svista_AnnoMeseGiorno()
         Assert.Equal(20100701, ext.AnnoMeseGiorno("2010-07"))
     End Sub
 
-    ''' <summary>SLIPS INPSextXSLT:607...: la data "01/7/2010" letta a mese prima e' il 7 gennaio.</summary>
+    ''' <summary>The first day of the month does not depend on the culture's date order.</summary>
     <Fact>
     Public Sub Svista_DataDelMeseConCulturaMeseGiorno()
         Dim cultura As CultureInfo = Thread.CurrentThread.CurrentCulture

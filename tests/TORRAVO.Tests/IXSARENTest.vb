@@ -3,15 +3,15 @@ Imports System.Xml
 Imports Xunit
 
 ''' <summary>
-''' IXSAREN come lo usano GestDM10Flat, GestEMens e Util_SceltaFile: cFlat_XML.CreaFileXML porta il
-''' DM10 piatto in XML (Temp\&lt;nome&gt;_DM10XML.xml), bsFusioneFile.GeneraUniemens lo unisce
-''' all'EMens validato con DM_EM_UniEMens.xslt in UNIEMens_Unif\UNiEMens.xml, che deve passare
-''' UNIEMens.xsd. Piu' le prove delle sviste corrette (SLIPS.md).
+''' IXSAREN as GestDM10Flat, GestEMens and Util_SceltaFile use it: cFlat_XML.CreaFileXML turns the
+''' flat DM10 into XML (Temp\&lt;name&gt;_DM10XML.xml), bsFusioneFile.GeneraUniemens merges it with
+''' the validated EMens through DM_EM_UniEMens.xslt into UNIEMens_Unif\UNiEMens.xml, which must pass
+''' UNIEMens.xsd. Then the conversion rules on blank and extra fields.
 ''' </summary>
 <Collection("Cartelle dell'eseguibile")>
 Public Class IXSARENTest
 
-    ''' <summary>Job 4: il DM10 piatto valido diventa XML, quello con un record ignoto no.</summary>
+    ''' <summary>Job 4: the valid flat DM10 becomes XML, the one with an unknown record does not.</summary>
     <Fact>
     Public Sub CreaFileXML_DM10ValidoENonValido()
         Dim dm As String = Dati.DM10XML(Dati.Percorso("DM10_OK.txt"))
@@ -31,8 +31,8 @@ Public Class IXSARENTest
     End Sub
 
     ''' <summary>
-    ''' Job 5: DM10 e EMens normalizzato uniti in UNiEMens.xml, valido per UNIEMens.xsd: una sola
-    ''' Azienda (stesso CF e mese) con le due posizioni del DM10 e i dati dell'EMens.
+    ''' Job 5: DM10 and normalised EMens merged into UNiEMens.xml, valid for UNIEMens.xsd: one
+    ''' Azienda (same tax code and month) with the DM10's two positions and the EMens data.
     ''' </summary>
     <Fact>
     Public Sub GeneraUniemens_DM10PiuEMens_ValidaPerUNIEMensXsd()
@@ -48,14 +48,14 @@ Public Class IXSARENTest
         Assert.Equal(1, doc.SelectNodes("/DenunceMensili/Azienda/DenunciaIndividuale").Count)
         Assert.Equal("RSSMRA80A01H501U", doc.SelectSingleNode("/DenunceMensili/DatiMittente/CFSoftwarehouse").InnerText)
         Assert.Equal("", Dati.Valida(uni, "UNIEMens.xsd"))
-        ' come la fase 1 di GestUniEMens: normalizzata, poi validata
+        ' as phase 1 of GestUniEMens: normalised, then validated
         Assert.Equal("", Dati.Valida(Dati.TCTL(uni, "UNIEMens_TCTL.xslt"), "UNIEMens.xsd"))
 
-        ' solo il DM10, come Util_SceltaFile
+        ' the DM10 alone, as Util_SceltaFile
         Assert.Equal("", Dati.Valida(Dati.Unisci(dm, ""), "UNIEMens.xsd"))
     End Sub
 
-    ''' <summary>SLIPS cFlat_XML:946/993: la riga 68 del quadro F porta il numero dei dipendenti in Riga68NumDip.</summary>
+    ''' <summary>Row 68 of quadro F carries the number of employees into Riga68NumDip.</summary>
     <Fact>
     Public Sub Svista_Riga68NumDip()
         Dim righe As List(Of String) = Dati.Righe("DM10_OK.txt")
@@ -67,7 +67,7 @@ Public Class IXSARENTest
         Assert.Equal("12", nodo.InnerText)
     End Sub
 
-    ''' <summary>SLIPS cFlat_XML:974: ore straordinarie in bianco in una riga F non fermano la conversione.</summary>
+    ''' <summary>Blank extra hours in an F row do not stop the conversion.</summary>
     <Fact>
     Public Sub Svista_OreStraordinarieInBianco()
         Dim righe As List(Of String) = Dati.Righe("DM10_OK.txt")
@@ -78,8 +78,8 @@ Public Class IXSARENTest
     End Sub
 
     ''' <summary>
-    ''' SLIPS cFlat_XML:650: una data di esecutivita' in bianco non scrive DataEsecutivita (non
-    ''' otto spazi), e la denuncia unita resta valida.
+    ''' A blank date of enforceability writes no DataEsecutivita (not eight spaces), and the merged
+    ''' return stays valid.
     ''' </summary>
     <Fact>
     Public Sub Svista_DataEsecutivitaInBianco()
@@ -92,7 +92,7 @@ Public Class IXSARENTest
         Assert.Equal("", Dati.Valida(Dati.Unisci(dm, ""), "UNIEMens.xsd"))
     End Sub
 
-    ''' <summary>SLIPS bsFusioneFile:143: le lettere accentate del DM10 XML (ISO-8859-1) arrivano intatte in UNiEMens.xml.</summary>
+    ''' <summary>The accented letters of the DM10 XML (ISO-8859-1) reach UNiEMens.xml intact.</summary>
     <Fact>
     Public Sub Svista_FusioneLettereAccentate()
         Dim righe As List(Of String) = Dati.Righe("DM10_OK.txt")

@@ -2,17 +2,18 @@ Imports System.IO
 Imports Xunit
 
 ''' <summary>
-''' Pacchetti firmati di TORRAVO.Security (INPSZip): GeneraEMens, EMensCertificato, EMensXMLData.
+''' Signed packages of TORRAVO.Security (INPSZip): the summary of a package (Utility "Distinta")
+''' and the refusal of a package whose content was altered.
 ''' </summary>
 Public Class SecurityTest
 
     Private ReadOnly m_Dir As String = Path.Combine(Path.GetTempPath(), "SecurityTest_" & Guid.NewGuid().ToString("N"))
 
-    ' Come la fase 4 di GestUniEMens: Temp\<nome>_<data>.xml -> output\<nome>_<data>.INPSu1
-    Private Function CreaPacchetto(ByRef fileDati As String) As String
+    ' As phase 4 of GestUniEMens: Temp\<name>_<date>.xml -> output\<name>_<date>.INPSu1
+    Private Function CreaPacchetto() As String
         Directory.CreateDirectory(Path.Combine(m_Dir, "Temp"))
         Directory.CreateDirectory(Path.Combine(m_Dir, "output"))
-        fileDati = Path.Combine(m_Dir, "Temp", "Denuncia_201007011200.xml")
+        Dim fileDati As String = Path.Combine(m_Dir, "Temp", "Denuncia_201007011200.xml")
         File.WriteAllText(fileDati, "<?xml version=""1.0"" encoding=""utf-8""?>" & vbCrLf &
             "<DenunceMensili><Azienda><AnnoMeseDenuncia>2010-07</AnnoMeseDenuncia><CFAzienda>01234567890</CFAzienda></Azienda></DenunceMensili>")
         Dim pacchetto As String = Path.Combine(m_Dir, "output", "Denuncia_201007011200.INPSu1")
@@ -20,27 +21,46 @@ Public Class SecurityTest
         Return pacchetto
     End Function
 
+    ''' <summary>
+    ''' Job 11: Utility "Distinta" on a .INPSu1 package: the signature is checked, the content is
+    ''' decrypted into Temp and its summary is shown (Log phase 2).
+    ''' </summary>
     <Fact>
-    Public Sub Pacchetto_FirmaValida_RestituisceLoStessoFile()
-        Dim fileDati As String = ""
-        Dim pacchetto As String = CreaPacchetto(fileDati)
-        Dim uscita As String = Path.Combine(m_Dir, "Estratti")
-        Directory.CreateDirectory(uscita)
-        Dim oSec As New TORRAVO.Security
-        Assert.True(oSec.EMensCertificato(pacchetto))
-        Assert.True(oSec.EMensXMLData(pacchetto, uscita))
-        ' Utility "Distinta" e GestEMens_Zip cercano <nome del pacchetto>.xml
-        Dim atteso As String = Path.Combine(uscita, Path.GetFileNameWithoutExtension(pacchetto) & ".xml")
-        Assert.Equal(File.ReadAllBytes(fileDati), File.ReadAllBytes(atteso))
+    Public Sub Job11_Utility_DistintaDelPacchetto()
+        Dim pacchetto As String = CreaPacchetto()
+        Dim sMsg As String = "", sPagina As String = ""
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.Utility)(
+                Sub(f)
+                    f.btnDistinta.PerformClick()
+                    f.Enabled = True
+                    f.btnEsci.PerformClick()
+                End Sub)
+            g.Passo(Of TORRAVO.SceltaFile)(
+                Sub(f)
+                    f.txtNomeFile.Text = pacchetto
+                    f.btnOK.PerformClick()
+                End Sub)
+            g.Passo(Of TORRAVO.Log)(
+                Sub(f)
+                    sMsg = f.lblMsg.Text
+                    sPagina = f.wbLog.Text
+                    f.btnTorna.PerformClick()
+                End Sub)
+            Call New TORRAVO.Utility().Display(True)
+            Assert.Empty(g.Errori)
+        End Using
+        Assert.Equal("Distinta del contenuto del file " & pacchetto, sMsg)
+        Assert.Contains("Aziende" & vbTab & "1", sPagina)
+        Assert.Contains("Azienda 01234567890", sPagina)
     End Sub
 
     <Fact>
     Public Sub Pacchetto_UnByteCambiato_FirmaNonValida()
-        Dim fileDati As String = ""
         Dim oZip As New INPSZip.ZipClass
         Dim cry As New MemoryStream, sgn As New MemoryStream, alterato As New MemoryStream
         Dim nome As String = ""
-        Using fs As Stream = File.OpenRead(CreaPacchetto(fileDati))
+        Using fs As Stream = File.OpenRead(CreaPacchetto())
             Assert.True(oZip.ExecuteSingleUnZip(fs, cry, nome, 0))
             Assert.True(oZip.ExecuteSingleUnZip(fs, sgn, nome, 1))
         End Using

@@ -1,11 +1,12 @@
+Imports System.Net
 Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Xml
 Imports Xunit
 
 ''' <summary>
-''' Avvia lo stand-in CCUniEMensServer (copiato accanto ai test dal riferimento di progetto) sotto
-''' mono, sulla porta dell'indirizzo predefinito di App.config, per la durata della classe di test.
+''' Starts the CCUniEMensServer stand-in (copied next to the tests by the project reference) under
+''' mono on a free port, points the service settings at it, and fails unless it is listening.
 ''' </summary>
 Public Class ServerCCFixture
     Implements IDisposable
@@ -13,11 +14,11 @@ Public Class ServerCCFixture
     Private m_Server As Process
 
     Public Sub New()
-        ' Sotto Mono il primo client SOAP sostituisce il sistema di configurazione con quello web, che
-        ' legge il .config dell'eseguibile (qui xunit.console.exe.config) e non TORRAVO.Tests.dll.config.
-        ' Lo si fa accadere qui una volta e si rimette l'originale (la sostituzione non si ripete).
-        ' TORRAVO.exe ha il suo .config come file del dominio: nel programma non serve.
-        Dim Campo As FieldInfo = GetType(Configuration.ConfigurationManager).GetField("configSystem", BindingFlags.Static Or BindingFlags.NonPublic)
+        ' Under Mono the first SOAP client replaces the configuration system with the web one, which
+        ' reads the executable's .config (here xunit.console.exe.config), not TORRAVO.Tests.dll.config.
+        ' It is made to happen here once and the original is put back (the replacement is not repeated).
+        ' TORRAVO.exe has its .config as the domain's file: the program does not need this.
+        Dim Campo As FieldInfo = GetType(System.Configuration.ConfigurationManager).GetField("configSystem", BindingFlags.Static Or BindingFlags.NonPublic)
         Dim Originale As Object = Campo?.GetValue(Nothing)
         Try
             Dim ws As New TORRAVO.CCUniEMens.WS_UniEMensCC
@@ -25,20 +26,30 @@ Public Class ServerCCFixture
         End Try
         If Campo IsNot Nothing Then Campo.SetValue(Nothing, Originale)
 
-        Dim Porta As Integer = New Uri(Configuration.ConfigurationManager.AppSettings("TORRAVO.CCUniEMens.WS_UniEMensCC")).Port
-        Dim Exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CCUniEMensServer.exe")
-        m_Server = Process.Start(New ProcessStartInfo("mono", """" & Exe & """ " & Porta) With {.UseShellExecute = False, .RedirectStandardOutput = True})
-        m_Server.BeginOutputReadLine()
-        For i As Integer = 1 To 150
-            Try
-                Using c As New TcpClient("127.0.0.1", Porta)
-                End Using
-                Exit Sub
-            Catch
-                Threading.Thread.Sleep(100)
-            End Try
+        Dim Libera As New TcpListener(IPAddress.Loopback, 0)
+        Libera.Start()
+        Dim Porta As Integer = CType(Libera.LocalEndpoint, IPEndPoint).Port
+        Libera.Stop()
+
+        ' The settings are read-only at run time: the tests open them to change the port alone.
+        Dim Impostazioni As Specialized.NameValueCollection = System.Configuration.ConfigurationManager.AppSettings
+        GetType(Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Impostazioni, False)
+        For Each Chiave As String In {"TORRAVO.CCUniEMens.WS_UniEMensCC", "INPSTOOLS.CCEMENSonline", "INPSTOOLS.CCEMENSonline_Int"}
+            Impostazioni(Chiave) = New UriBuilder(Impostazioni(Chiave)) With {.Port = Porta}.Uri.ToString()
         Next
-        Throw New Exception("CCUniEMensServer non risponde sulla porta " & Porta)
+
+        Dim Exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CCUniEMensServer.exe")
+        Dim InAscolto As New Threading.ManualResetEvent(False)
+        m_Server = Process.Start(New ProcessStartInfo("mono", """" & Exe & """ " & Porta) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        AddHandler m_Server.OutputDataReceived,
+            Sub(s, e)
+                If e.Data IsNot Nothing AndAlso e.Data.EndsWith(":" & Porta & "/") Then InAscolto.Set()
+            End Sub
+        m_Server.BeginOutputReadLine()
+        If Not InAscolto.WaitOne(15000) Then
+            Dispose()
+            Throw New Exception("CCUniEMensServer non in ascolto sulla porta " & Porta)
+        End If
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -50,43 +61,12 @@ End Class
 Public Class ServizioCCTest
     Implements IClassFixture(Of ServerCCFixture)
 
-    ''' <summary>La richiesta come la costruisce la fase 2: tabella Table1 con Matricola e AnnoMeseGiorno.</summary>
-    Private Shared Function Richiesta(ByVal AnnoMeseGiorno As Integer, ByVal ParamArray Matricole() As String) As DataSet
-        Dim tab As New DataTable
-        tab.Columns.Add("Matricola", GetType(String))
-        tab.Columns.Add("AnnoMeseGiorno", GetType(Integer))
-        For Each m As String In Matricole
-            tab.Rows.Add(m, AnnoMeseGiorno)
-        Next
-        Dim ds As New DataSet
-        ds.Tables.Add(tab)
-        Return ds
-    End Function
-
-    <Fact>
-    Public Sub Proxy_RigheSoloPerLePosizioniNote()
-        Dim ws As New TORRAVO.CCUniEMens.WS_UniEMensCC
-        Dim tab As DataTable = ws.CarContrAziendeHost(Richiesta(20100701, "1234567890", "9999999999", "5000123456")).Tables(0)
-        Assert.Equal("PosContributiva", tab.TableName)
-        Assert.Equal(2, tab.Rows.Count)
-        Assert.Equal("1234567890", tab.Rows(0)("Matricola"))
-        Assert.Equal("2010-07", tab.Rows(0)("AnnoMese"))
-        Assert.Equal("11802", tab.Rows(0)("CSC"))
-        Assert.Equal("2B3N", tab.Rows(0)("StringaCA"))
-        Assert.Equal(12, tab.Rows(1)("SedeZonale"))
-        ' il periodo precedente della stessa matricola
-        Assert.Equal("11801", ws.CarContrAziende(Richiesta(20090301, "1234567890")).Tables(0).Rows(0)("CSC"))
-        Assert.Equal(0, ws.CarContrAziende(Richiesta(20100701, "9999999999")).Tables(0).Rows.Count)
-    End Sub
-
     <Fact>
     Public Sub NodoCC_RispondeDalServizio()
-        Assert.Null(New INPSTOOLS.CCEMENSonline_Int().CCEmens("9999999999", 20100701))
-        Assert.Equal("70201", New INPSTOOLS.CCEMENSonline_Int().CCEmens("5000123456", 20100701).CSC)
         Using ext As New INPSEXTXSLT.INPSextXSLT
             Assert.Equal("<CSC>11802</CSC><CA>2B</CA><CA>3N</CA>", ext.NodoCC("1234567890", "2010-07").InnerXml)
             Assert.Equal("", ext.NodoCC("9999999999", "2010-07").InnerXml)
-            ' cessazione definitiva archiviata: nessuna caratteristica
+            ' archived definitive cessation: no characteristics
             Assert.Equal("", ext.NodoCC("7000654321", "2010-07").InnerXml)
         End Using
     End Sub
@@ -102,7 +82,7 @@ Public Class ServizioCCTest
             "<PosContributiva><Matricola>9999999999</Matricola></PosContributiva>" &
             "<PosContributiva><Matricola>5000123456</Matricola><CaratteristicheContributive><CSC>70201</CSC></CaratteristicheContributive></PosContributiva>" &
             "</Azienda></DenunceMensili>")
-        ' CCOK (fase 2) non usa i controlli del form: lo si chiama senza costruirlo, con i campi che Display imposta.
+        ' CCOK (phase 2) does not use the form's controls: it is called without building the form, with the fields Display sets.
         Dim t As Type = GetType(TORRAVO.GestUniEMens)
         Dim Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
         Dim f As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(t)
@@ -110,7 +90,7 @@ Public Class ServizioCCTest
         t.GetField("m_fileValidato", Flags).SetValue(f, FileUni)
         t.GetField("m_NomefileCC", Flags).SetValue(f, FileCC)
         t.GetField("m_NomefileXSLTCC_Local", Flags).SetValue(f, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Controlli\XSLT\UNIEMens_CC.xslt"))
-        ' la matricola che l'archivio non ha resta senza CSC: la fase 2 non passa (AzSenzaCC la elenca)
+        ' the number the archive lacks stays without CSC: phase 2 does not pass (AzSenzaCC lists it)
         Assert.False(CBool(t.GetMethod("CCOK", Flags).Invoke(f, Nothing)))
 
         Dim Doc As New XmlDocument

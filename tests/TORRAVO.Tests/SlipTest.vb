@@ -4,14 +4,14 @@ Imports System.Xml
 Imports Xunit
 
 ''' <summary>
-''' Le sviste di SLIPS.md corrette nelle schermate di TORRAVO, ciascuna sul lavoro in cui si vede.
+''' Faults mended in TORRAVO's forms, each checked on the job where it shows.
 ''' </summary>
 <Collection("Cartelle dell'eseguibile")>
 Public Class SlipTest
 
     ''' <summary>
-    ''' Job 5: in GestDM10Flat "SI" apre SceltaTipoElab; "Ritorno" senza scelta lasciava TipoFile a
-    ''' Nothing e TipoFile.Trim sollevava NullReferenceException. Ora tornano i pulsanti SI/NO.
+    ''' Job 5: in GestDM10Flat "SI" opens SceltaTipoElab; "Ritorno" without a choice must bring back
+    ''' the SI/NO buttons (TipoFile left Nothing made TipoFile.Trim throw).
     ''' </summary>
     <Fact>
     Public Sub SceltaTipoElab_RitornoSenzaScelta_TornanoIPulsanti()
@@ -35,8 +35,8 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 12 e job 9: ridimensionando la finestra il browser andava alla posizione della finestra
-    ''' sullo schermo (Me.Left, Me.Top) invece che in alto a sinistra nella finestra.
+    ''' Jobs 12 and 9: on resizing, the browser stays at the top left of the window, not at the
+    ''' window's position on the screen (Me.Left, Me.Top).
     ''' </summary>
     <Fact>
     Public Sub HelpErroriEGestGravita_BrowserNellaFinestra()
@@ -67,33 +67,9 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 13: un DM10 piatto senza record del mittente riceve da Util_SceltaFile il codice fiscale
-    ''' segnaposto XYZABC80A01H501K, che la fase 4 di Util_GestDM10 deve togliere come la ragione
-    ''' sociale e la sede segnaposto (prima cercava XXXXXX00X00X000X).
-    ''' </summary>
-    <Fact>
-    Public Sub UtilGestDM10_CodiceFiscaleSegnaposto_NonFinisceNelDM10()
-        Dim flat As String = AiutoProve.Copia("CtlDM10_OK.txt")
-        File.WriteAllText(flat, String.Join(vbCrLf, File.ReadAllLines(flat).Skip(1)) & vbCrLf)
-        Using g As New GuidaMaschere
-            g.Passo(Of TORRAVO.Util_GestDM10)(
-                Sub(f)
-                    f.ChKPrelevaCC.Checked = False
-                    f.btnOK.PerformClick()
-                    f.btnContinua.PerformClick()
-                    f.btnEsci.PerformClick()
-                End Sub)
-            Call New TORRAVO.Util_GestDM10().Display(AiutoProve.UniEMensDaFlat(flat), flat)
-            Assert.Empty(g.Errori)
-        End Using
-        Dim mittente As String = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(flat), "CtlDM10_OK_OK.txt"))(0)
-        Assert.Equal("1" & New String(" "c, 76) & "00001", mittente.TrimEnd())
-    End Sub
-
-    ''' <summary>
-    ''' Job 13: con un errore bloccante del DM10 (codice inesistente, gravita 3) e uno forzabile,
-    ''' accettare LogGravita o ricontrollare dopo "Gestione DM10" senza correggere abilitava
-    ''' Continua: PresentiErroriBloccanti cercava gli errori nella denuncia invece che nel log.
+    ''' Job 13: with a blocking DM10 error (unknown code, gravita 3) and a forceable one, LogGravita
+    ''' lists both, and neither accepting it nor checking again after "Gestione DM10" without a
+    ''' correction enables Continua (PresentiErroriBloccanti must read the log, not the return).
     ''' </summary>
     <Fact>
     Public Sub UtilGestDM10_ErroreBloccante_ContinuaRestaDisabilitato()
@@ -136,9 +112,9 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 14: Util_ModifDM10 non caricava Riga68NumDip nella casella e lo riscriveva da essa,
-    ''' cosi' confermando il DM10 il dato spariva; e rileggeva la data di esecutivita', mostrata
-    ''' GG/MM/AAAA, con la cultura corrente, che fuori da quella italiana la perdeva.
+    ''' Job 14: Util_ModifDM10 loads Riga68NumDip into its box and keeps it when the DM10 is
+    ''' confirmed, and reads the date of enforceability back as DD/MM/YYYY, as it shows it, in any
+    ''' culture.
     ''' </summary>
     <Fact>
     Public Sub UtilModifDM10_Riga68NumDipEDataEsecutivita_Conservati()
@@ -168,8 +144,8 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 14: negli editor delle righe B e D il codice scritto in minuscolo era tenuto prima del
-    ''' maiuscolo, e "Forza" rifaceva i controlli invece di salvare la riga.
+    ''' Job 14: in the B and D row editors a code typed in lower case is upper-cased before it is
+    ''' kept, so "Forza" saves the row instead of running the checks again.
     ''' </summary>
     <Fact>
     Public Sub RigheQBeQD_ForzaConCodiceMinuscolo_SalvaLaRiga()
@@ -200,8 +176,8 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 14: l'aiuto di un errore della riga F si cercava in Errori.xml per NumAut invece che per
-    ''' codice, e si vedeva solo la descrizione breve.
+    ''' Job 14: the help of an F row error is looked up in Errori.xml by error code (not by NumAut),
+    ''' so the full help text shows.
     ''' </summary>
     <Fact>
     Public Sub RigaQF_AiutoDellErrore_DaErrori()

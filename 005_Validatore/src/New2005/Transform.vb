@@ -16,8 +16,8 @@ Namespace New2005
 
         Public Sub New(ByVal xsltPath As String)
             m_xslt = New XslCompiledTransform
-            'document() enabled, scripts disabled
-            m_xslt.Load(xsltPath, New XsltSettings(True, False), New XmlUrlResolver)
+            'document() and scripts disabled
+            m_xslt.Load(xsltPath, XsltSettings.Default, New XmlUrlResolver)
         End Sub
 
         'Transforms the file xmlPath into the writer output; on error the exception goes to the caller
