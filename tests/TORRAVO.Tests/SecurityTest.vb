@@ -22,8 +22,9 @@ Public Class SecurityTest
     End Function
 
     ''' <summary>
-    ''' Job 11: Utility "Distinta" on a .INPSu1 package: the signature is checked, the content is
-    ''' decrypted into Temp and its summary is shown (Log phase 2).
+    ''' Job 11: Utility "Distinta" on a .INPSu1 package, as Index opens it (the environment not yet
+    ''' prepared): the signature is checked, the content is decrypted into Temp and its summary is
+    ''' shown (Log phase 2).
     ''' </summary>
     <Fact>
     Public Sub Job11_Utility_DistintaDelPacchetto()
@@ -47,7 +48,7 @@ Public Class SecurityTest
                     sPagina = f.wbLog.Text
                     f.btnTorna.PerformClick()
                 End Sub)
-            Call New TORRAVO.Utility().Display(True)
+            Call New TORRAVO.Utility().Display(False)
             Assert.Empty(g.Errori)
         End Using
         Assert.Equal("Distinta del contenuto del file " & pacchetto, sMsg)
