@@ -16,27 +16,31 @@ Public Class ServerCCFixture
     Public Sub New()
         ' Under Mono the first SOAP client replaces the configuration system with the web one, which
         ' reads the executable's .config (here xunit.console.exe.config), not TORRAVO.Tests.dll.config.
-        ' It is made to happen here once and the original is put back (the replacement is not repeated).
-        ' TORRAVO.exe has its .config as the domain's file: the program does not need this.
-        Dim Campo As FieldInfo = GetType(System.Configuration.ConfigurationManager).GetField("configSystem", BindingFlags.Static Or BindingFlags.NonPublic)
-        Dim Originale As Object = Campo?.GetValue(Nothing)
+        ' It is made to happen here once (the replacement is not repeated); below, a client
+        ' configuration system takes its place again. TORRAVO.exe has its .config as the domain's
+        ' file: the program does not need this.
         Try
             Dim ws As New TORRAVO.CCUniEMens.WS_UniEMensCC
         Catch
         End Try
-        If Campo IsNot Nothing Then Campo.SetValue(Nothing, Originale)
 
         Dim Libera As New TcpListener(IPAddress.Loopback, 0)
         Libera.Start()
         Dim Porta As Integer = CType(Libera.LocalEndpoint, IPEndPoint).Port
         Libera.Stop()
 
-        ' The settings are read-only at run time: the tests open them to change the port alone.
-        Dim Impostazioni As Specialized.NameValueCollection = System.Configuration.ConfigurationManager.AppSettings
-        GetType(Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(Impostazioni, False)
+        ' The port goes into the tests' .config, which a new configuration system then reads (Mono
+        ' keeps the settings it has read, and builds a new copy of them at each request).
+        Dim Config As System.Configuration.Configuration = System.Configuration.ConfigurationManager.OpenMappedExeConfiguration(
+            New System.Configuration.ExeConfigurationFileMap With {.ExeConfigFilename = AppDomain.CurrentDomain.SetupInformation.ConfigurationFile},
+            System.Configuration.ConfigurationUserLevel.None)
         For Each Chiave As String In {"TORRAVO.CCUniEMens.WS_UniEMensCC", "INPSTOOLS.CCEMENSonline", "INPSTOOLS.CCEMENSonline_Int"}
-            Impostazioni(Chiave) = New UriBuilder(Impostazioni(Chiave)) With {.Port = Porta}.Uri.ToString()
+            Dim Voce As System.Configuration.KeyValueConfigurationElement = Config.AppSettings.Settings(Chiave)
+            Voce.Value = New UriBuilder(Voce.Value) With {.Port = Porta}.Uri.ToString()
         Next
+        Config.Save()
+        Dim Sistema As Type = GetType(System.Configuration.ConfigurationManager).Assembly.GetType("System.Configuration.ClientConfigurationSystem")
+        GetType(System.Configuration.ConfigurationManager).GetField("configSystem", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, Activator.CreateInstance(Sistema, True))
 
         Dim Exe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CCUniEMensServer.exe")
         Dim InAscolto As New Threading.ManualResetEvent(False)
