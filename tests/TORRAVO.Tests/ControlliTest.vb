@@ -24,16 +24,16 @@ Public Class ControlliTest
     ''' </summary>
     <Fact>
     Public Sub GestEMens_Continua_EMensValidoENonValido()
-        Dati.Cartella("Temp")
+        AiutoProve.Cartella("Temp")
         For Each nome As String In {"EMens_OK", "EMens_KO"}
-            Dim emensOK As String = Path.Combine(Dati.Cartella("EMens_Val"), nome & "_EMensOK.xml")
+            Dim emensOK As String = Path.Combine(AiutoProve.Cartella("EMens_Val"), nome & "_EMensOK.xml")
             Using f As New TORRAVO.GestEMens
                 f.GetType().GetField("m_NomeFileEMEns", Flags).SetValue(f, Dati.Percorso(nome & ".xml"))
                 Assert.True(CBool(Esegui(f, "CartelleOK_EM")))
                 Esegui(f, "btnOK_EM_Click", f, EventArgs.Empty)
             End Using
             Dim log As New XmlDocument
-            log.Load(Path.Combine(Dati.Cartella("Temp"), "LogVal.xml"))
+            log.Load(Path.Combine(AiutoProve.Cartella("Temp"), "LogVal.xml"))
             If nome = "EMens_OK" Then
                 Assert.Equal(0, log.SelectNodes("/Log/Errore").Count)
                 Dim doc As New XmlDocument
@@ -60,8 +60,8 @@ Public Class ControlliTest
         Dim pacchetto As String = Path.Combine(dir, "EMensZip.INPS")
         Assert.True(New TORRAVO.Security().GeneraEMens(sorgente, pacchetto))
 
-        Dati.Cartella("Temp")
-        Dim emensOK As String = Path.Combine(Dati.Cartella("EMens_Val"), "EMensZip_EMensOK.xml")
+        AiutoProve.Cartella("Temp")
+        Dim emensOK As String = Path.Combine(AiutoProve.Cartella("EMens_Val"), "EMensZip_EMensOK.xml")
         Using f As New TORRAVO.GestEMens_Zip
             f.GetType().GetField("m_NomeFileEMEnsZip", Flags).SetValue(f, pacchetto)
             Assert.True(CBool(Esegui(f, "CartelleOK_Zip")))
@@ -120,13 +120,6 @@ Friend Module Dati
         Return Path.Combine(Base, "Dati", nome)
     End Function
 
-    ''' <summary>Working folder under the executable (as GestAmbiente prepares it).</summary>
-    Public Function Cartella(ByVal nome As String) As String
-        Dim d As String = Path.Combine(Base, nome)
-        Directory.CreateDirectory(d)
-        Return d
-    End Function
-
     Public Function Righe(ByVal nome As String) As List(Of String)
         Return New List(Of String)(File.ReadAllLines(Percorso(nome)))
     End Function
@@ -139,7 +132,7 @@ Friend Module Dati
 
     ''' <summary>A flat DM10 with CR LF lines in Temp.</summary>
     Public Function Scrivi(ByVal nome As String, ByVal righe As List(Of String)) As String
-        Dim f As String = Path.Combine(Cartella("Temp"), nome)
+        Dim f As String = Path.Combine(AiutoProve.Cartella("Temp"), nome)
         File.WriteAllText(f, String.Join(vbCrLf, righe) & vbCrLf)
         Return f
     End Function
@@ -147,7 +140,7 @@ Friend Module Dati
     ''' <summary>As GestDM10Flat.Flat_XML: Temp\&lt;name&gt;_DM10XML.xml.</summary>
     Public Function DM10XML(ByVal flat As String) As String
         Dim msg As String = ""
-        Dim f As String = Path.Combine(Cartella("Temp"), Path.GetFileNameWithoutExtension(flat) & "_DM10XML.xml")
+        Dim f As String = Path.Combine(AiutoProve.Cartella("Temp"), Path.GetFileNameWithoutExtension(flat) & "_DM10XML.xml")
         Assert.True(New IXSAREN.cFlat_XML().CreaFileXML(flat, f, msg), msg)
         Return f
     End Function
@@ -157,7 +150,7 @@ Friend Module Dati
     ''' UNIEMens_TCTL) into Temp\&lt;name&gt;_TCTL.xml.
     ''' </summary>
     Public Function TCTL(ByVal xml As String, ByVal xslt As String) As String
-        Dim f As String = Path.Combine(Cartella("Temp"), Path.GetFileNameWithoutExtension(xml) & "_TCTL.xml")
+        Dim f As String = Path.Combine(AiutoProve.Cartella("Temp"), Path.GetFileNameWithoutExtension(xml) & "_TCTL.xml")
         Dim s As New XmlWriterSettings With {.Indent = True, .IndentChars = vbTab, .Encoding = System.Text.Encoding.UTF8}
         Dim tr As New Validatore.New2005.Transform(Path.Combine(Base, "Controlli\XSLT", xslt))
         Using w As XmlWriter = XmlWriter.Create(f, s)
@@ -169,15 +162,15 @@ Friend Module Dati
 
     ''' <summary>As GestEMens.UnisciFile_Uni: UNIEMens_Unif\UNiEMens.xml with DM_EM_UniEMens.xslt.</summary>
     Public Function Unisci(ByVal dm10 As String, ByVal emens As String) As String
-        Dim f As String = Path.Combine(Cartella("UNIEMens_Unif"), "UNiEMens.xml")
-        Cartella("Temp")
+        Dim f As String = Path.Combine(AiutoProve.Cartella("UNIEMens_Unif"), "UNiEMens.xml")
+        AiutoProve.Cartella("Temp")
         Assert.True(New IXSAREN.bsFusioneFile().GeneraUniemens(f, dm10, emens, Path.Combine(Base, "Controlli\XSLT\DM_EM_UniEMens.xslt")))
         Return f
     End Function
 
     ''' <summary>Validation as GestUniEMens.SchemaOK; returns the log's messages, "" when valid.</summary>
     Public Function Valida(ByVal xml As String, ByVal xsd As String) As String
-        Dim fileLog As String = Path.Combine(Cartella("Temp"), "LogVal.xml")
+        Dim fileLog As String = Path.Combine(AiutoProve.Cartella("Temp"), "LogVal.xml")
         Dim vv As New Validatore.New2005.Validatore(Path.Combine(Base, "Controlli\XSD", xsd))
         Dim w As XmlWriter = New XmlTextWriter(fileLog, System.Text.Encoding.UTF8)
         Dim ok As Boolean = vv.Validate(xml, w)

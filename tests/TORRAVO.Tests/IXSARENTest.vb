@@ -23,7 +23,7 @@ Public Class IXSARENTest
         Assert.Equal("2010-08-15", doc.SelectSingleNode("//DM10/DataEsecutivita").InnerText)
 
         Dim msg As String = ""
-        Dim fileKO As String = Path.Combine(Dati.Cartella("Temp"), "DM10_KO_DM10XML.xml")
+        Dim fileKO As String = Path.Combine(AiutoProve.Cartella("Temp"), "DM10_KO_DM10XML.xml")
         Assert.True(New IXSAREN.cFlat_XML().FileDM10(Dati.Percorso("DM10_KO.txt")))
         Assert.False(New IXSAREN.cFlat_XML().CreaFileXML(Dati.Percorso("DM10_KO.txt"), fileKO, msg))
         Assert.Contains("tracciato non conforme", msg)
