@@ -184,8 +184,6 @@ Public Class DatiRiassuntivi
                     XAttr = .Attributes("Tipo")
                     m_Tipo = ""
 
-                    Result = False
-
                     ' CFPersona	
                     XNode = .SelectSingleNode("CFPersonaMittente")
                     ' Each found element fills its box in upper case, while the member keeps the
