@@ -221,15 +221,15 @@ Public Class GestConn
             SalvaFile = True
 
         Catch ex As Exception
-            ' Clears every field, the password included, then re-raises with this method's name
-            ' prefixed. The error propagates out of btnOK_Click, leaving m_bContinua False.
+            ' Clears every field, the password included, then shows the error with this method's
+            ' name prefixed. btnOK_Click then closes the dialog, leaving m_bContinua False.
             m_UserName = ""
             m_Domain = ""
             m_NomeServer = ""
             m_NumeroPorta = ""
             m_Password = ""
             SalvaFile = False
-            Err.Raise(Err.Number, "GestConn:SalvaFile-->" & Err.Source, Err.Description, Err.HelpFile, Err.HelpContext)
+            MsgBox("GestConn:SalvaFile-->" & ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
