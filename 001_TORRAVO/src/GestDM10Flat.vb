@@ -667,7 +667,7 @@ Public Class GestDM10Flat
     ''' </summary>
     Private Function SchemaOK() As Boolean
         Dim FileDaChecK As String
-        Dim LogWriter As Xml.XmlWriter
+        Dim LogWriter As Xml.XmlWriter = Nothing
 
         SchemaOK = False
 
@@ -710,6 +710,7 @@ Public Class GestDM10Flat
             SchemaOK = False
         Finally
             If IsNothing(m_VV) = False Then m_VV.Dispose()
+            If LogWriter IsNot Nothing Then LogWriter.Close()
         End Try
         Me.Refresh()
         ' Overwriting is allowed. After a successful transform, the copied file is the TCTL output
@@ -725,7 +726,7 @@ Public Class GestDM10Flat
     Private Function ImpostaTCTL_EM() As Boolean
         Dim FileXSLT As String
         Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim LogWriter As Xml.XmlWriter
+        Dim LogWriter As Xml.XmlWriter = Nothing
         FileXSLT = IO.Path.Combine(msgpath, "Controlli\XSLT\EMENS_TCTL.xslt")
         Try
             Dim WS As Xml.XmlWriterSettings = New Xml.XmlWriterSettings
@@ -751,6 +752,7 @@ Public Class GestDM10Flat
             ImpostaTCTL_EM = False
         Finally
             If IsNothing(m_TR) = False Then m_TR.Dispose()
+            If LogWriter IsNot Nothing Then LogWriter.Close()
         End Try
         Me.Refresh()
     End Function
@@ -896,7 +898,7 @@ Public Class GestDM10Flat
     ''' </summary>
     Private Function SchemaOK_Zip() As Boolean
         Dim FileDaChecK As String
-        Dim LogWriter As Xml.XmlWriter
+        Dim LogWriter As Xml.XmlWriter = Nothing
 
         SchemaOK_Zip = False
 
@@ -933,6 +935,7 @@ Public Class GestDM10Flat
             SchemaOK_Zip = False
         Finally
             If IsNothing(m_VV) = False Then m_VV.Dispose()
+            If LogWriter IsNot Nothing Then LogWriter.Close()
         End Try
         Me.Refresh()
         ' On success, overwrites the validated copy with whichever file passed, either the TCTL
@@ -948,7 +951,7 @@ Public Class GestDM10Flat
     Private Function ImpostaTCTL_Zip() As Boolean
         Dim FileXSLT As String
         Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim LogWriter As Xml.XmlWriter
+        Dim LogWriter As Xml.XmlWriter = Nothing
         FileXSLT = IO.Path.Combine(msgpath, "Controlli\XSLT\EMENS_TCTL.xslt")
         Try
             Dim WS As Xml.XmlWriterSettings = New Xml.XmlWriterSettings
@@ -974,6 +977,7 @@ Public Class GestDM10Flat
             ImpostaTCTL_Zip = False
         Finally
             If IsNothing(m_TR) = False Then m_TR.Dispose()
+            If LogWriter IsNot Nothing Then LogWriter.Close()
         End Try
         Me.Refresh()
     End Function
