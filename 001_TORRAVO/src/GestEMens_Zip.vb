@@ -143,6 +143,7 @@ Partial Public Class GestEMens_Zip
             m_Msg_Zip = Err.Description
             DisplayFase_Zip(0, 2)
             ShowDialog(m_Parent)
+            Exit Function
         End Try
         ' Phase 0 ends in ShowDialog, so Display returns only after the form closes. Every later
         ' phase runs from button handlers while the dialog is open.
@@ -218,7 +219,7 @@ Partial Public Class GestEMens_Zip
                     DisplayFase_Zip(2, 2)
             End Select
             System.Windows.Forms.Cursor.Current = Cursors.Default
-            ShowDialog(Me.m_Parent)
+            If Not Me.Visible Then ShowDialog(Me.m_Parent)
         End Try
     End Sub
 
@@ -488,10 +489,11 @@ Partial Public Class GestEMens_Zip
         Else
             NomeFileDaValidare = m_NomeFileEMEns
         End If
+        Dim FileXMLCheck As XmlWriter = Nothing
         Try
             ' The log writer is opened before the validator exists, so the log file is recreated
             ' even when validation throws.
-            Dim FileXMLCheck As XmlWriter = New XmlTextWriter(m_NomeFileLog, System.Text.Encoding.UTF8)
+            FileXMLCheck = New XmlTextWriter(m_NomeFileLog, System.Text.Encoding.UTF8)
             '
             ' OGGETTO VALIDAZIONE
             m_VV = New Validatore.New2005.Validatore(m_NomefileXSD_Local)
@@ -533,6 +535,10 @@ Partial Public Class GestEMens_Zip
                 ' failed or threw.
                 m_VV.Dispose()
             End If
+            If Not IsNothing(FileXMLCheck) Then
+                FileXMLCheck.Close()
+                FileXMLCheck = Nothing
+            End If
             '            
         End Try
         Me.Refresh()
@@ -557,7 +563,7 @@ Partial Public Class GestEMens_Zip
         Dim StartPath As String = System.AppDomain.CurrentDomain.BaseDirectory
         Dim PATH_XSLT As String = Path.Combine(StartPath, "Controlli\XSLT\EMENS_TCTL.xslt")
         '
-        Dim FileXMLTransform As XmlWriter
+        Dim FileXMLTransform As XmlWriter = Nothing
         Dim xmlSettings As XmlWriterSettings
         '
         xmlSettings = New XmlWriterSettings
@@ -593,6 +599,10 @@ Partial Public Class GestEMens_Zip
         Finally
             If Not IsNothing(m_TR) Then
                 m_TR.Dispose()
+            End If
+            If Not IsNothing(FileXMLTransform) Then
+                FileXMLTransform.Close()
+                FileXMLTransform = Nothing
             End If
         End Try
         Me.Refresh()
@@ -792,7 +802,7 @@ Partial Public Class GestEMens_Zip
             Select Case idfase
                 Case 0
                     DisplayFase_DM(0, 2)
-                    ShowDialog(Me.m_Parent)
+                    If Not Me.Visible Then ShowDialog(Me.m_Parent)
                 Case 1
                     DisplayFase_DM(1, 2)
             End Select
