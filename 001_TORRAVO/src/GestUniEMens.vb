@@ -782,8 +782,9 @@ Public Class GestUniEMens
             nomefileXML = m_NomeFileUNIEMENS
         End If
 
+        Dim wrtlog As System.Xml.XmlTextWriter = Nothing
         Try
-            Dim wrtlog As New System.Xml.XmlTextWriter(m_NomefileLOG, System.Text.Encoding.UTF8)
+            wrtlog = New System.Xml.XmlTextWriter(m_NomefileLOG, System.Text.Encoding.UTF8)
 
             ' Validate writes its messages through wrtlog. On failure the writer is closed so that
             ' btn_V can read a complete LogVal.xml.
@@ -813,6 +814,7 @@ Public Class GestUniEMens
             ' Runs on every path, including after Err.Raise, so the validator never outlives this
             ' call.
             If IsNothing(m_VV) = False Then m_VV.Dispose()
+            If IsNothing(wrtlog) = False Then wrtlog.Close()
         End Try
         Me.Refresh()
     End Function
@@ -831,6 +833,7 @@ Public Class GestUniEMens
         Appdir = AppDomain.CurrentDomain.BaseDirectory
         indDir = IO.Path.Combine(Appdir, "Controlli\XSLT\UNIEMens_TCTL.xslt")
 
+        Dim wrtTCTL As System.Xml.XmlWriter = Nothing
         Try
             Dim settings As New System.Xml.XmlWriterSettings()
             settings.Indent = True
@@ -841,7 +844,7 @@ Public Class GestUniEMens
             ' XmlWriter.Create creates or truncates the TCTL file before the transform runs, so a
             ' failed transform can leave a partial file behind; SchemaOK then ignores it because
             ' this returns False.
-            Dim wrtTCTL As System.Xml.XmlWriter = System.Xml.XmlWriter.Create(m_NomeFileTCTL, settings)
+            wrtTCTL = System.Xml.XmlWriter.Create(m_NomeFileTCTL, settings)
 
             m_TR = New Transform(indDir)
             If IsNothing(m_TR) = False Then
@@ -862,6 +865,7 @@ Public Class GestUniEMens
             Err.Clear()
             RetVal = False
         Finally
+            If IsNothing(wrtTCTL) = False Then wrtTCTL.Close()
             If IsNothing(m_TR) = False Then m_TR.Dispose()
         End Try
         Me.Refresh()
@@ -1114,6 +1118,7 @@ Public Class GestUniEMens
     ''' writer. CCOK calls this one after the codes have been fetched.
     ''' </summary>
     Private Function InserisciCarContr_Uni() As Boolean
+        Dim wrtCC As System.Xml.XmlWriter = Nothing
         Try
 
             Dim settings As New System.Xml.XmlWriterSettings()
@@ -1123,7 +1128,7 @@ Public Class GestUniEMens
             settings.Encoding = System.Text.Encoding.UTF8
 
             ' Creates or truncates m_NomefileCC before the transform runs.
-            Dim wrtCC As System.Xml.XmlWriter = System.Xml.XmlWriter.Create(m_NomefileCC, settings)
+            wrtCC = System.Xml.XmlWriter.Create(m_NomefileCC, settings)
             m_TR = New Transform(m_NomefileXSLTCC_Local)
             If IsNothing(m_TR) = False Then
 
@@ -1143,6 +1148,7 @@ Public Class GestUniEMens
             Err.Raise(Err.Number, "InserisciCarContr_Uni-->" & Err.Source, Err.Description, Err.HelpFile, Err.HelpContext)
             Return False
         Finally
+            If IsNothing(wrtCC) = False Then wrtCC.Close()
             If IsNothing(m_TR) = False Then m_TR.Dispose()
         End Try
     End Function
@@ -1223,6 +1229,7 @@ Public Class GestUniEMens
         Dim SchemaOK As Boolean
         Dim sopprimiVuoti As Validatore.XSLTArgument
         Dim ora54 As DateTime
+        Dim wrtlog As System.Xml.XmlTextWriter = Nothing
 
         'Leggiamo nel fileconfig versione del DM
         Dim versione As String
@@ -1249,7 +1256,7 @@ Public Class GestUniEMens
 
             ' Opening this writer overwrites the schema-validation log, which is why btn_V and
             ' btn_ctrl both read the same file.
-            Dim wrtlog As New System.Xml.XmlTextWriter(m_NomefileLOG, System.Text.Encoding.UTF8)
+            wrtlog = New System.Xml.XmlTextWriter(m_NomefileLOG, System.Text.Encoding.UTF8)
             m_TR = New Transform(m_NomefileXSLT_Local)
             If IsNothing(m_TR) = False Then
 
@@ -1262,6 +1269,8 @@ Public Class GestUniEMens
 
                     Return PresentiErrori(m_NomefileLOG)
 
+                Else
+                    RetVal = 3
                 End If
             End If
         Catch e As Exception
@@ -1270,6 +1279,7 @@ Public Class GestUniEMens
 
             Err.Raise(Err.Number, "ControlliOK-->" & Err.Source, Err.Description, Err.HelpFile, Err.HelpContext)
         Finally
+            If IsNothing(wrtlog) = False Then wrtlog.Close()
             If IsNothing(m_TR) = False Then m_TR.Dispose()
         End Try
 
@@ -1468,6 +1478,7 @@ Public Class GestUniEMens
         indDir = IO.Path.Combine(Appdir, "Controlli\XSLT\UniEMens_Output.xslt")
 
         Dim ora54 As DateTime
+        Dim wrtCC As System.Xml.XmlWriter = Nothing
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
@@ -1495,7 +1506,7 @@ Public Class GestUniEMens
             End With
 
             ' The output file is created or truncated before the transform runs.
-            Dim wrtCC As System.Xml.XmlWriter = System.Xml.XmlWriter.Create(m_NomeFileOK, settings)
+            wrtCC = System.Xml.XmlWriter.Create(m_NomeFileOK, settings)
 
             m_TR = New Transform(indDir)
             If IsNothing(m_TR) = False Then
@@ -1514,6 +1525,7 @@ Public Class GestUniEMens
             Ritorno = False
             Err.Raise(Err.Number, "ImpostaFileOutput-->" & Err.Source, Err.Description, Err.HelpFile, Err.HelpContext)
         Finally
+            If IsNothing(wrtCC) = False Then wrtCC.Close()
             If IsNothing(m_TR) = False Then m_TR.Dispose()
         End Try
 
@@ -1698,8 +1710,8 @@ Uscita:
     ''' <summary>
     ''' Starts processing. The button and the checkbox are disabled so the choice cannot change
     ''' during the run. With "Preleva per tutte" checked, every existing code is first stripped from
-    ''' the input so the service supplies them all. Any error while stripping is ignored and
-    ''' validation runs on the file as it is.
+    ''' the input so the service supplies them all. Any error while stripping stops the run and
+    ''' is shown in the message label.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles btnOK.Click
 
@@ -1710,7 +1722,9 @@ Uscita:
                 EliminaCC(m_NomeFileUNIEMENS)
             End If
         Catch ex As Exception
-
+            m_MsgERR = Err.Description
+            DisplayFase(0, cstFaseDistinta)
+            Exit Sub
         End Try
 
         Elaborazione(cstFaseValidazione)
@@ -1759,7 +1773,7 @@ Uscita:
         f.Display(m_NomefileCC, 2, "")
 
         If Not f Is Nothing Then
-            f = Nothing
+            f.Dispose()
         End If
 
         System.Windows.Forms.Cursor.Current = Cursors.Default
