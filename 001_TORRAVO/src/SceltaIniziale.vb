@@ -130,10 +130,13 @@ Public Class SceltaIniziale
                             ' does not come back to the file choice.
                             Me.Visible = False
 
-                            oGest.Display(m_NomeFile, "")
-                            If Not oGest Is Nothing Then
-                                oGest.Dispose()
-                            End If
+                            Try
+                                oGest.Display(m_NomeFile, "")
+                            Finally
+                                If Not oGest Is Nothing Then
+                                    oGest.Dispose()
+                                End If
+                            End Try
                             Me.Dispose()
                         Else
                             ScegliTipoElaborazione = False
@@ -146,26 +149,35 @@ Public Class SceltaIniziale
                     Case bCercaEM
                         Dim oGest As New GestEMens
                         Me.Visible = False
-                        oGest.Display(m_NomeFile, "", Nothing)
-                        If Not oGest Is Nothing Then
-                            oGest.Dispose()
-                        End If
+                        Try
+                            oGest.Display(m_NomeFile, "", Nothing)
+                        Finally
+                            If Not oGest Is Nothing Then
+                                oGest.Dispose()
+                            End If
+                        End Try
                         Me.Dispose()
                     Case bcercaZip
                         Dim oGest As New GestEMens_Zip
                         Me.Visible = False
-                        oGest.Display(m_NomeFile, "", Nothing)
-                        If Not oGest Is Nothing Then
-                            oGest.Dispose()
-                        End If
+                        Try
+                            oGest.Display(m_NomeFile, "", Nothing)
+                        Finally
+                            If Not oGest Is Nothing Then
+                                oGest.Dispose()
+                            End If
+                        End Try
                         Me.Dispose()
                     Case bCercaUniEmens
                         Dim oGest As New GestUniEMens
                         Me.Visible = False
-                        oGest.Display(m_NomeFile, Nothing)
-                        If Not oGest Is Nothing Then
-                            oGest.Dispose()
-                        End If
+                        Try
+                            oGest.Display(m_NomeFile, Nothing)
+                        Finally
+                            If Not oGest Is Nothing Then
+                                oGest.Dispose()
+                            End If
+                        End Try
                         Me.Dispose()
 
                     ' The file parsed as XML but its root element matches neither expected name.
@@ -183,6 +195,7 @@ Public Class SceltaIniziale
                 lblMsgErr.Text = sTmp
                 pnlFineElab.Visible = True
                 pnlScelta.Visible = False
+                Me.Visible = True
                 ScegliTipoElaborazione = False
             End Try
         End If
