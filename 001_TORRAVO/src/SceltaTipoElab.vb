@@ -24,8 +24,8 @@ Public Class SceltaTipoElab
     ''' </summary>
     Private m_TipoElab As String
     ''' <summary>
-    ''' Detected kind: "EMZIP", "DM", "UNI" or "EM"; it is not reset between attempts, so a file
-    ''' matching no check keeps the previous value.
+    ''' Detected kind: "EMZIP", "DM", "UNI" or "EM"; it is not reset between attempts, except that
+    ''' an XML file whose root matches neither expected name clears it.
     ''' </summary>
     Private m_TipoFile As String = ""
     Private m_NomeFileEMens As String
@@ -55,7 +55,7 @@ Public Class SceltaTipoElab
     ''' </summary>
     Public Function Display(ByVal tipoElab As String, Optional ByVal NomeFileEMens As String = "", Optional ByVal NomeFileDM10 As String = "") As Boolean
         Try
-            m_bContinua = True
+            m_bContinua = False
             m_TipoElab = tipoElab
             m_NomeFileEMens = NomeFileEMens
             m_NomeFileDM10 = NomeFileDM10
@@ -161,6 +161,12 @@ Public Class SceltaTipoElab
                         bEMens = True
                         m_TipoFile = "EM"
                     End If
+                    If Not (bDATEN Or bEMens) Then
+                        bDA = False
+                        m_NomeFile = ""
+                        m_TipoFile = ""
+                        msgErr = "Non è stato possibile determinare la tipologia del file"
+                    End If
                 End If
                 ' In both steps the first true case wins, so the order of the Case lines sets the
                 ' priority between flags.
@@ -223,9 +229,8 @@ Public Class SceltaTipoElab
                                 m_NomeFile = ""
                         End Select
                 End Select
-                ' An XML file whose root matches neither name sets no flag and no message, so it
-                ' reaches here with bDA still True and the method returns True without closing the
-                ' dialog.
+                ' An XML file whose root matches neither name is refused above, so it reaches here
+                ' with bDA False and its message shown.
                 If msgErr <> "" Then
                     lblMsgErr.Text = msgErr
                     lblMsgErr.ForeColor = Color.Red
@@ -235,7 +240,7 @@ Public Class SceltaTipoElab
                 Return m_bContinua
             Catch exPre As Exception
                 strFile = Err.Description
-                lblMsgErr.Text = msgErr
+                lblMsgErr.Text = strFile
                 pnlFineElab.Visible = True
                 m_bContinua = False
             End Try
@@ -315,7 +320,7 @@ Public Class SceltaTipoElab
             m_bContinua = bErr
         Catch ex As Exception
             m_bContinua = False
-            MsgBox(Err.Description, MsgBoxStyle.OkOnly, MsgBoxStyle.Critical)
+            MsgBox(Err.Description, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical)
         End Try
     End Sub
 
