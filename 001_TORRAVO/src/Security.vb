@@ -21,12 +21,18 @@ Public Class Security
 
             ' File.Create overwrites any existing destination before processing starts.
             strmSrc = File.OpenRead(NameFileSrc)
-            strmDest = File.Create(NameFileDest)
-            ' The source path is passed along only to name the zip entries.
-            bRis = GeneraEMens(NameFileSrc, strmSrc, strmDest)
-            strmDest.Flush()
-            strmDest.Close()
-            strmSrc.Close()
+            Try
+                strmDest = File.Create(NameFileDest)
+                Try
+                    ' The source path is passed along only to name the zip entries.
+                    bRis = GeneraEMens(NameFileSrc, strmSrc, strmDest)
+                    strmDest.Flush()
+                Finally
+                    strmDest.Close()
+                End Try
+            Finally
+                strmSrc.Close()
+            End Try
             oZip = Nothing
             Return bRis
         Catch ex As Exception
@@ -116,8 +122,11 @@ Public Class Security
             Dim bRis As Boolean
 
             strmSrc = File.OpenRead(NameFileSrc)
-            bRis = EMensCertificato(strmSrc)
-            strmSrc.Close()
+            Try
+                bRis = EMensCertificato(strmSrc)
+            Finally
+                strmSrc.Close()
+            End Try
             Return bRis
 
         Catch ex As Exception
@@ -189,36 +198,42 @@ Public Class Security
             Dim bRis As Boolean
 
             strmSrc = File.OpenRead(NameFileSrc)
-            strmXMLData = New MemoryStream
-            NameFileData = ""
-            bRis = EMensXMLData(strmSrc, strmXMLData, NameFileData)
-            If NameDirDest = "" Then
-                NameDataNewFile = AppDomain.CurrentDomain.BaseDirectory
-            Else
-                NameDataNewFile = NameDirDest
-            End If
-            ' Only the file-name part of the recovered entry name is kept, so folders inside the
-            ' package do not change where the file lands.
-            NameDataNewFile = Path.Combine(NameDataNewFile, Path.GetFileName(NameFileData))
-            strmDest = File.Create(NameDataNewFile)
-            sz = 2048
-            ' ReDim with upper bound sz gives 2049 bytes; each read uses only the first 2048.
-            ReDim bytesData(sz)
-            ' Writing moves a MemoryStream's position forward, so it is rewound before copying.
-            strmXMLData.Seek(0, SeekOrigin.Begin)
-            ' Copies in chunks until Read returns 0 at the end of the stream.
-            Do
-                szR = strmXMLData.Read(bytesData, 0, sz)
-                If szR > 0 Then
-                    strmDest.Write(bytesData, 0, szR)
+            Try
+                strmXMLData = New MemoryStream
+                NameFileData = ""
+                bRis = EMensXMLData(strmSrc, strmXMLData, NameFileData)
+                If NameDirDest = "" Then
+                    NameDataNewFile = AppDomain.CurrentDomain.BaseDirectory
                 Else
-                    Exit Do
+                    NameDataNewFile = NameDirDest
                 End If
-            Loop
-            strmDest.Flush()
-            strmDest.Close()
-            strmXMLData.Close()
-            strmSrc.Close()
+                ' Only the file-name part of the recovered entry name is kept, so folders inside the
+                ' package do not change where the file lands.
+                NameDataNewFile = Path.Combine(NameDataNewFile, Path.GetFileName(NameFileData))
+                strmDest = File.Create(NameDataNewFile)
+                Try
+                    sz = 2048
+                    ' ReDim with upper bound sz gives 2049 bytes; each read uses only the first 2048.
+                    ReDim bytesData(sz)
+                    ' Writing moves a MemoryStream's position forward, so it is rewound before copying.
+                    strmXMLData.Seek(0, SeekOrigin.Begin)
+                    ' Copies in chunks until Read returns 0 at the end of the stream.
+                    Do
+                        szR = strmXMLData.Read(bytesData, 0, sz)
+                        If szR > 0 Then
+                            strmDest.Write(bytesData, 0, szR)
+                        Else
+                            Exit Do
+                        End If
+                    Loop
+                    strmDest.Flush()
+                Finally
+                    strmDest.Close()
+                End Try
+                strmXMLData.Close()
+            Finally
+                strmSrc.Close()
+            End Try
             Return bRis
         Catch ex As Exception
             EMensXMLData = False
