@@ -46,7 +46,7 @@ Public Class Util_ListaQB
 
     ''' <summary>
     ''' Column names of the four mask fields. CaricaQBDG_Periodo writes the lower-case names "mask1"
-    ''' to "mask3" directly, so a rename must be made in both places.
+    ''' to "mask4" directly, so a rename must be made in both places.
     ''' </summary>
     Private Const FLD_TABDMQB_MaskNumDip As String = "Mask1"
     Private Const FLD_TABDMQB_MaskNumGG As String = "Mask2"
@@ -74,17 +74,17 @@ Public Class Util_ListaQB
 
     ''' <summary>
     ''' Dates must be set before CaricaDataSet, because loading Tab_QB already filters on m_Periodo.
-    ''' An empty or unparsable string falls back to the current date and time.
+    ''' An empty or unparsable string falls back to the current date.
     ''' </summary>
     Public Function Display(Optional ByVal periodo As String = "") As Boolean
         If periodo <> "" Then
             If IsDate(periodo) Then
                 m_Periodo = CType(periodo, Date)
             Else
-                m_Periodo = Now
+                m_Periodo = Now.Date
             End If
         Else
-            m_Periodo = Now
+            m_Periodo = Now.Date
         End If
 
         ' Order matters: the dataset first, then the grids that bind to its tables. All grids but
@@ -94,6 +94,7 @@ Public Class Util_ListaQB
         CaricaDgQUAL()
 
         Dim rc As Boolean
+        If Tab_4CAR Is Nothing Then Return False
 
         ' Binds dg4c to the unfiltered variant list for now; dv4C rebinds it to a filtered view
         ' when a three-character code is clicked.
@@ -110,6 +111,7 @@ Public Class Util_ListaQB
 
         ' Blocks until btnOK or btnESC disposes the form.
         ShowDialog()
+        rc = (m_Codice <> "")
         Return rc
     End Function
 
@@ -215,12 +217,12 @@ Public Class Util_ListaQB
                             .Item(FLD_TABDMQB_Codice) = row_QB_tmp.Item(FLD_TABDMQB_Codice)
                             .Item("progressivo") = row_QB_tmp.Item("progressivo")
                             .Item("descr") = row_QB_tmp.Item("descr")
-                            ' Each mask column receives the value of the next numbered source
-                            ' column (mask2 into mask1, and so on); mask4 of the new row is left
-                            ' empty.
-                            .Item("mask1") = row_QB_tmp.Item("mask2")
-                            .Item("mask2") = row_QB_tmp.Item("mask3")
-                            .Item("mask3") = row_QB_tmp.Item("mask4")
+                            ' Each mask column receives the value of the same numbered source
+                            ' column.
+                            .Item("mask1") = row_QB_tmp.Item("mask1")
+                            .Item("mask2") = row_QB_tmp.Item("mask2")
+                            .Item("mask3") = row_QB_tmp.Item("mask3")
+                            .Item("mask4") = row_QB_tmp.Item("mask4")
 
                             .Item(FLD_TABDMQB_Dal) = row_QB_tmp.Item(FLD_TABDMQB_Dal)
                             .Item(FLD_TABDMQB_Al) = row_QB_tmp.Item(FLD_TABDMQB_Al)
@@ -297,7 +299,7 @@ Public Class Util_ListaQB
             dg4c.TableStyles(0).GridColumnStyles(4).Width = 280
 
             dg4c.TableStyles(0).GridColumnStyles(0).HeaderText = "CODICE"
-            dg4c.TableStyles(0).GridColumnStyles(5).HeaderText = "DESCRIZIONE"
+            dg4c.TableStyles(0).GridColumnStyles(4).HeaderText = "DESCRIZIONE"
         Catch ex As Exception
 
         End Try
