@@ -68,7 +68,7 @@ Partial Public Class Util_ListaQD
     ''' <summary>
     ''' Fixes the period, loads and binds both grids, then blocks in ShowDialog until a button
     ''' disposes the form, after which the caller reads CodiceQD; an empty or non-date periodo falls
-    ''' back to the current date and time.
+    ''' back to the current date.
     ''' </summary>
     Public Function Display(Optional ByVal periodo As String = "") As Boolean
 
@@ -76,10 +76,10 @@ Partial Public Class Util_ListaQD
             If IsDate(periodo) Then
                 Me.m_Periodo = CDate(periodo)
             Else
-                Me.m_Periodo = Now
+                Me.m_Periodo = Today
             End If
         Else
-            Me.m_Periodo = Now
+            Me.m_Periodo = Today
         End If
 
         'carica lista dei codici importo
@@ -123,7 +123,7 @@ Partial Public Class Util_ListaQD
             End If
         Catch ex As Exception
         End Try
-        Return CaricaDataSet
+        Return bCaricatoQD
     End Function
 
     Private Function CaricaDgARG() As Boolean
@@ -213,7 +213,7 @@ Partial Public Class Util_ListaQD
     Private Sub dgARG_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgARG.Click
         ' Drops the highlight on the old code row, since the code list is about to be replaced by
         ' the clicked topic's codes.
-        If Me.dgQD.IsSelected(dgQD.CurrentRowIndex) = True Then
+        If dgQD.CurrentRowIndex >= 0 AndAlso Me.dgQD.IsSelected(dgQD.CurrentRowIndex) = True Then
             Me.dgQD.UnSelect(dgQD.CurrentRowIndex)
         End If
         lblCodice.Text = ""
