@@ -118,11 +118,12 @@ Public Class Util_ModifDM10
             ' The document is loaded only on the first selection. Later selections reuse it, so
             ' DM10 nodes that were already rewritten keep their changes.
             If m_XDomOrigine Is Nothing Then
-                m_XDomOrigine = New System.Xml.XmlDocument
+                Dim dmDocCaricato As New System.Xml.XmlDocument
                 ' With no resolver, external resources referenced by the file are not fetched
                 ' while it is parsed.
-                m_XDomOrigine.XmlResolver = Nothing
-                m_XDomOrigine.Load(m_nomeFileUniEMens)
+                dmDocCaricato.XmlResolver = Nothing
+                dmDocCaricato.Load(m_nomeFileUniEMens)
+                m_XDomOrigine = dmDocCaricato
 
             End If
 
@@ -387,6 +388,9 @@ Public Class Util_ModifDM10
                     If nodi.Count > 0 Then
                         For Each dmnodo In nodi
                             dmTrovatoPeriodo = False
+                            dmAnnoMeseDenuncia = ""
+                            dmMatricola = ""
+                            dmCodErr = ""
                             With dmnodo
                                 ' The context shown in the grid comes from the contesto attribute
                                 ' of the parent Errore element.
@@ -1141,7 +1145,7 @@ Public Class Util_ModifDM10
     ''' <summary>
     ''' Turns every RigaQB element into a RigaQB object with Ids counted from 1 and binds dgQB. A
     ''' missing element becomes an empty code or 0. A value CInt cannot convert throws, and the
-    ''' empty catch leaves the list holding only the rows read before it, unbound.
+    ''' error is passed on to CaricaDM10, which then reports failure.
     ''' </summary>
     Private Function CaricaRigheQB() As Boolean
         Dim dmEsito As Boolean
@@ -1217,6 +1221,7 @@ Public Class Util_ModifDM10
             End If
 
         Catch ex As Exception
+            Throw
         End Try
 
         Return dmEsito
@@ -1274,6 +1279,7 @@ Public Class Util_ModifDM10
             End If
 
         Catch ex As Exception
+            Throw
         End Try
         Return dmEsito
     End Function
@@ -1332,6 +1338,7 @@ Public Class Util_ModifDM10
             End If
 
         Catch ex As Exception
+            Throw
         End Try
 
         Return dmEsito
