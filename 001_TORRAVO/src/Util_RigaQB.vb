@@ -193,8 +193,8 @@ Public Class Util_RigaQB
     ''' Returns False as soon as any rule fails but keeps checking, so all failures land in
     ''' m_ArrayList. Each field is governed by a flag from the code's table entry: "N" means the
     ''' value must not be positive, "S" means it must not be zero, and any other flag skips the
-    ''' check. Exceptions are swallowed, leaving whatever result and list had been built up to that
-    ''' point.
+    ''' check. Exceptions are swallowed and make the result False, leaving whatever list had been
+    ''' built up to that point.
     ''' </summary>
     Private Function ControlliOK() As Boolean
 
@@ -259,22 +259,22 @@ Public Class Util_RigaQB
             If MyIsNumeric(txtNumDip.Text) Then
                 ' CInt rounds and throws on values beyond Integer range, so MaxLength 12 on the
                 ' amount boxes does not by itself keep values in range.
-                m_NumDipendenti = CInt(txtNumDip.Text)
+                m_NumDipendenti = Math.Abs(CInt(txtNumDip.Text))
             End If
 
             txtNumGg.Text = txtNumGg.Text.Trim
             If MyIsNumeric(txtNumGg.Text) Then
-                m_NumGiornate = CInt(txtNumGg.Text)
+                m_NumGiornate = Math.Abs(CInt(txtNumGg.Text))
             End If
 
             txtRetribuzione.Text = txtRetribuzione.Text.Trim
             If MyIsNumeric(txtRetribuzione.Text) Then
-                m_Retribuzioni = CInt(txtRetribuzione.Text)
+                m_Retribuzioni = Math.Abs(CInt(txtRetribuzione.Text))
             End If
 
             txtSommeaDeb.Text = txtSommeaDeb.Text.Trim
             If MyIsNumeric(txtSommeaDeb.Text) Then
-                m_SommaADebito = CInt(txtSommeaDeb.Text)
+                m_SommaADebito = Math.Abs(CInt(txtSommeaDeb.Text))
             End If
 
             Dim m_Tab As New INPSTOOLS.TabQB
@@ -565,6 +565,7 @@ Public Class Util_RigaQB
             End If
 
         Catch ex As Exception
+            ControlliOK = False
         End Try
 
     End Function
@@ -795,25 +796,25 @@ Public Class Util_RigaQB
         txtNumDip.Text = txtNumDip.Text.Trim
         Dim txtNumDipCheck As Integer
         If MyIsNumeric(txtNumDip.Text) Then
-            txtNumDipCheck = CInt(txtNumDip.Text)
+            txtNumDipCheck = Math.Abs(CInt(txtNumDip.Text))
         End If
 
         txtNumGg.Text = txtNumGg.Text.Trim
         Dim txtNumGgCheck As Integer
         If MyIsNumeric(txtNumGg.Text) Then
-            txtNumGgCheck = CInt(txtNumGg.Text)
+            txtNumGgCheck = Math.Abs(CInt(txtNumGg.Text))
         End If
 
         txtRetribuzione.Text = txtRetribuzione.Text.Trim
         Dim txtRetribuzioneCheck As Integer
         If MyIsNumeric(txtRetribuzione.Text) Then
-            txtRetribuzioneCheck = CInt(txtRetribuzione.Text)
+            txtRetribuzioneCheck = Math.Abs(CInt(txtRetribuzione.Text))
         End If
 
         txtSommeaDeb.Text = txtSommeaDeb.Text.Trim
         Dim txtSommeaDebCheck As Integer
         If MyIsNumeric(txtSommeaDeb.Text) Then
-            txtSommeaDebCheck = CInt(txtSommeaDeb.Text)
+            txtSommeaDebCheck = Math.Abs(CInt(txtSommeaDeb.Text))
         End If
 
         Try
