@@ -285,6 +285,7 @@ Public Class Util_RigaQD
             End If
             '-----------------------------------------------------
         Catch ex As Exception
+            bRit = False
         End Try
 
         Return bRit
