@@ -60,8 +60,8 @@ Public Class Util_RigaQF
 
     ''' <summary>
     ''' Returns True only when no error was added; every failing check adds an Errore with its
-    ''' gravity looked up in the catalogue, and any exception ends the checks early and keeps the
-    ''' result gathered so far.
+    ''' gravity looked up in the catalogue, and any exception ends the checks early and returns
+    ''' False.
     ''' </summary>
     Private Function ControlliOK() As Boolean
         Dim bRet As Boolean = True
@@ -156,7 +156,7 @@ Public Class Util_RigaQF
                 With Err
                     .CodErr = 17
                     .Contesto = " numero Autorizzazione CIG"
-                    .Descrizione = "Numero autorizzazione assente"""
+                    .Descrizione = "Numero autorizzazione assente"
                     .Gravita = CaricaGravita(.CodErr)
                 End With
                 If m_ArrayList Is Nothing Then
@@ -200,7 +200,7 @@ Public Class Util_RigaQF
             End If
 
         Catch ex As Exception
-
+            bRet = False
         End Try
 
         Return bRet
@@ -281,8 +281,10 @@ Public Class Util_RigaQF
                     .AutorizzazioneQF = txtNumAut.Text
                     If rbtOrdinaria.Checked Then
                         .OreOrdQF = CInt(txtNumOre.Text)
+                        .OreStraordQF = 0
                     ElseIf rbtStraordinaria.Checked Then
                         .OreStraordQF = CInt(txtNumOre.Text)
+                        .OreOrdQF = 0
                     End If
 
                 End With
@@ -486,8 +488,10 @@ Public Class Util_RigaQF
                     If rbtOrdinaria.Checked Then
                         ' Negative hours are stored as positive, e.g. -8 becomes 8.
                         .OreOrdQF = Math.Abs(NumeroOre)
+                        .OreStraordQF = 0
                     ElseIf rbtStraordinaria.Checked Then
                         .OreStraordQF = Math.Abs(NumeroOre)
+                        .OreOrdQF = 0
                     End If
                 End With
                 Dispose()
