@@ -117,6 +117,7 @@ Public Class Util_SceltaFile
                 frm1.Display(m_NomeFileUNIEMENS, m_NomeFileDM10_FLAT)
                 If Not frm1 Is Nothing Then frm1.Dispose()
                 Me.Dispose()
+                Exit Function
 
 
             Else
@@ -205,7 +206,7 @@ Public Class Util_SceltaFile
             End If
         Catch ex As Exception
             System.Windows.Forms.Cursor.Current = Cursors.Default
-            MsgBox(Err.Description, MsgBoxStyle.OkOnly, MsgBoxStyle.Critical)
+            MsgBox(Err.Description, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical)
         End Try
     End Sub
 
