@@ -80,8 +80,8 @@ Public Class GestEMens
     ''' <summary>
     ''' Stores the paths, takes the owner from the optional previous form and disposes that form,
     ''' then runs the first stage, which blocks in ShowDialog until the user leaves. If taking over
-    ''' the owner fails, the form is first shown modally with the error, and the first stage still
-    ''' runs once that dialog closes.
+    ''' the owner fails, the form is shown modally with the error instead, and Display returns once
+    ''' that dialog closes.
     ''' </summary>
     Public Function Display(ByVal NomeFileEMens As String, Optional ByVal NomeFileDM10 As String = "", Optional ByVal mform As Object = Nothing) As Boolean
 
@@ -108,9 +108,9 @@ Public Class GestEMens
                 Me.ShowDialog(m_Parent)
             Catch
             End Try
+            Exit Function
         End Try
 
-        ' Placed outside the Try, so it is reached on both the normal and the error path.
         Elaborazione_EM(0)
     End Function
 
@@ -169,7 +169,7 @@ Public Class GestEMens
                     DisplayFase_EM(1, 2)
             End Select
             System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
-            Me.ShowDialog(m_Parent)
+            If Not Me.Visible Then Me.ShowDialog(m_Parent)
         End Try
 
     End Sub
@@ -419,10 +419,11 @@ Public Class GestEMens
         End If
 
 
+        Dim m_LogValidazione As System.Xml.XmlTextWriter = Nothing
         Try
             ' The log writer is opened before the validator so Validate can write its errors into
             ' it.
-            Dim m_LogValidazione As New System.Xml.XmlTextWriter(m_NomeFileLog, System.Text.Encoding.UTF8)
+            m_LogValidazione = New System.Xml.XmlTextWriter(m_NomeFileLog, System.Text.Encoding.UTF8)
             m_VV = New Validatore.New2005.Validatore(m_NomefileXSD_Local)
             If Not IsNothing(m_VV) Then
                 ' Avvia Elaborazione
@@ -449,6 +450,7 @@ Public Class GestEMens
         Finally
             ' Runs on every path, releasing the validator whether Validate returned or threw.
             If Not m_VV Is Nothing Then m_VV.Dispose()
+            If Not m_LogValidazione Is Nothing Then m_LogValidazione.Close()
         End Try
 
 
@@ -477,9 +479,9 @@ Public Class GestEMens
         ' cerca Xslt per effettuare la Normalizzazione . - Operazione non bloccante
         m_NomeFileEMensXSLT = System.IO.Path.Combine(DirExeCorrente, "Controlli\XSLT\EMENS_TCTL.xslt")
 
+        Dim writer As System.Xml.XmlWriter = Nothing
         Try
             Dim xwSettings As System.Xml.XmlWriterSettings = New System.Xml.XmlWriterSettings()
-            Dim writer As System.Xml.XmlWriter
             xwSettings.Indent = True
             xwSettings.IndentChars = vbTab
             xwSettings.OmitXmlDeclaration = False
@@ -508,6 +510,7 @@ Public Class GestEMens
         Finally
             ' Releases the transform on every path.
             If Not m_TR Is Nothing Then m_TR.Dispose()
+            If Not writer Is Nothing Then writer.Close()
         End Try
         Me.Refresh()
 
@@ -665,7 +668,7 @@ Public Class GestEMens
             Select Case idfase
                 Case 0
                     DisplayFase_DM(0, 2)
-                    Me.ShowDialog(m_Parent)
+                    If Not Me.Visible Then Me.ShowDialog(m_Parent)
                 Case 1
                     DisplayFase_DM(1, 2)
             End Select
