@@ -862,9 +862,10 @@ Public Class Util_GestDM10
             NomeFileDaControllare = m_NomeFileUNIEMENS
         End If
 
+        Dim LogVal As System.Xml.XmlTextWriter = Nothing
         Try
 
-            Dim LogVal As New System.Xml.XmlTextWriter(m_NomefileLOG, Encoding.UTF8)
+            LogVal = New System.Xml.XmlTextWriter(m_NomefileLOG, Encoding.UTF8)
 
             ' The validator is built from UNIEMens.xsd. Validate returns False when the file does
             ' not conform, writing its findings through the log writer.
@@ -902,6 +903,7 @@ Public Class Util_GestDM10
             If Not m_VV Is Nothing Then
                 m_VV.Dispose()
             End If
+            If Not LogVal Is Nothing Then LogVal.Close()
         End Try
         Me.Refresh()
     End Function
@@ -914,6 +916,7 @@ Public Class Util_GestDM10
     Private Function ImpostaTCTL() As Boolean
         Dim dir_Root As String = AppDomain.CurrentDomain.BaseDirectory
         Dim NomeFileXSLT As String = IO.Path.Combine(dir_Root, "Controlli\XSLT\UNIEMens_TCTL.xslt")
+        Dim xslt As XmlWriter = Nothing
         Try
 
             Dim SettaggiScrittura As XmlWriterSettings = New XmlWriterSettings
@@ -923,7 +926,7 @@ Public Class Util_GestDM10
             SettaggiScrittura.OmitXmlDeclaration = False
             SettaggiScrittura.Encoding = Encoding.UTF8
 
-            Dim xslt As XmlWriter = XmlWriter.Create(m_NomeFileTCTL, SettaggiScrittura)
+            xslt = XmlWriter.Create(m_NomeFileTCTL, SettaggiScrittura)
 
 
             m_TR = New Validatore.New2005.Transform(NomeFileXSLT)
@@ -946,6 +949,7 @@ Public Class Util_GestDM10
             If Not m_TR Is Nothing Then
                 m_TR.Dispose()
             End If
+            If Not xslt Is Nothing Then xslt.Close()
 
         End Try
         Me.Refresh()
@@ -1222,6 +1226,7 @@ Public Class Util_GestDM10
     ''' </summary>
     Private Function InserisciCarContr_Uni() As Boolean
 
+        Dim xslt As XmlWriter = Nothing
         Try
 
             Dim SettaggiScrittura As XmlWriterSettings = New XmlWriterSettings
@@ -1231,7 +1236,7 @@ Public Class Util_GestDM10
             SettaggiScrittura.OmitXmlDeclaration = False
             SettaggiScrittura.Encoding = Encoding.UTF8
 
-            Dim xslt As XmlWriter = XmlWriter.Create(m_NomefileCC, SettaggiScrittura)
+            xslt = XmlWriter.Create(m_NomefileCC, SettaggiScrittura)
 
             m_TR = New Validatore.New2005.Transform(m_NomefileXSLTCC_Local)
             If Not IsNothing(m_TR) Then
@@ -1254,6 +1259,7 @@ Public Class Util_GestDM10
             If Not m_TR Is Nothing Then
                 m_TR.Dispose()
             End If
+            If Not xslt Is Nothing Then xslt.Close()
 
         End Try
 
@@ -1300,7 +1306,7 @@ Public Class Util_GestDM10
         Dim dataOggi As XSLTArgument
         Dim parametersObj As New XsltArgumentList
         Dim versione As String
-        Dim LogVal As XmlWriter
+        Dim LogVal As XmlWriter = Nothing
 
 
         versione = ConfigurationManager.AppSettings.Get("versione")
@@ -1329,8 +1335,11 @@ Public Class Util_GestDM10
                 If m_TR.TransformXML(m_NomefileCC, LogVal, parametersObj) Then
                     LogVal.Flush()
                     LogVal.Close()
+                    LogVal = Nothing
 
                     Ris = PresentiErrori(m_NomefileLOG)
+                Else
+                    Ris = 3
                 End If
             End If
 
@@ -1343,6 +1352,7 @@ Public Class Util_GestDM10
             If Not m_TR Is Nothing Then
                 m_TR.Dispose()
             End If
+            If Not LogVal Is Nothing Then LogVal.Close()
         End Try
         Return Ris
     End Function
@@ -1564,8 +1574,8 @@ Public Class Util_GestDM10
     ''' <summary>
     ''' Starts the pipeline once: the button is hidden and the checkbox locked. With the checkbox
     ''' checked (the default), existing contribution data is first stripped from the input file, so
-    ''' phase 2 fetches codes for every position. Exceptions from that step are ignored, and
-    ''' validation starts anyway on whatever the file then holds.
+    ''' phase 2 fetches codes for every position. An error in that step stops the run and is shown
+    ''' in the message label.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         btnOK.Visible = False
@@ -1578,7 +1588,9 @@ Public Class Util_GestDM10
             End If
 
         Catch ex As Exception
-
+            m_MsgERR = Err.Description
+            DisplayFase(0, 2)
+            Exit Sub
         End Try
 
         Elaborazione(1)
