@@ -80,7 +80,7 @@ Public Class GestGravita
         sNomeFileErrori = Path.Combine(sPath, "Temp\LogErrDM10.html")
         nomeXslt = Path.Combine(sPath, "Controlli\XSLT\LogErrDM10.xslt")
         idx = 0
-        Dim myWriter As XmlWriter
+        Dim myWriter As XmlWriter = Nothing
 
         Dim myXslArg As XsltArgumentList = New XsltArgumentList
         Cursor.Current = Cursors.WaitCursor
@@ -128,6 +128,8 @@ Public Class GestGravita
             End If
         Catch exc As Exception
             MsgBox("errore n." & Err.Number & "Err.Description: " & Err.Description & "Err.Source : " & Err.Source & "Err.HelpFile : " & Err.HelpFile, MsgBoxStyle.Critical)
+        Finally
+            If Not IsNothing(myWriter) Then myWriter.Close()
         End Try
     End Function
 

@@ -68,7 +68,7 @@ Public Class HelpErrori
         Dim settings As System.Xml.Xsl.XsltSettings =
         New XsltSettings(False, True)
         Dim viewSettings As System.Xml.XmlReaderSettings = New XmlReaderSettings()
-        Dim appOutputWriter As System.Xml.XmlWriter
+        Dim appOutputWriter As System.Xml.XmlWriter = Nothing
 
         settings.EnableScript = True
 
@@ -106,6 +106,8 @@ Public Class HelpErrori
                    "Err.Source : " & Err.Source & "Err.HelpFile : " & Err.HelpFile, _
                    MsgBoxStyle.Critical)
             m_bContinua = False
+        Finally
+            If Not IsNothing(appOutputWriter) Then appOutputWriter.Close()
         End Try
 
     End Function
