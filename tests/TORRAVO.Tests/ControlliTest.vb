@@ -77,16 +77,18 @@ Public Class ControlliTest
     ''' <summary>
     ''' Job 6: DatiRiassuntivi on UNiEMens.xml made from DM10 + EMens counts the positions, and
     ''' "Visualizza" shows the summary (Log phase 2, LogDistinta.xslt): sender, companies,
-    ''' positions and totals.
+    ''' positions and totals. With every sender field filled, no warning is shown.
     ''' </summary>
     <Fact>
     Public Sub Job6_DatiRiassuntivi_Distinta()
         Dim uni As String = Dati.Unisci(Dati.DM10XML(Dati.Percorso("DM10_OK.txt")), Dati.TCTL(Dati.Percorso("EMens_OK.xml"), "EMENS_TCTL.xslt"))
         Dim sPosizioni As String = "", sPagina As String = ""
+        Dim bAvviso As Boolean = True
         Using g As New GuidaMaschere
             g.Passo(Of TORRAVO.DatiRiassuntivi)(
                 Sub(f)
                     sPosizioni = f.TxtPosContr.Text
+                    bAvviso = f.lblMsgInit.Visible
                     f.btnVis.PerformClick()
                     f.Enabled = True
                     f.btnEsc.PerformClick()
@@ -100,6 +102,7 @@ Public Class ControlliTest
             Assert.Empty(g.Errori)
         End Using
         Assert.Equal("2", sPosizioni)
+        Assert.False(bAvviso)
         Assert.Contains("Ragione sociale mittente" & vbTab & "STUDIO ROSSI SRL", sPagina)
         Assert.Contains("Posizioni contributive" & vbTab & "2", sPagina)
         Assert.Contains("Totale somme a debito (quadro B)" & vbTab & "4200", sPagina)

@@ -35,6 +35,40 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
+    ''' Job 5: in GestEMens "SI" opens SceltaTipoElab; an XML file whose root is neither
+    ''' DenunceMensili nor DenunceRetributiveMensili is refused, and "Ritorno" brings back the SI/NO
+    ''' buttons instead of taking that file as the DM10.
+    ''' </summary>
+    <Fact>
+    Public Sub SceltaTipoElab_XmlDiAltroTipo_Rifiutato()
+        Dim emens As String = AiutoProve.Copia("EMens_OK.xml")
+        AiutoProve.Cartella("EMens_Val")
+        Dim bSI As Boolean
+        Dim sMsg As String = ""
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.GestEMens)(
+                Sub(f)
+                    f.btnOK_EM.PerformClick()
+                    f.btnSI_EM.PerformClick()
+                    f.Enabled = True
+                    bSI = f.btnSI_EM.Visible
+                    f.Dispose()
+                End Sub)
+            g.Passo(Of TORRAVO.SceltaTipoElab)(
+                Sub(f)
+                    f.txtNomeFile.Text = Path.Combine(AiutoProve.Base, "Controlli", "XML", "Errori.xml")
+                    f.btnOK.PerformClick()
+                    sMsg = f.lblMsgErr.Text
+                    f.btnEsci.PerformClick()
+                End Sub)
+            Call New TORRAVO.GestEMens().Display(emens)
+            Assert.Empty(g.Errori)
+        End Using
+        Assert.Equal("Non è stato possibile determinare la tipologia del file", sMsg)
+        Assert.True(bSI)
+    End Sub
+
+    ''' <summary>
     ''' Jobs 12 and 9: on resizing, the browser stays at the top left of the window, not at the
     ''' window's position on the screen (Me.Left, Me.Top).
     ''' </summary>
@@ -196,6 +230,26 @@ Public Class SlipTest
             Assert.Empty(g.Errori)
         End Using
         Assert.StartsWith("Numero autorizzazione assente: la riga del quadro F", sAiuto)
+    End Sub
+
+    ''' <summary>
+    ''' Job 14: an F row with ordinary hours, saved with the extraordinary option, keeps only the
+    ''' extraordinary hours.
+    ''' </summary>
+    <Fact>
+    Public Sub RigaQF_DaOrdinarieAStraordinarie_UnSoloTipoDiOre()
+        Dim rf As New TORRAVO.RigaQF(1, "701234567890", 8, 0)
+        Using g As New GuidaMaschere
+            g.Passo(Of TORRAVO.Util_RigaQF)(
+                Sub(f)
+                    f.rbtStraordinaria.Checked = True
+                    f.btnOK.PerformClick()
+                End Sub)
+            Call New TORRAVO.Util_RigaQF().Display(rf, False)
+            Assert.Empty(g.Errori)
+        End Using
+        Assert.Equal(0, rf.OreOrdQF)
+        Assert.Equal(8, rf.OreStraordQF)
     End Sub
 
 End Class
