@@ -18,7 +18,7 @@ Public Class ControlliTest
     End Function
 
     ''' <summary>
-    ''' Job 2: GestEMens "Continua" (without ShowDialog: CartelleOK_EM and the button's handler are
+    ''' GestEMens "Continua" (without ShowDialog: CartelleOK_EM and the button's handler are
     ''' called). The valid EMens, normalised, goes to EMens_Val\&lt;name&gt;_EMensOK.xml; the wrong
     ''' one does not, and Temp\LogVal.xml reports its errors.
     ''' </summary>
@@ -48,7 +48,7 @@ Public Class ControlliTest
     End Sub
 
     ''' <summary>
-    ''' Job 3: an .INPS package made by Security.GeneraEMens goes through GestEMens_Zip (signature,
+    ''' An .INPS package made by Security.GeneraEMens goes through GestEMens_Zip (signature,
     ''' extraction, EMENS_TCTL, EMens.xsd) up to EMens_Val\&lt;name&gt;_EMensOK.xml.
     ''' </summary>
     <Fact>
@@ -75,12 +75,12 @@ Public Class ControlliTest
     End Sub
 
     ''' <summary>
-    ''' Job 6: DatiRiassuntivi on UNiEMens.xml made from DM10 + EMens counts the positions, and
+    ''' DatiRiassuntivi on UNiEMens.xml made from DM10 + EMens counts the positions, and
     ''' "Visualizza" shows the summary (Log phase 2, LogDistinta.xslt): sender, companies,
     ''' positions and totals. With every sender field filled, no warning is shown.
     ''' </summary>
     <Fact>
-    Public Sub Job6_DatiRiassuntivi_Distinta()
+    Public Sub DatiRiassuntivi_Distinta()
         Dim uni As String = Dati.Unisci(Dati.DM10XML(Dati.Percorso("DM10_OK.txt")), Dati.TCTL(Dati.Percorso("EMens_OK.xml"), "EMENS_TCTL.xslt"))
         Dim sPosizioni As String = "", sPagina As String = ""
         Dim bAvviso As Boolean = True

@@ -13,12 +13,12 @@ Imports Xunit
 Public Class ControlliUniEMensTest
 
     ''' <summary>
-    ''' Job 7: the valid return passes the four phases of GestUniEMens; phase 4 writes
+    ''' The valid return passes the four phases of GestUniEMens; phase 4 writes
     ''' Temp\&lt;name&gt;_OK.xml with the versions (UniEMens_Output) and the package in output\.
     ''' The panel lies inside the form (under Mono too).
     ''' </summary>
     <Fact>
-    Public Sub Job7_GestUniEMens_DenunciaValida_Impacchettata()
+    Public Sub GestUniEMens_DenunciaValida_Impacchettata()
         Dim uni As String = AiutoProve.Copia("CtlUniEMens_OK.xml")
         Dim sControllo As String = ""
         Dim bPannelloNellaFinestra As Boolean
@@ -52,12 +52,12 @@ Public Class ControlliUniEMensTest
     End Sub
 
     ''' <summary>
-    ''' Job 9: forceable errors (gravita 2, context DM10-Quadro) suspend phase 3; LogGravita lists
+    ''' Forceable errors (gravita 2, context DM10-Quadro) suspend phase 3; LogGravita lists
     ''' them, GestGravita shows those of the DM10 (LogErrDM10) with its buttons inside the form, and
     ''' "Forza DM10" writes &lt;cc&gt;_Forz.xml, which phase 4 packages under the name _FZ_.
     ''' </summary>
     <Fact>
-    Public Sub Job9_ErroriForzabili_GestGravitaForzaIlDM10()
+    Public Sub ErroriForzabili_GestGravitaForzaIlDM10()
         Dim uni As String = AiutoProve.Copia("CtlUniEMens_KO.xml")
         Dim sControllo As String = "", sPagina As String = "", sQuanti As String = ""
         Dim bPulsantiNellaFinestra As Boolean
@@ -102,9 +102,9 @@ Public Class ControlliUniEMensTest
         Assert.Single(Directory.GetFiles(AiutoProve.Cartella("output"), "CtlUniEMens_KO_FZ_*.INPSu1"))
     End Sub
 
-    ''' <summary>Job 12: HelpErrori shows Errori.xml through HelpErrori.xslt.</summary>
+    ''' <summary>HelpErrori shows Errori.xml through HelpErrori.xslt.</summary>
     <Fact>
-    Public Sub Job12_HelpErrori_MostraICodici()
+    Public Sub HelpErrori_MostraICodici()
         Dim sPagina As String = ""
         AiutoProve.Cartella("Temp")
         Using g As New GuidaMaschere
@@ -121,13 +121,13 @@ Public Class ControlliUniEMensTest
     End Sub
 
     ''' <summary>
-    ''' Job 13: a valid flat DM10 without the sender record passes phases 1-3 of Util_GestDM10 and
+    ''' A valid flat DM10 without the sender record passes phases 1-3 of Util_GestDM10 and
     ''' "Continua" writes &lt;name&gt;_OK&lt;ext&gt; beside it: the same 120-column records, which
     ''' cFlat_XML reads again, after a sender record from which phase 4 has removed the placeholders
     ''' Util_SceltaFile put in (tax code XYZABC80A01H501K, company name, office).
     ''' </summary>
     <Fact>
-    Public Sub Job13_ControlloDM_GeneraIlDM10Piatto()
+    Public Sub ControlloDM_GeneraIlDM10Piatto()
         Dim flat As String = AiutoProve.Copia("CtlDM10_OK.txt")
         File.WriteAllText(flat, String.Join(vbCrLf, File.ReadAllLines(flat).Skip(1)) & vbCrLf)
         Dim sControllo As String = ""
@@ -157,12 +157,12 @@ Public Class ControlliUniEMensTest
     End Sub
 
     ''' <summary>
-    ''' Job 14: from Util_GestDM10 "Gestione DM10" the DM10 is corrected in Util_ModifDM10: the rows
+    ''' From Util_GestDM10 "Gestione DM10" the DM10 is corrected in Util_ModifDM10: the rows
     ''' of quadri B, D and F are numbered and shown, a new B row takes the next number, and
     ''' "Ricontrolla" runs phase 3 again on the corrected file, now without errors.
     ''' </summary>
     <Fact>
-    Public Sub Job14_ModificaDM10_NumeraLeRigheERicontrolla()
+    Public Sub ModificaDM10_NumeraLeRigheERicontrolla()
         Dim flat As String = AiutoProve.Copia("CtlDM10_KO.txt")
         Dim righe As New List(Of String)
         Dim sControllo As String = ""

@@ -76,7 +76,7 @@ Public Class FormLogTest
         File.Delete(sLog)
     End Sub
 
-    ''' <summary>Job 8: AzSenzaCC lists the positions without CSC; "continua" goes on.</summary>
+    ''' <summary>AzSenzaCC lists the positions without CSC; "continua" goes on.</summary>
     <Fact>
     Public Sub AzSenzaCC_ElencaLePosizioniSenzaCSC()
         Dim sFile As String = FileTemp(UniEMens)
@@ -98,7 +98,7 @@ Public Class FormLogTest
     End Sub
 
     ''' <summary>
-    ''' Job 10: GestConn (from Utilita') writes Conn.xml; GestAmbiente.Init creates the working
+    ''' GestConn (from Utilita') writes Conn.xml; GestAmbiente.Init creates the working
     ''' folders and applies the connection parameters as the proxy.
     ''' </summary>
     <Fact>

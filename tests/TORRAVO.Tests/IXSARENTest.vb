@@ -11,7 +11,7 @@ Imports Xunit
 <Collection("Cartelle dell'eseguibile")>
 Public Class IXSARENTest
 
-    ''' <summary>Job 4: the valid flat DM10 becomes XML, the one with an unknown record does not.</summary>
+    ''' <summary>The valid flat DM10 becomes XML, the one with an unknown record does not.</summary>
     <Fact>
     Public Sub CreaFileXML_DM10ValidoENonValido()
         Dim dm As String = Dati.DM10XML(Dati.Percorso("DM10_OK.txt"))
@@ -31,7 +31,7 @@ Public Class IXSARENTest
     End Sub
 
     ''' <summary>
-    ''' Job 5: DM10 and normalised EMens merged into UNiEMens.xml, valid for UNIEMens.xsd: one
+    ''' DM10 and normalised EMens merged into UNiEMens.xml, valid for UNIEMens.xsd: one
     ''' Azienda (same tax code and month) with the DM10's two positions and the EMens data.
     ''' </summary>
     <Fact>

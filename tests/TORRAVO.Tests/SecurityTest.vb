@@ -22,12 +22,12 @@ Public Class SecurityTest
     End Function
 
     ''' <summary>
-    ''' Job 11: Utility "Distinta" on a .INPSu1 package, as Index opens it (the environment not yet
+    ''' Utility "Distinta" on a .INPSu1 package, as Index opens it (the environment not yet
     ''' prepared): the signature is checked, the content is decrypted into Temp and its summary is
     ''' shown (Log phase 2).
     ''' </summary>
     <Fact>
-    Public Sub Job11_Utility_DistintaDelPacchetto()
+    Public Sub Utility_DistintaDelPacchetto()
         Dim pacchetto As String = CreaPacchetto()
         Dim sMsg As String = "", sPagina As String = ""
         Using g As New GuidaMaschere

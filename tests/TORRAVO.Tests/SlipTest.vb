@@ -10,7 +10,7 @@ Imports Xunit
 Public Class SlipTest
 
     ''' <summary>
-    ''' Job 5: in GestDM10Flat "SI" opens SceltaTipoElab; "Ritorno" without a choice must bring back
+    ''' In GestDM10Flat "SI" opens SceltaTipoElab; "Ritorno" without a choice must bring back
     ''' the SI/NO buttons (TipoFile left Nothing made TipoFile.Trim throw).
     ''' </summary>
     <Fact>
@@ -35,7 +35,7 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 5: in GestEMens "SI" opens SceltaTipoElab; an XML file whose root is neither
+    ''' In GestEMens "SI" opens SceltaTipoElab; an XML file whose root is neither
     ''' DenunceMensili nor DenunceRetributiveMensili is refused, and "Ritorno" brings back the SI/NO
     ''' buttons instead of taking that file as the DM10.
     ''' </summary>
@@ -69,7 +69,7 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Jobs 12 and 9: on resizing, the browser stays at the top left of the window, not at the
+    ''' On resizing, the browser stays at the top left of the window, not at the
     ''' window's position on the screen (Me.Left, Me.Top).
     ''' </summary>
     <Fact>
@@ -101,7 +101,7 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 13: with a blocking DM10 error (unknown code, gravita 3) and a forceable one, LogGravita
+    ''' With a blocking DM10 error (unknown code, gravita 3) and a forceable one, LogGravita
     ''' lists both, and neither accepting it nor checking again after "Gestione DM10" without a
     ''' correction enables Continua (PresentiErroriBloccanti must read the log, not the return).
     ''' </summary>
@@ -146,7 +146,7 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 14: Util_ModifDM10 loads Riga68NumDip into its box and keeps it when the DM10 is
+    ''' Util_ModifDM10 loads Riga68NumDip into its box and keeps it when the DM10 is
     ''' confirmed, and reads the date of enforceability back as DD/MM/YYYY, as it shows it, in any
     ''' culture.
     ''' </summary>
@@ -178,7 +178,7 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 14: in the B and D row editors a code typed in lower case is upper-cased before it is
+    ''' In the B and D row editors a code typed in lower case is upper-cased before it is
     ''' kept, so "Forza" saves the row instead of running the checks again.
     ''' </summary>
     <Fact>
@@ -210,7 +210,7 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 14: the help of an F row error is looked up in Errori.xml by error code (not by NumAut),
+    ''' The help of an F row error is looked up in Errori.xml by error code (not by NumAut),
     ''' so the full help text shows.
     ''' </summary>
     <Fact>
@@ -233,7 +233,7 @@ Public Class SlipTest
     End Sub
 
     ''' <summary>
-    ''' Job 14: an F row with ordinary hours, saved with the extraordinary option, keeps only the
+    ''' An F row with ordinary hours, saved with the extraordinary option, keeps only the
     ''' extraordinary hours.
     ''' </summary>
     <Fact>
