@@ -51,7 +51,7 @@ Public Class DatiRiassuntivi
     Private m_CFSoftwareHouse As String = ""
 
     ''' <summary>
-    ''' cstFaseDistinta has the same value, 2, that btnVis_Click passes to Log.Display.
+    ''' btnVis_Click passes cstFaseDistinta to Log.Display.
     ''' </summary>
     Private Const cstFaseValidazione As Integer = 1
     Private Const cstFaseDistinta As Integer = 2
@@ -152,7 +152,7 @@ Public Class DatiRiassuntivi
     ''' </summary>
     Private Function EffettuaBinding() As Boolean
 
-        Dim tNodiAz As XmlNodeList
+        Dim tNodi As XmlNodeList
 
         Dim XNode As XmlNode
         Dim Result As Boolean = True
@@ -278,16 +278,16 @@ Public Class DatiRiassuntivi
                 ' The // queries count matching elements at any depth in the whole document. For
                 ' example, three Azienda elements anywhere give 3, and a document with none shows
                 ' 0.
-                tNodiAz = m_XDomUNIEmens.SelectNodes("//Azienda")
-                TxtTotAz.Text = tNodiAz.Count
-                tNodiAz = m_XDomUNIEmens.SelectNodes("//PosContributiva")
-                TxtPosContr.Text = tNodiAz.Count
-                tNodiAz = m_XDomUNIEmens.SelectNodes("//ListaCollaboratori/Collaboratore")
-                TxtCollab.Text = tNodiAz.Count
-                tNodiAz = m_XDomUNIEmens.SelectNodes("//DM10")
-                TxtTotDM10.Text = tNodiAz.Count
-                tNodiAz = m_XDomUNIEmens.SelectNodes("//DenunciaIndividuale")
-                TxtTotDen.Text = tNodiAz.Count
+                tNodi = m_XDomUNIEmens.SelectNodes("//Azienda")
+                TxtTotAz.Text = tNodi.Count
+                tNodi = m_XDomUNIEmens.SelectNodes("//PosContributiva")
+                TxtPosContr.Text = tNodi.Count
+                tNodi = m_XDomUNIEmens.SelectNodes("//ListaCollaboratori/Collaboratore")
+                TxtCollab.Text = tNodi.Count
+                tNodi = m_XDomUNIEmens.SelectNodes("//DM10")
+                TxtTotDM10.Text = tNodi.Count
+                tNodi = m_XDomUNIEmens.SelectNodes("//DenunciaIndividuale")
+                TxtTotDen.Text = tNodi.Count
 
             Else
                 Result = False
@@ -324,7 +324,7 @@ Public Class DatiRiassuntivi
     '' congruenza interna
     Private Function ControlliOK() As Boolean
         Dim cartellaCorrente As String
-        Dim FileSiapEMens As String
+        Dim cartellaUniEMens As String
         Dim indice As Integer = 0
         Dim Result As Boolean = True
         Dim msgErr As String
@@ -352,20 +352,20 @@ Public Class DatiRiassuntivi
                 cartellaCorrente = System.AppDomain.CurrentDomain.BaseDirectory
 
                 'Set del percorso dei file UniEMens
-                FileSiapEMens = Path.Combine(cartellaCorrente, "UNIEMens_Unif")
+                cartellaUniEMens = Path.Combine(cartellaCorrente, "UNIEMens_Unif")
 
-                If Directory.Exists(FileSiapEMens) Then
+                If Directory.Exists(cartellaUniEMens) Then
                     ' Only the file-name part of the box is kept, and its extension is replaced by
                     ' xml. For example, UNI0124 and C:\TMP\UNI0124.TXT both become
                     ' UNIEMens_Unif\UNI0124.xml under the executable folder. The folder is never
                     ' created here, so a missing folder is an error.
                     nomeFileUniEMens = Path.GetFileName(txtNomeFile.Text)
-                    m_NomeFileUniEMens = Path.Combine(FileSiapEMens, Path.ChangeExtension(nomeFileUniEMens, "xml"))
+                    m_NomeFileUniEMens = Path.Combine(cartellaUniEMens, Path.ChangeExtension(nomeFileUniEMens, "xml"))
 
                 Else
                     Result = False
 
-                    msgErr = "Cartella di appoggio " & FileSiapEMens & " assente"
+                    msgErr = "Cartella di appoggio " & cartellaUniEMens & " assente"
                     indice = indice + 1
                     CaricaErrori(indice, msgErr)
 
@@ -813,16 +813,13 @@ Public Class DatiRiassuntivi
 
     Private Function CF_OK(ByVal cf As String) As Boolean
 
-        Dim Result As Boolean
-
         ' Validity comes from the Esatto result after the code is assigned; a new instance is made
         ' on every call.
-        Dim m_codFisc As New INPSTOOLS.CodiceFiscale
+        Dim codFisc As New INPSTOOLS.CodiceFiscale
 
-        m_codFisc.CodiceFiscale = cf
-        Result = m_codFisc.Esatto
+        codFisc.CodiceFiscale = cf
 
-        Return Result
+        Return codFisc.Esatto
 
     End Function
 
@@ -840,9 +837,9 @@ Public Class DatiRiassuntivi
         Cursor.Current = Cursors.WaitCursor
 
         VisDistinta.Text = "INPS  - UNIEMENS         Distinta del contenuto del file  " & m_NomeFileSorgente
-        ' Shows the Log form for the source file, not the edited output, passing 2 and an empty
-        ' string as the further arguments.
-        VisDistinta.Display(m_NomeFileSorgente, 2, "")
+        ' Shows the Log form for the source file, not the edited output, passing cstFaseDistinta
+        ' and an empty string.
+        VisDistinta.Display(m_NomeFileSorgente, cstFaseDistinta, "")
         If Not (VisDistinta Is Nothing) Then
             VisDistinta = Nothing
         End If
