@@ -114,7 +114,6 @@ Public Class GestDM10Flat
     ''' </summary>
     Public Function Display(ByVal NomeDMFlat As String, Optional ByVal NomeFileEMens As String = "") As Boolean
         Display = True
-        Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
         m_bDaErrore = False
         m_NomeFileEMens = NomeFileEMens
         m_NomeFileDM10_FLAT = NomeDMFlat
@@ -167,7 +166,7 @@ Public Class GestDM10Flat
             Cursor.Current = Cursors.Default
         Catch ex As Exception
             m_bDaErrore = True
-            m_Msg_DM = Err.Description.ToString
+            m_Msg_DM = Err.Description
             Select Case idfase
                 Case 0
                     DisplayFase_DM(0, 2)
@@ -215,23 +214,23 @@ Public Class GestDM10Flat
         Dim FileTarget As String
         Dim s As String
 
-        Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim FileNoExist As String = ""
+        Dim DirExeCorrente As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim Diagnostica As String = ""
         Dim NomePathFileLog As String
         Dim CartellaValida As Boolean
         Dim FileName As String
         Try
 
-            m_DirTemp_DM = IO.Path.Combine(msgpath, "Temp")
+            m_DirTemp_DM = IO.Path.Combine(DirExeCorrente, "Temp")
             FileExist = IO.Directory.Exists(m_DirTemp_DM)
             If FileExist = False Then
-                FileNoExist = "Cartelle di lavoro non trovate"
+                Diagnostica = "Cartelle di lavoro non trovate"
             Else
                 FileExist = IO.File.Exists(m_NomeFileDM10_FLAT)
             End If
             If FileExist = False Then
-                If FileNoExist = "" Then
-                    FileNoExist = "File: " & m_NomeFileDM10_FLAT & " non trovato"
+                If Diagnostica = "" Then
+                    Diagnostica = "File: " & m_NomeFileDM10_FLAT & " non trovato"
                 End If
             Else
                 m_NomeFileLog = m_DirTemp_DM & "\LogVal.xml"
@@ -247,7 +246,7 @@ Public Class GestDM10Flat
 
             End If
 
-            m_Msg_DM = FileNoExist
+            m_Msg_DM = Diagnostica
             CartelleOK_DM = FileExist
 
 
@@ -503,38 +502,38 @@ Public Class GestDM10Flat
         Dim FileSource As String
         Dim FileTarget As String
         Dim s As String
-        Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim FileNoExist As String = ""
+        Dim DirExeCorrente As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim Diagnostica As String = ""
         Dim NomePathFileLog As String
         Dim CartellaValida As Boolean
         Dim FileName As String
         Try
-            m_DirTemp_EM = IO.Path.Combine(msgpath, "Temp")
-            m_DirValidati = IO.Path.Combine(msgpath, "EMens_Val")
+            m_DirTemp_EM = IO.Path.Combine(DirExeCorrente, "Temp")
+            m_DirValidati = IO.Path.Combine(DirExeCorrente, "EMens_Val")
             FileExist = IO.Directory.Exists(m_DirTemp_EM)
             If FileExist = True Then
                 FileExist = IO.Directory.Exists(m_DirValidati)
             Else
-                FileNoExist = "Cartelle di lavoro non trovate"
+                Diagnostica = "Cartelle di lavoro non trovate"
             End If
             If FileExist = False Then
-                If FileNoExist = "" Then
-                    FileNoExist = "Cartelle di lavoro non trovate"
+                If Diagnostica = "" Then
+                    Diagnostica = "Cartelle di lavoro non trovate"
                 End If
             Else
                 FileExist = IO.File.Exists(m_NomeFileEMens)
             End If
             If FileExist = False Then
-                If FileNoExist = "" Then
-                    FileNoExist = "File: " & m_NomeFileEMens & " non trovato"
+                If Diagnostica = "" Then
+                    Diagnostica = "File: " & m_NomeFileEMens & " non trovato"
                 End If
             Else
-                m_NomefileXSD_Local = IO.Path.Combine(msgpath, "Controlli\XSD\EMens.xsd")
+                m_NomefileXSD_Local = IO.Path.Combine(DirExeCorrente, "Controlli\XSD\EMens.xsd")
                 FileExist = IO.File.Exists(m_NomefileXSD_Local)
             End If
             If FileExist = False Then
-                If FileNoExist = "" Then
-                    FileNoExist = "File: " & m_NomefileXSD_Local & " non trovato"
+                If Diagnostica = "" Then
+                    Diagnostica = "File: " & m_NomefileXSD_Local & " non trovato"
                 End If
             Else
 
@@ -560,7 +559,7 @@ Public Class GestDM10Flat
                 If IO.File.Exists(m_NomeFileTCTL) Then IO.File.Delete(m_NomeFileTCTL)
             End If
 
-            m_Msg_EM = FileNoExist
+            m_Msg_EM = Diagnostica
             CartelleOK_EM = FileExist
 
 
@@ -725,23 +724,23 @@ Public Class GestDM10Flat
     ''' </summary>
     Private Function ImpostaTCTL_EM() As Boolean
         Dim FileXSLT As String
-        Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim LogWriter As Xml.XmlWriter = Nothing
-        FileXSLT = IO.Path.Combine(msgpath, "Controlli\XSLT\EMENS_TCTL.xslt")
+        Dim DirExeCorrente As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim wrtTCTL As Xml.XmlWriter = Nothing
+        FileXSLT = IO.Path.Combine(DirExeCorrente, "Controlli\XSLT\EMENS_TCTL.xslt")
         Try
             Dim WS As Xml.XmlWriterSettings = New Xml.XmlWriterSettings
             WS.Indent = True
             WS.IndentChars = (ChrW(9))
             WS.OmitXmlDeclaration = False
             WS.Encoding = System.Text.Encoding.UTF8
-            LogWriter = Xml.XmlWriter.Create(m_NomeFileTCTL, WS)
+            wrtTCTL = Xml.XmlWriter.Create(m_NomeFileTCTL, WS)
             m_TR = New Validatore.New2005.Transform(FileXSLT)
             If Not IsNothing(m_TR) Then
-                If m_TR.TransformXML(m_NomeFileEMens, LogWriter, Nothing) = True Then
+                If m_TR.TransformXML(m_NomeFileEMens, wrtTCTL, Nothing) = True Then
                     ImpostaTCTL_EM = True
                     ' Closing the writer flushes the output before SchemaOK reads the file.
-                    LogWriter.Close()
-                    LogWriter = Nothing
+                    wrtTCTL.Close()
+                    wrtTCTL = Nothing
                 Else
                     ImpostaTCTL_EM = False
                 End If
@@ -752,7 +751,7 @@ Public Class GestDM10Flat
             ImpostaTCTL_EM = False
         Finally
             If IsNothing(m_TR) = False Then m_TR.Dispose()
-            If LogWriter IsNot Nothing Then LogWriter.Close()
+            If wrtTCTL IsNot Nothing Then wrtTCTL.Close()
         End Try
         Me.Refresh()
     End Function
@@ -950,23 +949,23 @@ Public Class GestDM10Flat
     ''' </summary>
     Private Function ImpostaTCTL_Zip() As Boolean
         Dim FileXSLT As String
-        Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim LogWriter As Xml.XmlWriter = Nothing
-        FileXSLT = IO.Path.Combine(msgpath, "Controlli\XSLT\EMENS_TCTL.xslt")
+        Dim DirExeCorrente As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim wrtTCTL As Xml.XmlWriter = Nothing
+        FileXSLT = IO.Path.Combine(DirExeCorrente, "Controlli\XSLT\EMENS_TCTL.xslt")
         Try
             Dim WS As Xml.XmlWriterSettings = New Xml.XmlWriterSettings
             WS.Indent = True
             WS.IndentChars = (ChrW(9))
             WS.OmitXmlDeclaration = False
             WS.Encoding = System.Text.Encoding.UTF8
-            LogWriter = Xml.XmlWriter.Create(m_NomeFileTCTL_Zip, WS)
+            wrtTCTL = Xml.XmlWriter.Create(m_NomeFileTCTL_Zip, WS)
             m_TR = New Validatore.New2005.Transform(FileXSLT)
             If Not IsNothing(m_TR) Then
-                If m_TR.TransformXML(m_NomeFileEMens, LogWriter, Nothing) = True Then
+                If m_TR.TransformXML(m_NomeFileEMens, wrtTCTL, Nothing) = True Then
                     ImpostaTCTL_Zip = True
                     ' Closing flushes the output before SchemaOK_Zip reads it.
-                    LogWriter.Close()
-                    LogWriter = Nothing
+                    wrtTCTL.Close()
+                    wrtTCTL = Nothing
                 Else
                     ImpostaTCTL_Zip = False
                 End If
@@ -977,7 +976,7 @@ Public Class GestDM10Flat
             ImpostaTCTL_Zip = False
         Finally
             If IsNothing(m_TR) = False Then m_TR.Dispose()
-            If LogWriter IsNot Nothing Then LogWriter.Close()
+            If wrtTCTL IsNot Nothing Then wrtTCTL.Close()
         End Try
         Me.Refresh()
     End Function
@@ -991,15 +990,15 @@ Public Class GestDM10Flat
     Private Function FileDecriptato() As Boolean
         Dim ff As New Security
         Dim b As Boolean = False
-        Dim msgpath As String
+        Dim DirExeCorrente As String
         Dim WorkDir As String
         Dim s As String
         Dim filename As String
 
         WorkDir = IO.Path.GetDirectoryName(m_NomeFileEMEnsZip)
-        msgpath = AppDomain.CurrentDomain.BaseDirectory
+        DirExeCorrente = AppDomain.CurrentDomain.BaseDirectory
 
-        Dim m_DirTemp_WithZip As String = IO.Path.Combine(msgpath, "Temp")
+        Dim m_DirTemp_WithZip As String = IO.Path.Combine(DirExeCorrente, "Temp")
         Try
             ' The extracted XML is expected at Temp\<archive base name>.xml. m_NomeFileEMens
             ' switches to that path before any call, so later steps read the extracted copy.
@@ -1105,39 +1104,39 @@ Public Class GestDM10Flat
         Dim FileSource As String
         Dim FileTarget As String
         Dim s As String
-        Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
-        Dim FileNoExist As String = ""
+        Dim DirExeCorrente As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim Diagnostica As String = ""
         Dim NomePathFileLog As String
         Dim CartellaValida As Boolean
         Dim FileName As String
         Dim m_NomeFileOK As String
         Try
-            m_DirTemp_Zip = IO.Path.Combine(msgpath, "Temp")
-            m_DirValidati_Zip = IO.Path.Combine(msgpath, "EMens_Val")
+            m_DirTemp_Zip = IO.Path.Combine(DirExeCorrente, "Temp")
+            m_DirValidati_Zip = IO.Path.Combine(DirExeCorrente, "EMens_Val")
             FileExist = IO.Directory.Exists(m_DirTemp_Zip)
             If FileExist = True Then
                 FileExist = IO.Directory.Exists(m_DirValidati_Zip)
             Else
-                FileNoExist = "Cartelle di lavoro non trovate"
+                Diagnostica = "Cartelle di lavoro non trovate"
             End If
             If FileExist = False Then
-                If FileNoExist = "" Then
-                    FileNoExist = "Cartelle di lavoro non trovate"
+                If Diagnostica = "" Then
+                    Diagnostica = "Cartelle di lavoro non trovate"
                 End If
             Else
                 FileExist = IO.File.Exists(m_NomeFileEMEnsZip)
             End If
             If FileExist = False Then
-                If FileNoExist = "" Then
-                    FileNoExist = "File: " & m_NomeFileEMEnsZip & " non trovato"
+                If Diagnostica = "" Then
+                    Diagnostica = "File: " & m_NomeFileEMEnsZip & " non trovato"
                 End If
             Else
-                m_NomefileXSD_Local = IO.Path.Combine(msgpath, "Controlli\XSD\EMens.xsd")
+                m_NomefileXSD_Local = IO.Path.Combine(DirExeCorrente, "Controlli\XSD\EMens.xsd")
                 FileExist = IO.File.Exists(m_NomefileXSD_Local)
             End If
             If FileExist = False Then
-                If FileNoExist = "" Then
-                    FileNoExist = "File: " & m_NomefileXSD_Local & " non trovato"
+                If Diagnostica = "" Then
+                    Diagnostica = "File: " & m_NomefileXSD_Local & " non trovato"
                 End If
             Else
 
@@ -1157,7 +1156,7 @@ Public Class GestDM10Flat
                 m_NomeFileTCTL_Zip = IO.Path.Combine(m_DirTemp_Zip, s)
             End If
 
-            m_Msg_Zip = FileNoExist
+            m_Msg_Zip = Diagnostica
             CartelleOK_Zip = FileExist
 
 
@@ -1324,7 +1323,7 @@ Public Class GestDM10Flat
             Cursor.Current = Cursors.Default
         Catch ex As Exception
             m_bDaErrore = True
-            m_Msg_Uni = Err.Description.ToString
+            m_Msg_Uni = Err.Description
             Select Case idfase
                 Case 0
                     DisplayFase_Uni(0, 2)
@@ -1346,8 +1345,8 @@ Public Class GestDM10Flat
         Dim FileExist As Boolean
         Dim FileOk As Boolean
         Dim m_DirValidati_Uni As String
-        Dim FileNoExist As String = ""
-        Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim Diagnostica As String = ""
+        Dim DirExeCorrente As String = AppDomain.CurrentDomain.BaseDirectory
 
         FileExist = False
         Try
@@ -1355,28 +1354,28 @@ Public Class GestDM10Flat
             If System.IO.File.Exists(m_NomeFileDM10_XML) = True Then
                 FileExist = True
             Else
-                FileNoExist = "File: " & m_NomeFileDM10_XML & " non trovato"
+                Diagnostica = "File: " & m_NomeFileDM10_XML & " non trovato"
             End If
             If System.IO.File.Exists(m_NomeFileEMensOK) = True Then
                 FileExist = True
 
             Else
-                FileNoExist = FileNoExist & "File: " & m_NomeFileEMensOK & " non trovato"
+                Diagnostica = Diagnostica & "File: " & m_NomeFileEMensOK & " non trovato"
             End If
             FileOk = FileExist
 
             If FileOk = True Then
-                FileNoExist = ""
-                m_DirValidati_Uni = IO.Path.Combine(msgpath, "UNIEMens_Unif")
+                Diagnostica = ""
+                m_DirValidati_Uni = IO.Path.Combine(DirExeCorrente, "UNIEMens_Unif")
                 FileOk = IO.Directory.Exists(m_DirValidati_Uni)
-                ' FileNoExist was just cleared, so the folder message is set whenever the folder
+                ' Diagnostica was just cleared, so the folder message is set whenever the folder
                 ' is missing.
-                If FileOk = False And FileNoExist = "" Then
-                    FileNoExist = "Cartelle di lavoro non trovata"
+                If FileOk = False And Diagnostica = "" Then
+                    Diagnostica = "Cartelle di lavoro non trovata"
                 End If
             End If
 
-            m_Msg_Uni = FileNoExist
+            m_Msg_Uni = Diagnostica
             CartelleOK_Uni = FileOk
 
 
@@ -1400,11 +1399,11 @@ Public Class GestDM10Flat
     ''' </summary>
     Private Function UnisciFile_Uni() As Boolean
         Dim b As Boolean
-        Dim msgpath As String = AppDomain.CurrentDomain.BaseDirectory
+        Dim DirExeCorrente As String = AppDomain.CurrentDomain.BaseDirectory
         ' Built by concatenation rather than Path.Combine, so it relies on BaseDirectory ending
         ' with a path separator.
-        m_NomeFileUNIEMENS = msgpath & "UNIEMens_Unif\UNiEMens.xml"
-        Dim FileXSLT As String = IO.Path.Combine(msgpath, "Controlli\XSLT\DM_EM_UniEMens.xslt")
+        m_NomeFileUNIEMENS = DirExeCorrente & "UNIEMens_Unif\UNiEMens.xml"
+        Dim FileXSLT As String = IO.Path.Combine(DirExeCorrente, "Controlli\XSLT\DM_EM_UniEMens.xslt")
 
         Try
             m_Msg_Uni = ""
@@ -1437,24 +1436,24 @@ Public Class GestDM10Flat
     ''' disposes it and this form, which ends the modal dialog opened by Display.
     ''' </summary>
     Private Sub btnContinuaElab_Uni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnContinuaElab_Uni.Click
-        Dim m_NomeFileDM10 As String = ""
-        Dim m_NomeFileEM As String = ""
+        Dim NomeFileDM10 As String = ""
+        Dim NomeFileEMens As String = ""
         Dim DatiRiass As DatiRiassuntivi = New DatiRiassuntivi
         Try
             ' Prefers the plain EMens name. In the archive flow FileDecriptato has already
             ' replaced it with Temp\<archive name>.xml, so either branch gives the same base name,
             ' for example Apr.
             If m_NomeFileEMens <> "" Then
-                m_NomeFileEM = IO.Path.GetFileNameWithoutExtension(m_NomeFileEMens)
+                NomeFileEMens = IO.Path.GetFileNameWithoutExtension(m_NomeFileEMens)
             ElseIf m_NomeFileEMEnsZip <> "" Then
-                m_NomeFileEM = IO.Path.GetFileNameWithoutExtension(m_NomeFileEMEnsZip)
+                NomeFileEMens = IO.Path.GetFileNameWithoutExtension(m_NomeFileEMEnsZip)
             End If
             If m_NomeFileDM10_FLAT <> "" Then
-                m_NomeFileDM10 = IO.Path.GetFileNameWithoutExtension(m_NomeFileDM10_FLAT)
+                NomeFileDM10 = IO.Path.GetFileNameWithoutExtension(m_NomeFileDM10_FLAT)
             End If
             ' This form is hidden while the summary window is open.
             Me.Visible = False
-            DatiRiass.Display(m_NomeFileUNIEMENS, m_NomeFileDM10, m_NomeFileEM)
+            DatiRiass.Display(m_NomeFileUNIEMENS, NomeFileDM10, NomeFileEMens)
             If DatiRiass IsNot Nothing Then DatiRiass.Dispose()
             Me.Dispose()
         Catch ex As Exception
