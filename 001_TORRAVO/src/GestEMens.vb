@@ -664,7 +664,7 @@ Public Class GestEMens
             ' Exceptions rethrown by CartelleOK_DM or Flat_XML are drawn as the failure state of
             ' the running phase, with their description in m_Msg_DM.
             m_bDaErrore = True
-            m_Msg_DM = Err.Description.ToString()
+            m_Msg_DM = Err.Description
             Select Case idfase
                 Case 0
                     DisplayFase_DM(0, 2)
@@ -1037,7 +1037,7 @@ Public Class GestEMens
 
         Catch ex As Exception
             m_bDaErrore = True
-            m_Msg_Uni = Err.Description.ToString()
+            m_Msg_Uni = Err.Description
             Select Case idfase
                 Case 0
                     DisplayFase_Uni(0, 2)
