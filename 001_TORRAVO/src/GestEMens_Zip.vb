@@ -489,24 +489,24 @@ Partial Public Class GestEMens_Zip
         Else
             NomeFileDaValidare = m_NomeFileEMEns
         End If
-        Dim FileXMLCheck As XmlWriter = Nothing
+        Dim wrtLog As XmlWriter = Nothing
         Try
             ' The log writer is opened before the validator exists, so the log file is recreated
             ' even when validation throws.
-            FileXMLCheck = New XmlTextWriter(m_NomeFileLog, System.Text.Encoding.UTF8)
+            wrtLog = New XmlTextWriter(m_NomeFileLog, System.Text.Encoding.UTF8)
             '
             ' OGGETTO VALIDAZIONE
             m_VV = New Validatore.New2005.Validatore(m_NomefileXSD_Local)
             ' Validate receives the log writer and reports pass or fail. Errors go into the log
             ' that btnEsito_Click displays.
             If Not IsNothing(m_VV) Then
-                b_ok = m_VV.Validate(NomeFileDaValidare, FileXMLCheck)
+                b_ok = m_VV.Validate(NomeFileDaValidare, wrtLog)
                 '
                 If Not b_ok Then
                     ' Closing the writer on failure completes the log file before the user can
                     ' open it with the "Esito" button.
-                    FileXMLCheck.Close()
-                    FileXMLCheck = Nothing
+                    wrtLog.Close()
+                    wrtLog = Nothing
                     b_ok = False
                     '
                 Else
@@ -535,9 +535,9 @@ Partial Public Class GestEMens_Zip
                 ' failed or threw.
                 m_VV.Dispose()
             End If
-            If Not IsNothing(FileXMLCheck) Then
-                FileXMLCheck.Close()
-                FileXMLCheck = Nothing
+            If Not IsNothing(wrtLog) Then
+                wrtLog.Close()
+                wrtLog = Nothing
             End If
             '            
         End Try
@@ -563,7 +563,7 @@ Partial Public Class GestEMens_Zip
         Dim StartPath As String = System.AppDomain.CurrentDomain.BaseDirectory
         Dim PATH_XSLT As String = Path.Combine(StartPath, "Controlli\XSLT\EMENS_TCTL.xslt")
         '
-        Dim FileXMLTransform As XmlWriter = Nothing
+        Dim wrtTCTL As XmlWriter = Nothing
         Dim xmlSettings As XmlWriterSettings
         '
         xmlSettings = New XmlWriterSettings
@@ -578,15 +578,15 @@ Partial Public Class GestEMens_Zip
             ' Creating the writer creates or truncates the TCTL file before the transform runs, so
             ' a failed transform can leave a partial file behind. SchemaOK_Zip then validates the
             ' decrypted original instead.
-            FileXMLTransform = XmlWriter.Create(m_NomeFileTCTL_Zip, xmlSettings)
+            wrtTCTL = XmlWriter.Create(m_NomeFileTCTL_Zip, xmlSettings)
             m_TR = New Validatore.New2005.Transform(PATH_XSLT)
             If Not IsNothing(m_TR) Then
                 ' On success the writer is closed here so the TCTL file is complete before
                 ' SchemaOK_Zip opens it for validation.
-                If m_TR.TransformXML(m_NomeFileEMEns, FileXMLTransform, Nothing) Then
+                If m_TR.TransformXML(m_NomeFileEMEns, wrtTCTL, Nothing) Then
                     ImpostaTCTL_Zip = True
-                    FileXMLTransform.Close()
-                    FileXMLTransform = Nothing
+                    wrtTCTL.Close()
+                    wrtTCTL = Nothing
                 Else
                     ImpostaTCTL_Zip = False
                 End If
@@ -600,9 +600,9 @@ Partial Public Class GestEMens_Zip
             If Not IsNothing(m_TR) Then
                 m_TR.Dispose()
             End If
-            If Not IsNothing(FileXMLTransform) Then
-                FileXMLTransform.Close()
-                FileXMLTransform = Nothing
+            If Not IsNothing(wrtTCTL) Then
+                wrtTCTL.Close()
+                wrtTCTL = Nothing
             End If
         End Try
         Me.Refresh()
@@ -618,13 +618,11 @@ Partial Public Class GestEMens_Zip
     Private Function FileDecriptato() As Boolean
         Dim oSicurezza As Security
         Dim bOK As Boolean
-        Dim FF As String
         Dim StartPath As String
         Dim DirTemp As String
         '
         oSicurezza = New Security
         bOK = False
-        FF = Path.GetDirectoryName(m_NomeFileEmensZip)
         StartPath = System.AppDomain.CurrentDomain.BaseDirectory
         DirTemp = Path.Combine(StartPath, "Temp")
         Try
@@ -745,15 +743,15 @@ Partial Public Class GestEMens_Zip
     ''' </summary>
     Private Sub btnEsito_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEsito_Zip.Click
         '
-        Dim Sform As Log
+        Dim fLog As Log
         '
-        Sform = New Log
+        fLog = New Log
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        Sform.Text = "INPS - UNIEMENS     Visualizzazione errori presenti nel file " & m_NomeFileEmens
+        fLog.Text = "INPS - UNIEMENS     Visualizzazione errori presenti nel file " & m_NomeFileEmens
         ' Display is called before Dispose, and the shown code relies on it returning only when
         ' the log view is closed.
-        Sform.Display(m_NomeFileLog, 1, "")
-        If Not Sform Is Nothing Then Sform.Dispose()
+        fLog.Display(m_NomeFileLog, 1, "")
+        If Not fLog Is Nothing Then fLog.Dispose()
         System.Windows.Forms.Cursor.Current = Cursors.Default
         '
     End Sub
@@ -798,7 +796,7 @@ Partial Public Class GestEMens_Zip
             ' The description is stored in m_Msg_DM so that DisplayFase_DM puts it on the result
             ' panel in preference to the generic text.
             m_bDaErrore = True
-            m_Msg_DM = Err.Description.ToString
+            m_Msg_DM = Err.Description
             Select Case idfase
                 Case 0
                     DisplayFase_DM(0, 2)
@@ -1153,7 +1151,7 @@ Partial Public Class GestEMens_Zip
             m_bDaErrore = True
             ' The exception text goes to m_Msg_Uni so the failure state shows it instead of the
             ' generic "files not found" text.
-            m_Msg_Uni = Err.Description.ToString
+            m_Msg_Uni = Err.Description
             Select Case idfase
                 Case 0
                     DisplayFase_Uni(0, 2)
@@ -1232,7 +1230,7 @@ Partial Public Class GestEMens_Zip
     Private Function UnisciFile_Uni() As Boolean
 
         Dim bOk As Boolean
-        Dim FSML As String
+        Dim FileXSLT As String
         Dim StartPath As String = System.AppDomain.CurrentDomain.BaseDirectory
 
         ' Every run targets the same fixed file in UNIEMens_Unif, built by plain concatenation
@@ -1240,7 +1238,7 @@ Partial Public Class GestEMens_Zip
         m_NomeFileUNIEMENS = StartPath & "UNIEMens_Unif\UNiEMens.xml"
 
         '
-        FSML = Path.Combine(StartPath, "Controlli\XSLT\DM_EM_UniEMens.xslt")
+        FileXSLT = Path.Combine(StartPath, "Controlli\XSLT\DM_EM_UniEMens.xslt")
 
 
         Try
@@ -1255,7 +1253,7 @@ Partial Public Class GestEMens_Zip
                     ' and the merge XSLT, and its result decides success. An empty DM10 path
                     ' reaches it unchanged when the user skipped that step.
                     bOk = .GeneraUniemens(m_NomeFileUNIEMENS, m_NomeFileDM10_XML, m_NomeFileEMensOK, _
-                                        FSML)
+                                        FileXSLT)
 
                 End With
                 '                
@@ -1278,13 +1276,13 @@ Partial Public Class GestEMens_Zip
     ''' </summary>
     Private Sub btnContinuaElab_Uni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnContinuaElab_Uni.Click
         Dim NomeFileDM As String = ""
-        Dim NomeFileEMensOK As String = ""
+        Dim NomeFileEMens As String = ""
         Dim SchermoDatiUni As New DatiRiassuntivi
         Try
             If m_NomeFileEMEns <> "" Then
                 ' The value passed as the EMens name is the base name of the decrypted Temp file,
                 ' e.g. Temp\ABC.xml gives "ABC", not the _EMensOK copy.
-                NomeFileEMensOK = Path.GetFileNameWithoutExtension(m_NomeFileEMens)
+                NomeFileEMens = Path.GetFileNameWithoutExtension(m_NomeFileEMens)
 
             End If
             If m_NomeFileDM10_FLAT <> "" Then
@@ -1295,7 +1293,7 @@ Partial Public Class GestEMens_Zip
             ' show an error if Display throws.
             Me.Visible = False
             SchermoDatiUni.Display(m_NomeFileUNIEMENS, _
-                                  NomeFileDM, NomeFileEMensOK)
+                                  NomeFileDM, NomeFileEMens)
             If Not SchermoDatiUni Is Nothing Then
                 SchermoDatiUni.Dispose()
             End If
