@@ -71,15 +71,13 @@ Public Class GestGravita
     ''' </summary>
     Public Function Display(ByVal id As Integer, Optional ByVal SoloVisualizzazione As Boolean = False) As Boolean
 
-        Dim LogArgument As Validatore.XSLTArgument
+        Dim ParametroXSLT As Validatore.XSLTArgument
         Dim sPath As String = System.AppDomain.CurrentDomain.BaseDirectory
         Dim sNomeFileErrori As String
         Dim nomeXslt As String
-        Dim idx As Integer = 0
 
         sNomeFileErrori = Path.Combine(sPath, "Temp\LogErrDM10.html")
         nomeXslt = Path.Combine(sPath, "Controlli\XSLT\LogErrDM10.xslt")
-        idx = 0
         Dim myWriter As XmlWriter = Nothing
 
         Dim myXslArg As XsltArgumentList = New XsltArgumentList
@@ -95,17 +93,17 @@ Public Class GestGravita
             voceDm10 = CType(m_ArrayList.Item(m_IdFile), DM10)
             ' The XSLT receives three parameters: the current timestamp, plus the position and
             ' period that select which part of the error file it renders.
-            LogArgument.Name = "oggi"
-            LogArgument.Value = Global.Microsoft.VisualBasic.Strings.Format(Date.Now, "yyyy-MM-ddTHH:mm:ss")
-            myXslArg.AddParam(LogArgument.Name, "", LogArgument.Value.ToString)
+            ParametroXSLT.Name = "oggi"
+            ParametroXSLT.Value = Global.Microsoft.VisualBasic.Strings.Format(Date.Now, "yyyy-MM-ddTHH:mm:ss")
+            myXslArg.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value.ToString)
 
-            LogArgument.Name = "matr"
-            LogArgument.Value = voceDm10.Matricola
-            myXslArg.AddParam(LogArgument.Name, "", LogArgument.Value)
+            ParametroXSLT.Name = "matr"
+            ParametroXSLT.Value = voceDm10.Matricola
+            myXslArg.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value)
 
-            LogArgument.Name = "periodo"
-            LogArgument.Value = voceDm10.Periodo
-            myXslArg.AddParam(LogArgument.Name, "", LogArgument.Value)
+            ParametroXSLT.Name = "periodo"
+            ParametroXSLT.Value = voceDm10.Periodo
+            myXslArg.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value)
 
             myWriter = New XmlTextWriter(sNomeFileErrori, System.Text.Encoding.UTF8)
 
@@ -220,9 +218,9 @@ Public Class GestGravita
     Public Function CaricaErroriDM10(ByVal nomeFileErr As String, ByRef NomeFileUniEMens As String) As Boolean
         Dim r As Boolean = True
 
-        Dim IdxMatr As Boolean
-        Dim IdxAziende As Boolean
-        Dim IdxPeriodo As Boolean
+        Dim bMatricolaNuova As Boolean
+        Dim bAziendaNuova As Boolean
+        Dim bPeriodoNuovo As Boolean
 
         Dim xfn As XPath.XPathNavigator
         Dim xpndi As XPath.XPathNodeIterator
@@ -234,8 +232,6 @@ Public Class GestGravita
         Dim precPeriodo As String = ""
         Dim xpathString As String
         Dim precMatricola As String = ""
-        Dim forzabile As Boolean = True
-        Dim attrVal As String = ""
 
         lblMsg.Text = "Attenzione!" & vbCrLf
         lblMsg.Text &= "L'utilizzo della forzatura comporta l'invio di DM10 errati." & vbCrLf
@@ -254,19 +250,15 @@ Public Class GestGravita
             xpathString = "*//Errore[@gravita='2' and ((@contesto='DM10-QuadroA') or (@contesto='DM10-QuadroB') or (@contesto='DM10-QuadroD') or (@contesto='DM10-QuadroF'))]"
             xpExpr = xfn.Compile(xpathString)
             xpndi = xfn.Select(xpExpr)
-            Dim itemCount As Integer = xpndi.Count
 
             ' Several errors can point to the same section, so an entry is added only when its
             ' company, period or position differs from the error before it. For example, errors
             ' (A, 202301, M1), (A, 202301, M1), (A, 202301, M2) give two entries, since the second
             ' matches the first in all three values.
             Do While xpndi.MoveNext()
-                IdxAziende = True
-                IdxPeriodo = True
-                IdxMatr = True
-                Dim nodeStr As String
-
-                nodeStr = xpndi.Current.OuterXml
+                bAziendaNuova = True
+                bPeriodoNuovo = True
+                bMatricolaNuova = True
 
                 If xpndi.Current.MoveToFirstChild Then    'valori/errore/localizzazione
                     ' This uses the same iterator, not a new one, so moving Current walks the
@@ -275,25 +267,24 @@ Public Class GestGravita
                     Dim xpndiSubNode As XPath.XPathNodeIterator = xpndi
                     Do
 
-                        attrVal = xpndiSubNode.Current.GetAttribute("valore", "")
                         Select Case xpndiSubNode.Current.GetAttribute("valore", "")
                             Case "CFAzienda"        'indice Azienda
                                 If precCF = xpndiSubNode.Current.Value Then
-                                    IdxAziende = False
+                                    bAziendaNuova = False
                                     Continue Do
                                 End If
                                 precCF = xpndiSubNode.Current.Value
                                 Continue Do
                             Case "AnnoMeseDenuncia"        'indice Periodo
                                 If precPeriodo = xpndiSubNode.Current.Value Then
-                                    IdxPeriodo = False
+                                    bPeriodoNuovo = False
                                     Continue Do
                                 End If
                                 precPeriodo = xpndiSubNode.Current.Value
                                 Continue Do
                             Case "Matricola"
                                 If precMatricola = xpndiSubNode.Current.Value Then
-                                    IdxMatr = False
+                                    bMatricolaNuova = False
                                 Else
                                     precMatricola = xpndiSubNode.Current.Value
                                 End If
@@ -306,7 +297,7 @@ Public Class GestGravita
 
                     ' If an error has none of the three children, all flags stay True and an entry
                     ' is added with the values carried over from the previous error.
-                    If IdxAziende Or IdxMatr Or IdxPeriodo Then
+                    If bAziendaNuova Or bMatricolaNuova Or bPeriodoNuovo Then
                         m_ArrayList.Add(New DM10(precMatricola, precPeriodo))
                     End If
                 End If
