@@ -154,7 +154,7 @@ Public Class GestUniEMens
     ''' </summary>
     Public Function Display(ByVal NomeFileUNIEMens As String, Optional ByVal mform As Object = Nothing) As Boolean
         Dim Ritorno As Boolean
-        Dim indDirCtrl As String
+        Dim indDirXSLT As String
         Dim Appdir As String
         Dim indDirXSD As String
         Dim ok As Boolean
@@ -166,7 +166,7 @@ Public Class GestUniEMens
         Appdir = AppDomain.CurrentDomain.BaseDirectory
         ' Every support file is resolved from the application base directory rather than the
         ' current directory, so the Controlli tree must sit beside the executable.
-        indDirCtrl = IO.Path.Combine(Appdir, "Controlli\XSLT")
+        indDirXSLT = IO.Path.Combine(Appdir, "Controlli\XSLT")
         indDirXSD = IO.Path.Combine(Appdir, "Controlli\XSD")
         m_FileIndex = IO.Path.Combine(Appdir, "Controlli\Index.xml")
 
@@ -263,8 +263,8 @@ Public Class GestUniEMens
                 'Nomi file di controllo
                 m_NomefileLOG = m_DirTemp & "\LogVal.xml"
                 'impostazione nomi file XSLT e XSD
-                m_NomefileXSLT_Local = IO.Path.Combine(indDirCtrl, "UNIEMens.xslt")
-                m_NomefileXSLTCC_Local = IO.Path.Combine(indDirCtrl, "UNIEMens_CC.xslt")
+                m_NomefileXSLT_Local = IO.Path.Combine(indDirXSLT, "UNIEMens.xslt")
+                m_NomefileXSLTCC_Local = IO.Path.Combine(indDirXSLT, "UNIEMens_CC.xslt")
                 m_NomefileXSD_Local = IO.Path.Combine(indDirXSD, "UNIEMens.xsd")
 
                 m_NomefileCC = m_DirTemp & "\" & IO.Path.GetFileNameWithoutExtension(m_NomeFileUNIEMENS) & "_CC.xml"
@@ -468,16 +468,16 @@ Public Class GestUniEMens
                             Me.picPrima.Visible = True
                         Case 1
                             Me.lbl_F.ForeColor = System.Drawing.Color.Green
-                            Dim fofo As New System.Drawing.Font(Me.lbl_F.Font, FontStyle.Bold)
-                            Me.lbl_F.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lbl_F.Font, FontStyle.Bold)
+                            Me.lbl_F.Font = fntGrassetto
                             Me.lblScelta.ForeColor = System.Drawing.Color.Green
-                            fofo = New System.Drawing.Font(Me.lblScelta.Font, FontStyle.Bold)
-                            Me.lblScelta.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lblScelta.Font, FontStyle.Bold)
+                            Me.lblScelta.Font = fntGrassetto
                             picPrima.Visible = True
                         Case cstFaseDistinta
                             Me.lbl_F.ForeColor = System.Drawing.Color.Red
-                            Dim fofo As New System.Drawing.Font(Me.lbl_F.Font, FontStyle.Bold)
-                            Me.lbl_F.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lbl_F.Font, FontStyle.Bold)
+                            Me.lbl_F.Font = fntGrassetto
                             Me.lblMSG.ForeColor = System.Drawing.Color.Red
                             Me.btnOK.Visible = False
                             Me.btnEsci.Enabled = True
@@ -504,11 +504,11 @@ Public Class GestUniEMens
                             Me.picValidOK.Visible = True
                             Me.lblValida.Text = msgValida_OK
                             Me.lblValida.ForeColor = Color.Green
-                            Dim fofo As New System.Drawing.Font(Me.lblValida.Font, FontStyle.Bold)
-                            Me.lblValida.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lblValida.Font, FontStyle.Bold)
+                            Me.lblValida.Font = fntGrassetto
                             Me.lbl_V.ForeColor = System.Drawing.Color.Green
-                            fofo = New System.Drawing.Font(Me.lbl_V.Font, FontStyle.Bold)
-                            Me.lbl_V.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_V.Font, FontStyle.Bold)
+                            Me.lbl_V.Font = fntGrassetto
 
                         ' A failure caused by an exception has no validation log, so the Esito
                         ' button is offered only when the validator itself reported errors.
@@ -522,11 +522,11 @@ Public Class GestUniEMens
                             Me.picValidNo.Visible = True
                             Me.lblValida.Text = msgValida_KO
                             Me.lblValida.ForeColor = Color.Red
-                            Dim fofo As New System.Drawing.Font(Me.lblValida.Font, FontStyle.Bold)
-                            Me.lblValida.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lblValida.Font, FontStyle.Bold)
+                            Me.lblValida.Font = fntGrassetto
                             Me.lbl_V.ForeColor = System.Drawing.Color.Red
-                            fofo = New System.Drawing.Font(Me.lbl_V.Font, FontStyle.Bold)
-                            Me.lbl_V.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_V.Font, FontStyle.Bold)
+                            Me.lbl_V.Font = fntGrassetto
                             Me.lblMSG.ForeColor = System.Drawing.Color.Red
                             If m_MsgERR = "" Then
                                 Me.lblMSG.Text = "Elaborazione terminata per presenza errori "
@@ -555,11 +555,11 @@ Public Class GestUniEMens
                                 Me.lblPrelievo.Text = msgPreleva_NO
                             End If
                             Me.lblPrelievo.ForeColor = Color.Green
-                            Dim fofo As New System.Drawing.Font(Me.lblPrelievo.Font, FontStyle.Bold)
-                            Me.lblPrelievo.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lblPrelievo.Font, FontStyle.Bold)
+                            Me.lblPrelievo.Font = fntGrassetto
                             Me.lbl_P.ForeColor = Color.Green
-                            fofo = New System.Drawing.Font(Me.lbl_P.Font, FontStyle.Bold)
-                            Me.lbl_P.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_P.Font, FontStyle.Bold)
+                            Me.lbl_P.Font = fntGrassetto
 
                         Case cstFaseDistinta
                             System.Windows.Forms.Cursor.Current = Cursors.Default
@@ -567,11 +567,11 @@ Public Class GestUniEMens
                             Me.picCarConNo.Visible = True
                             Me.lblPrelievo.Text = msgPrelievo_KO
                             Me.lblPrelievo.ForeColor = Color.Red
-                            Dim fofo As New System.Drawing.Font(Me.lblPrelievo.Font, FontStyle.Bold)
-                            Me.lblPrelievo.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lblPrelievo.Font, FontStyle.Bold)
+                            Me.lblPrelievo.Font = fntGrassetto
                             Me.lbl_P.ForeColor = Color.Red
-                            fofo = New System.Drawing.Font(Me.lbl_P.Font, FontStyle.Bold)
-                            Me.lbl_P.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_P.Font, FontStyle.Bold)
+                            Me.lbl_P.Font = fntGrassetto
                             Me.lblMSG.ForeColor = Color.Red
                             If m_MsgERR = "" Then
                                 Me.lblMSG.Text = "Elaborazione terminata per presenza errori "
@@ -605,11 +605,11 @@ Public Class GestUniEMens
                             Me.picConEstOK.Visible = True
                             Me.lblControllo.Text = msgControllo_OK
                             Me.lblControllo.ForeColor = Color.Green
-                            Dim fofo As New System.Drawing.Font(Me.lblControllo.Font, FontStyle.Bold)
-                            Me.lblControllo.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lblControllo.Font, FontStyle.Bold)
+                            Me.lblControllo.Font = fntGrassetto
                             Me.lbl_C.ForeColor = Color.Green
-                            fofo = New System.Drawing.Font(Me.lbl_C.Font, FontStyle.Bold)
-                            Me.lbl_C.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_C.Font, FontStyle.Bold)
+                            Me.lbl_C.Font = fntGrassetto
                         Case 2
                             If m_bDaErrore Then
                                 Me.btn_ctrl.Visible = False
@@ -619,11 +619,11 @@ Public Class GestUniEMens
                             Me.picConEstNo.Visible = True
                             Me.lblControllo.Text = msgControllo_KO
                             Me.lblControllo.ForeColor = Color.Red
-                            Dim fofo As New System.Drawing.Font(Me.lblControllo.Font, FontStyle.Bold)
-                            Me.lblControllo.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lblControllo.Font, FontStyle.Bold)
+                            Me.lblControllo.Font = fntGrassetto
                             Me.lbl_C.ForeColor = Color.Red
-                            fofo = New System.Drawing.Font(Me.lbl_C.Font, FontStyle.Bold)
-                            Me.lbl_C.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_C.Font, FontStyle.Bold)
+                            Me.lbl_C.Font = fntGrassetto
                             Me.lblMSG.ForeColor = Color.Red
                             If m_MsgERR = "" Then
                                 Me.lblMSG.Text = "Elaborazione terminata per presenza errori "
@@ -640,11 +640,11 @@ Public Class GestUniEMens
                             Me.picConEstNo.Visible = True
                             Me.lblControllo.Text = msgControllo_KO
                             Me.lblControllo.ForeColor = Color.Red
-                            Dim fofo As New System.Drawing.Font(Me.lblControllo.Font, FontStyle.Bold)
-                            Me.lblControllo.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lblControllo.Font, FontStyle.Bold)
+                            Me.lblControllo.Font = fntGrassetto
                             Me.lbl_C.ForeColor = Color.Red
-                            fofo = New System.Drawing.Font(Me.lbl_C.Font, FontStyle.Bold)
-                            Me.lbl_C.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_C.Font, FontStyle.Bold)
+                            Me.lbl_C.Font = fntGrassetto
                             Me.lblMSG.ForeColor = Color.Red
                             If m_Gravita = 1 Then
                                 Me.btn_ctrl1.Visible = True
@@ -680,11 +680,11 @@ Public Class GestUniEMens
                             Me.btn_Gest1.Visible = False
                             Me.lblMSG.Text = ""
                             Me.lblControllo.ForeColor = Color.Green
-                            Dim fofo As New System.Drawing.Font(Me.lblControllo.Font, FontStyle.Bold)
-                            Me.lblControllo.Font = fofo
+                            Dim fntGrassetto As New System.Drawing.Font(Me.lblControllo.Font, FontStyle.Bold)
+                            Me.lblControllo.Font = fntGrassetto
                             Me.lbl_C.ForeColor = Color.Green
-                            fofo = New System.Drawing.Font(Me.lbl_C.Font, FontStyle.Bold)
-                            Me.lbl_C.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_C.Font, FontStyle.Bold)
+                            Me.lbl_C.Font = fntGrassetto
                     End Select
 
                     '------------------------------------------------------------------
@@ -692,7 +692,7 @@ Public Class GestUniEMens
                 '------------------------------------------------------------------
 
                 Case 4
-                    Dim fofo As System.Drawing.Font
+                    Dim fntGrassetto As System.Drawing.Font
                     Select Case Stato
                         Case 0
                             ' operazione in corso
@@ -703,11 +703,11 @@ Public Class GestUniEMens
                             Me.picCriptOK.Visible = True
                             Me.lblZippatura.Text = msgZippatura_OK
                             Me.lblZippatura.ForeColor = Color.Green
-                            fofo = New System.Drawing.Font(Me.lblZippatura.Font, FontStyle.Bold)
-                            Me.lblZippatura.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lblZippatura.Font, FontStyle.Bold)
+                            Me.lblZippatura.Font = fntGrassetto
                             Me.lbl_Z.ForeColor = Color.Green
-                            fofo = New System.Drawing.Font(Me.lbl_Z.Font, FontStyle.Bold)
-                            Me.lbl_Z.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_Z.Font, FontStyle.Bold)
+                            Me.lbl_Z.Font = fntGrassetto
                             Me.lblMSG.ForeColor = Color.Green
                             Me.lblMSG.Text = "Elaborazione terminata con successo " & vbNewLine
                             ' Lists the file to transmit (already replaced by the path chosen in
@@ -715,8 +715,8 @@ Public Class GestUniEMens
                             Me.lbl_Trasm.Text = "  File da trasmettere: " & Me.m_NomeFileDaTrasmettere & vbNewLine
                             Me.lbl_Trasm.Text = Me.lbl_Trasm.Text & "  salvato anche in:      " & System.IO.Path.GetDirectoryName(Me.m_NomeFileBackup) & vbNewLine
                             Me.lbl_Trasm.ForeColor = Color.Green
-                            fofo = New System.Drawing.Font(Me.lbl_Trasm.Font, FontStyle.Bold)
-                            Me.lbl_Trasm.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_Trasm.Font, FontStyle.Bold)
+                            Me.lbl_Trasm.Font = fntGrassetto
                             Me.lblAvviso.Text = "Si raccomanda di non visualizzare il contenuto del file da trasmettere con i consueti prodotti di editing (Blocco Note, Word Pad...) "
                             Me.lblAvviso.Text = Me.lblAvviso.Text & "al fine di garantirne l'integrità: "
                             Me.lblAvviso.Text = Me.lblAvviso.Text & "utilizzare il pulsante 'Esito' del presente pannello o "
@@ -732,11 +732,11 @@ Public Class GestUniEMens
                             Me.picCriptNO.Visible = True
                             Me.lblZippatura.Text = msgZippatura_KO
                             Me.lblZippatura.ForeColor = Color.Red
-                            fofo = New System.Drawing.Font(Me.lblZippatura.Font, FontStyle.Bold)
-                            Me.lblZippatura.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lblZippatura.Font, FontStyle.Bold)
+                            Me.lblZippatura.Font = fntGrassetto
                             Me.lbl_Z.ForeColor = Color.Red
-                            fofo = New System.Drawing.Font(Me.lbl_Z.Font, FontStyle.Bold)
-                            Me.lbl_Z.Font = fofo
+                            fntGrassetto = New System.Drawing.Font(Me.lbl_Z.Font, FontStyle.Bold)
+                            Me.lbl_Z.Font = fntGrassetto
                             Me.lblMSG.ForeColor = Color.Red
                             If m_MsgERR = "" Then
                                 Me.lblMSG.Text = "Elaborazione terminata per presenza errori "
@@ -825,13 +825,12 @@ Public Class GestUniEMens
     Private Function ImpostaTCTL() As Boolean
         Dim RetVal As Boolean
         Dim Appdir As String
-        Dim indDir As String
+        Dim NomefileXSLT As String
         Dim xsltarg As New System.Xml.Xsl.XsltArgumentList
-        Dim sopprimiVuoti As Validatore.XSLTArgument
         Dim ris As Boolean
 
         Appdir = AppDomain.CurrentDomain.BaseDirectory
-        indDir = IO.Path.Combine(Appdir, "Controlli\XSLT\UNIEMens_TCTL.xslt")
+        NomefileXSLT = IO.Path.Combine(Appdir, "Controlli\XSLT\UNIEMens_TCTL.xslt")
 
         Dim wrtTCTL As System.Xml.XmlWriter = Nothing
         Try
@@ -846,7 +845,7 @@ Public Class GestUniEMens
             ' this returns False.
             wrtTCTL = System.Xml.XmlWriter.Create(m_NomeFileTCTL, settings)
 
-            m_TR = New Transform(indDir)
+            m_TR = New Transform(NomefileXSLT)
             If IsNothing(m_TR) = False Then
 
                 ris = m_TR.TransformXML(m_NomeFileUNIEMENS, wrtTCTL, xsltarg)
@@ -924,15 +923,15 @@ Public Class GestUniEMens
     ''' </summary>
     Private Function CaricaFileCarContr() As Boolean
         Dim Ritorno As Boolean
-        Dim qXpath_forzati As System.Xml.XPath.XPathDocument
+        Dim qXPath As System.Xml.XPath.XPathDocument
         Dim espressione As System.Xml.XPath.XPathExpression
 
-        Dim DirScarti As String
-        Dim FileInd As String
+        Dim DirCarContr As String
+        Dim FileCarContr As String
         Dim Appdir As String
         Dim nit As System.Xml.XPath.XPathNodeIterator
-        Dim val As String
         Dim AnnoMeseGiorno As String
+        Dim AnnoMeseDenuncia As String
         Dim Matricola As String
         Dim dstCC As DataSet
         Dim TabCarCont As DataTable
@@ -940,27 +939,27 @@ Public Class GestUniEMens
         Try
 
             Appdir = AppDomain.CurrentDomain.BaseDirectory
-            DirScarti = IO.Path.Combine(Appdir, "CarContr")
-            FileInd = IO.Path.Combine(DirScarti, "CarContr.xml")
+            DirCarContr = IO.Path.Combine(Appdir, "CarContr")
+            FileCarContr = IO.Path.Combine(DirCarContr, "CarContr.xml")
 
             ' The CarContr folder is deleted and recreated so that no answer from an earlier run
             ' can be mistaken for the current one.
-            If IO.Directory.Exists(DirScarti) Then IO.Directory.Delete(DirScarti, True)
-            If IO.Directory.Exists(DirScarti) = False Then IO.Directory.CreateDirectory(DirScarti)
+            If IO.Directory.Exists(DirCarContr) Then IO.Directory.Delete(DirCarContr, True)
+            If IO.Directory.Exists(DirCarContr) = False Then IO.Directory.CreateDirectory(DirCarContr)
 
-            If IO.Directory.Exists(DirScarti) = True Then
+            If IO.Directory.Exists(DirCarContr) = True Then
                 Ritorno = True
             Else
                 Ritorno = False
-                MsgBox("Impossibile creare la cartella di appoggio" & DirScarti, MsgBoxStyle.Critical)
+                MsgBox("Impossibile creare la cartella di appoggio" & DirCarContr, MsgBoxStyle.Critical)
             End If
             If Ritorno Then
-                qXpath_forzati = New System.Xml.XPath.XPathDocument(m_fileValidato)
-                Dim navigatorie1 As XPath.XPathNavigator = qXpath_forzati.CreateNavigator()
+                qXPath = New System.Xml.XPath.XPathDocument(m_fileValidato)
+                Dim Navig As XPath.XPathNavigator = qXPath.CreateNavigator()
 
                 ' Same condition as AssentiCC, limited to positions under an Azienda element.
-                espressione = navigatorie1.Compile("*//Azienda/PosContributiva[not(CaratteristicheContributive/CSC)]/Matricola")
-                nit = navigatorie1.Select(espressione)
+                espressione = Navig.Compile("*//Azienda/PosContributiva[not(CaratteristicheContributive/CSC)]/Matricola")
+                nit = Navig.Select(espressione)
                 If nit IsNot Nothing AndAlso nit.Count > 0 Then
                     Ritorno = True
                 End If
@@ -977,13 +976,13 @@ Public Class GestUniEMens
                 ' SelectSingleNode return Nothing and the ToString call throws.
                 Do While nit.MoveNext
                     Matricola = nit.Current.ToString
-                    AnnoMeseGiorno = nit.Current.SelectSingleNode("../../AnnoMeseDenuncia").ToString
-                    If Matricola <> "" And AnnoMeseGiorno <> "" Then
+                    AnnoMeseDenuncia = nit.Current.SelectSingleNode("../../AnnoMeseDenuncia").ToString
+                    If Matricola <> "" And AnnoMeseDenuncia <> "" Then
                         ' A value shaped "yyyy-MM" keeps its first four characters and the two
                         ' after the dash, then appends "01", giving the eight-digit key yyyyMM01
                         ' that RiempiTabella stores as an Integer.
-                        val = Mid(AnnoMeseGiorno, 1, 4) & Mid(AnnoMeseGiorno, 6, 2) & "01"
-                        RiempiTabella(TabCarCont, Matricola, val)
+                        AnnoMeseGiorno = Mid(AnnoMeseDenuncia, 1, 4) & Mid(AnnoMeseDenuncia, 6, 2) & "01"
+                        RiempiTabella(TabCarCont, Matricola, AnnoMeseGiorno)
                     End If
                 Loop
 
@@ -1030,8 +1029,8 @@ Public Class GestUniEMens
             ' Success also requires the file to be written, and the result is checked by its
             ' existence.
             If Ritorno Then
-                dstCC.WriteXml(FileInd)
-                Ritorno = IO.File.Exists(FileInd)
+                dstCC.WriteXml(FileCarContr)
+                Ritorno = IO.File.Exists(FileCarContr)
 
             End If
 
@@ -1087,7 +1086,7 @@ Public Class GestUniEMens
     ''' success; errors are re-raised with the method name in the source.
     ''' </summary>
     Private Function InserisciCarContr() As Boolean
-        Dim SchemaOK As Boolean
+        Dim bTrasformato As Boolean
         Try
 
 
@@ -1095,9 +1094,9 @@ Public Class GestUniEMens
             m_TR = New Transform(m_NomefileXSLTCC)
             If IsNothing(m_TR) = False Then
 
-                SchemaOK = m_TR.TransformXML(m_fileValidato, wrtCC, Nothing)          'inserimento serverside delle CC da db
+                bTrasformato = m_TR.TransformXML(m_fileValidato, wrtCC, Nothing)          'inserimento serverside delle CC da db
 
-                If SchemaOK Then
+                If bTrasformato Then
                     wrtCC.Close()
                     wrtCC = Nothing
                     Return True
@@ -1223,12 +1222,9 @@ Public Class GestUniEMens
     ''' </summary>
     Private Function ControlliOK() As Integer
         Dim RetVal As Integer = 0
-        Dim Appdir As String
-        Dim indDir As String
         Dim xsltarg As New System.Xml.Xsl.XsltArgumentList
-        Dim SchemaOK As Boolean
-        Dim sopprimiVuoti As Validatore.XSLTArgument
-        Dim ora54 As DateTime
+        Dim bTrasformato As Boolean
+        Dim ParametroXSLT As Validatore.XSLTArgument
         Dim wrtlog As System.Xml.XmlTextWriter = Nothing
 
         'Leggiamo nel fileconfig versione del DM
@@ -1242,16 +1238,15 @@ Public Class GestUniEMens
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
         Try
-            ora54 = System.DateTime.Now
             'Passaggio parametro con l'orario di sistema
-            sopprimiVuoti.Name = "oggi"
+            ParametroXSLT.Name = "oggi"
             ' The "T" in the pattern is not a format specifier, so it is copied as a literal,
             ' giving an ISO-like timestamp such as yyyy-MM-ddTHH:mm:ss.
-            sopprimiVuoti.Value = Format(System.DateTime.Now, "yyyy-MM-ddTHH:mm:ss")
-            xsltarg.AddParam(sopprimiVuoti.Name, "", sopprimiVuoti.Value.ToString)
-            sopprimiVuoti.Name = "vers"
-            sopprimiVuoti.Value = versione
-            xsltarg.AddParam(sopprimiVuoti.Name, "", sopprimiVuoti.Value)
+            ParametroXSLT.Value = Format(System.DateTime.Now, "yyyy-MM-ddTHH:mm:ss")
+            xsltarg.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value.ToString)
+            ParametroXSLT.Name = "vers"
+            ParametroXSLT.Value = versione
+            xsltarg.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value)
 
 
             ' Opening this writer overwrites the schema-validation log, which is why btn_V and
@@ -1262,8 +1257,8 @@ Public Class GestUniEMens
 
                 ' The log is graded only after the writer is closed, so that PresentiErrori reads
                 ' a complete document.
-                SchemaOK = m_TR.TransformXML(m_NomefileCC, wrtlog, xsltarg)
-                If SchemaOK Then
+                bTrasformato = m_TR.TransformXML(m_NomefileCC, wrtlog, xsltarg)
+                If bTrasformato Then
                     wrtlog.Close()
                     wrtlog = Nothing
 
@@ -1389,8 +1384,8 @@ Public Class GestUniEMens
                 Dim indDirBack As String
                 Dim Appdir As String
                 Dim cartellafile As String
-                Dim NomeFileZippato As String = ""
-                Dim NomeFileNonZippato As String = ""
+                Dim NomeFileXML As String = ""
+                Dim NomeFileCriptato As String = ""
 
                 cartellafile = System.IO.Path.GetDirectoryName(m_NomeFileOK)
                 'in caso di errori gestiti, NON deve rimanere file .xml sulla stessa cartella
@@ -1404,40 +1399,40 @@ Public Class GestUniEMens
                 'path per il file backup
                 indDirBack = IO.Path.Combine(Appdir, "backup")
                 'creazione nome file zippato
-                NomeFileZippato = ImpostaNomeFile(System.IO.Path.GetFileNameWithoutExtension(m_NomeFileUNIEMENS))
+                NomeFileXML = ImpostaNomeFile(System.IO.Path.GetFileNameWithoutExtension(m_NomeFileUNIEMENS))
                 ' The same base name is used for the plain .xml copy in Temp and for the encrypted
                 ' .INPSu1 files, which differ only in extension.
-                NomeFileNonZippato = NomeFileZippato
-                NomeFileZippato = NomeFileZippato & ".xml"
-                NomeFileNonZippato = NomeFileNonZippato & ".INPSu1"
+                NomeFileCriptato = NomeFileXML
+                NomeFileXML = NomeFileXML & ".xml"
+                NomeFileCriptato = NomeFileCriptato & ".INPSu1"
 
-                Dim m_NomeFileNonZippatoFinale As String = System.IO.Path.Combine(cartellafile, NomeFileZippato)
+                Dim NomeFileXMLFinale As String = System.IO.Path.Combine(cartellafile, NomeFileXML)
 
-                m_NomeFileDaTrasmettere = System.IO.Path.Combine(indDir, NomeFileNonZippato)
-                m_NomeFileBackup = System.IO.Path.Combine(indDirBack, NomeFileNonZippato)
+                m_NomeFileDaTrasmettere = System.IO.Path.Combine(indDir, NomeFileCriptato)
+                m_NomeFileBackup = System.IO.Path.Combine(indDirBack, NomeFileCriptato)
 
                 ' Files with the same name left by an earlier run are removed first, because
                 ' File.Copy here does not overwrite.
-                If System.IO.File.Exists(m_NomeFileNonZippatoFinale) Then System.IO.File.Delete(m_NomeFileNonZippatoFinale)
+                If System.IO.File.Exists(NomeFileXMLFinale) Then System.IO.File.Delete(NomeFileXMLFinale)
                 If IO.File.Exists(m_NomeFileDaTrasmettere) Then IO.File.Delete(m_NomeFileDaTrasmettere)
                 If IO.File.Exists(m_NomeFileBackup) Then IO.File.Delete(m_NomeFileBackup)
 
                 ' Copies rather than renames, so _OK.xml stays in Temp.
-                IO.File.Copy(m_NomeFileOK, m_NomeFileNonZippatoFinale)
+                IO.File.Copy(m_NomeFileOK, NomeFileXMLFinale)
 
-                Ritorno = IO.File.Exists(m_NomeFileNonZippatoFinale)
+                Ritorno = IO.File.Exists(NomeFileXMLFinale)
                 If Ritorno Then
 
                     ' If encryption fails, the method exits and returns False; the plain .xml copy
                     ' is then left in Temp.
-                    Ritorno = ObjSec.GeneraEMens(m_NomeFileNonZippatoFinale, m_NomeFileDaTrasmettere)
+                    Ritorno = ObjSec.GeneraEMens(NomeFileXMLFinale, m_NomeFileDaTrasmettere)
 
                     If Not Ritorno Then
                         Exit Function
                     End If
                     'crittografia di files
                     ' elimino file non zippato
-                    System.IO.File.Delete(m_NomeFileNonZippatoFinale)
+                    System.IO.File.Delete(NomeFileXMLFinale)
 
                     ' Salvataggio file criptato sulla cartella di Backup
                     System.IO.File.Copy(m_NomeFileDaTrasmettere, m_NomeFileBackup)
@@ -1468,34 +1463,32 @@ Public Class GestUniEMens
     Private Function ImpostaFileOutput() As Boolean
         Dim Ritorno As Boolean
         Dim Appdir As String
-        Dim indDir As String
+        Dim NomefileXSLT As String
         Dim xsltarg As New System.Xml.Xsl.XsltArgumentList
-        Dim SchemaOK As Boolean
-        Dim sopprimiVuoti As Validatore.XSLTArgument
+        Dim bTrasformato As Boolean
+        Dim ParametroXSLT As Validatore.XSLTArgument
 
         'Identificazione cartella di lavoro mediante AppDomain.CurrentDomain.BaseDirectory
         Appdir = AppDomain.CurrentDomain.BaseDirectory
-        indDir = IO.Path.Combine(Appdir, "Controlli\XSLT\UniEMens_Output.xslt")
+        NomefileXSLT = IO.Path.Combine(Appdir, "Controlli\XSLT\UniEMens_Output.xslt")
 
-        Dim ora54 As DateTime
-        Dim wrtCC As System.Xml.XmlWriter = Nothing
+        Dim wrtOK As System.Xml.XmlWriter = Nothing
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 
         Try
-            ora54 = System.DateTime.Now
             'Passaggio parametro con l'orario di sistema
 
-            sopprimiVuoti.Name = "oggi"
-            sopprimiVuoti.Value = Format(System.DateTime.Now, "yyyy-MM-ddTHH:mm:ss")
-            xsltarg.AddParam(sopprimiVuoti.Name, "", sopprimiVuoti.Value.ToString)
-            sopprimiVuoti.Name = "vers"
-            sopprimiVuoti.Value = m_VersCtrl
+            ParametroXSLT.Name = "oggi"
+            ParametroXSLT.Value = Format(System.DateTime.Now, "yyyy-MM-ddTHH:mm:ss")
+            xsltarg.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value.ToString)
+            ParametroXSLT.Name = "vers"
+            ParametroXSLT.Value = m_VersCtrl
 
-            xsltarg.AddParam(sopprimiVuoti.Name, "", sopprimiVuoti.Value)
-            sopprimiVuoti.Name = "versprot"
-            sopprimiVuoti.Value = m_VersProt
-            xsltarg.AddParam(sopprimiVuoti.Name, "", sopprimiVuoti.Value)
+            xsltarg.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value)
+            ParametroXSLT.Name = "versprot"
+            ParametroXSLT.Value = m_VersProt
+            xsltarg.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value)
 
             Dim settings As New System.Xml.XmlWriterSettings()
             With settings
@@ -1506,16 +1499,16 @@ Public Class GestUniEMens
             End With
 
             ' The output file is created or truncated before the transform runs.
-            wrtCC = System.Xml.XmlWriter.Create(m_NomeFileOK, settings)
+            wrtOK = System.Xml.XmlWriter.Create(m_NomeFileOK, settings)
 
-            m_TR = New Transform(indDir)
+            m_TR = New Transform(NomefileXSLT)
             If IsNothing(m_TR) = False Then
 
-                SchemaOK = m_TR.TransformXML(m_NomefileCC, wrtCC, xsltarg)
-                If SchemaOK Then
+                bTrasformato = m_TR.TransformXML(m_NomefileCC, wrtOK, xsltarg)
+                If bTrasformato Then
                     Ritorno = True
-                    wrtCC.Close()
-                    wrtCC = Nothing
+                    wrtOK.Close()
+                    wrtOK = Nothing
                 Else
                     Ritorno = False
                 End If
@@ -1525,7 +1518,7 @@ Public Class GestUniEMens
             Ritorno = False
             Err.Raise(Err.Number, "ImpostaFileOutput-->" & Err.Source, Err.Description, Err.HelpFile, Err.HelpContext)
         Finally
-            If IsNothing(wrtCC) = False Then wrtCC.Close()
+            If IsNothing(wrtOK) = False Then wrtOK.Close()
             If IsNothing(m_TR) = False Then m_TR.Dispose()
         End Try
 
