@@ -63,7 +63,6 @@ Public Class HelpErrori
         strPathApriFileName = System.IO.Path.Combine(strBasePath, "Controlli\XML\Errori.xml")
 
         Dim appXslTransform As System.Xml.Xsl.XslCompiledTransform = New System.Xml.Xsl.XslCompiledTransform()
-        Dim strXSLT As String
 
         Dim settings As System.Xml.Xsl.XsltSettings =
         New XsltSettings(False, True)
@@ -75,13 +74,11 @@ Public Class HelpErrori
         m_bContinua = True
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
-        strXSLT = strPathXSLTFileName
-
         Try
             Dim appXmlReader As System.Xml.XmlReader
             Dim uriResolver As System.Xml.XmlUrlResolver = New System.Xml.XmlUrlResolver()
 
-            appXslTransform.Load(strXSLT, settings, uriResolver)
+            appXslTransform.Load(strPathXSLTFileName, settings, uriResolver)
             appXmlReader = XmlReader.Create(strPathApriFileName, viewSettings)
             ' Writes UTF-16 output, and the Temp folder must already exist or this throws into the
             ' Catch.
