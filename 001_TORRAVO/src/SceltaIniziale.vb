@@ -78,7 +78,7 @@ Public Class SceltaIniziale
                 'Per prima cosa cerco se è un singolo file Xml
                 xmlDoc = New XPathDocument(m_NomeFile)
             Catch ex As Exception
-                sTmp = Err.Description.ToString.Trim
+                sTmp = Err.Description.Trim
                 If sExtension.ToUpper <> ".XML" Then
                     bCercaDMFlat = True
                     ScegliTipoElaborazione = True
