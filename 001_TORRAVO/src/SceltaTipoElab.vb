@@ -95,14 +95,13 @@ Public Class SceltaTipoElab
         ' Acceptance flag, cleared by every refusal branch; its final value becomes m_bContinua
         ' and the return value.
         Dim bDA As Boolean = True
-        Dim pathConsole As String = ""
-        Dim strFile As String
+        Dim sEstensione As String = ""
 
 
         ' Classification starts from the extension: ".INPS" in any letter case is taken as a
         ' compressed signed package without opening it.
-        pathConsole = Path.GetExtension(m_NomeFile)
-        Select Case pathConsole.ToUpper
+        sEstensione = Path.GetExtension(m_NomeFile)
+        Select Case sEstensione.ToUpper
             Case ".INPS"
                 bEMZIP = True
                 m_TipoFile = "EMZIP"
@@ -118,12 +117,12 @@ Public Class SceltaTipoElab
                     End Using
                 Catch exErrXML As Exception
                     'il file non è riconducibile nè ad un  IyEMens ne ad un file xml DM!!!
-                    msgErr = Err.Description.ToString.Trim
+                    msgErr = Err.Description.Trim
                     ' A file that does not parse as XML is treated as a flat DM file unless its
                     ' extension is .XML, in which case it is refused with the parser message; e.g.
                     ' "maggio.txt" becomes "DM", while "maggio.xml" with a syntax error is
                     ' refused.
-                    If pathConsole.ToUpper <> ".XML" Then
+                    If sEstensione.ToUpper <> ".XML" Then
                         bDM = True
                         m_TipoFile = "DM"
                         bDA = True
@@ -239,8 +238,8 @@ Public Class SceltaTipoElab
                 m_bContinua = bDA
                 Return m_bContinua
             Catch exPre As Exception
-                strFile = Err.Description
-                lblMsgErr.Text = strFile
+                msgErr = Err.Description
+                lblMsgErr.Text = msgErr
                 pnlFineElab.Visible = True
                 m_bContinua = False
             End Try
@@ -296,14 +295,14 @@ Public Class SceltaTipoElab
     ''' reported and leave m_bContinua unchanged.
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Dim bErr As Boolean = False
+        Dim bAccettato As Boolean = False
         Try
             If Trim(txtNomeFile.Text) <> "" Then
                 If File.Exists(txtNomeFile.Text) Then
                     ' m_NomeFile is set only here, before classification, which may clear it again
                     ' on refusal.
                     m_NomeFile = txtNomeFile.Text
-                    bErr = True
+                    bAccettato = True
                 Else
                     MsgBox("File non trovato ", MsgBoxStyle.Critical)
                     Exit Sub
@@ -312,12 +311,12 @@ Public Class SceltaTipoElab
                 MsgBox("Scegliere il file da elaborare ", MsgBoxStyle.Critical)
                 Exit Sub
             End If
-            If bErr Then
-                bErr = ScegliTipoElaborazione()
+            If bAccettato Then
+                bAccettato = ScegliTipoElaborazione()
             End If
             ' Stores the classification result so Display can return it after the form is
             ' disposed.
-            m_bContinua = bErr
+            m_bContinua = bAccettato
         Catch ex As Exception
             m_bContinua = False
             MsgBox(Err.Description, MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical)
