@@ -144,7 +144,7 @@ Public Class Security
     ''' </summary>
     Public Function EMensCertificato(ByVal strmFileSrc As Stream) As Boolean
         Try
-            Dim RetErr As Boolean
+            Dim bEstratto As Boolean
             Dim oZip As New ZipClass
             Dim strmCry As New MemoryStream
             Dim strmSign As MemoryStream
@@ -154,12 +154,12 @@ Public Class Security
 
 
             'Estraggo il file cry
-            RetErr = oZip.ExecuteSingleUnZip(strmFileSrc, strmCry, nameEntry, 0)
-            If RetErr Then
+            bEstratto = oZip.ExecuteSingleUnZip(strmFileSrc, strmCry, nameEntry, 0)
+            If bEstratto Then
                 strmSign = New MemoryStream
                 ' The same source stream is read a second time, this time for entry 1.
-                RetErr = oZip.ExecuteSingleUnZip(strmFileSrc, strmSign, nameEntry, 1)
-                If RetErr Then
+                bEstratto = oZip.ExecuteSingleUnZip(strmFileSrc, strmSign, nameEntry, 1)
+                If bEstratto Then
                     oSign = New SignClass
                     If oSign.VerifySign(strmCry, strmSign) Then
                         bRis = True
