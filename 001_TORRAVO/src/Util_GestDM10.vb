@@ -916,7 +916,7 @@ Public Class Util_GestDM10
     Private Function ImpostaTCTL() As Boolean
         Dim dir_Root As String = AppDomain.CurrentDomain.BaseDirectory
         Dim NomeFileXSLT As String = IO.Path.Combine(dir_Root, "Controlli\XSLT\UNIEMens_TCTL.xslt")
-        Dim xslt As XmlWriter = Nothing
+        Dim wrtTCTL As XmlWriter = Nothing
         Try
 
             Dim SettaggiScrittura As XmlWriterSettings = New XmlWriterSettings
@@ -926,16 +926,16 @@ Public Class Util_GestDM10
             SettaggiScrittura.OmitXmlDeclaration = False
             SettaggiScrittura.Encoding = Encoding.UTF8
 
-            xslt = XmlWriter.Create(m_NomeFileTCTL, SettaggiScrittura)
+            wrtTCTL = XmlWriter.Create(m_NomeFileTCTL, SettaggiScrittura)
 
 
             m_TR = New Validatore.New2005.Transform(NomeFileXSLT)
             If Not IsNothing(m_TR) Then
 
-                If m_TR.TransformXML(m_NomeFileUNIEMENS, xslt, Nothing) Then
+                If m_TR.TransformXML(m_NomeFileUNIEMENS, wrtTCTL, Nothing) Then
                     ImpostaTCTL = True
-                    xslt.Close()
-                    xslt = Nothing
+                    wrtTCTL.Close()
+                    wrtTCTL = Nothing
                 Else
                     ImpostaTCTL = False
                 End If
@@ -949,7 +949,7 @@ Public Class Util_GestDM10
             If Not m_TR Is Nothing Then
                 m_TR.Dispose()
             End If
-            If Not xslt Is Nothing Then xslt.Close()
+            If Not wrtTCTL Is Nothing Then wrtTCTL.Close()
 
         End Try
         Me.Refresh()
@@ -1192,14 +1192,14 @@ Public Class Util_GestDM10
     Private Function InserisciCarContr_OLD() As Boolean
 
         Try
-            Dim xslt As XmlWriter = New XmlTextWriter(m_NomefileCC, System.Text.Encoding.UTF8)
+            Dim wrtCC As XmlWriter = New XmlTextWriter(m_NomefileCC, System.Text.Encoding.UTF8)
 
             If Not IsNothing(m_TR) Then
 
-                If m_TR.TransformXML(m_fileValidato, xslt, Nothing) Then
+                If m_TR.TransformXML(m_fileValidato, wrtCC, Nothing) Then
                     InserisciCarContr_OLD = True
-                    xslt.Close()
-                    xslt = Nothing
+                    wrtCC.Close()
+                    wrtCC = Nothing
                 Else
                     InserisciCarContr_OLD = False
                 End If
@@ -1226,7 +1226,7 @@ Public Class Util_GestDM10
     ''' </summary>
     Private Function InserisciCarContr_Uni() As Boolean
 
-        Dim xslt As XmlWriter = Nothing
+        Dim wrtCC As XmlWriter = Nothing
         Try
 
             Dim SettaggiScrittura As XmlWriterSettings = New XmlWriterSettings
@@ -1236,15 +1236,15 @@ Public Class Util_GestDM10
             SettaggiScrittura.OmitXmlDeclaration = False
             SettaggiScrittura.Encoding = Encoding.UTF8
 
-            xslt = XmlWriter.Create(m_NomefileCC, SettaggiScrittura)
+            wrtCC = XmlWriter.Create(m_NomefileCC, SettaggiScrittura)
 
             m_TR = New Validatore.New2005.Transform(m_NomefileXSLTCC_Local)
             If Not IsNothing(m_TR) Then
 
-                If m_TR.TransformXML(m_fileValidato, xslt, Nothing) Then
+                If m_TR.TransformXML(m_fileValidato, wrtCC, Nothing) Then
                     InserisciCarContr_Uni = True
-                    xslt.Close()
-                    xslt = Nothing
+                    wrtCC.Close()
+                    wrtCC = Nothing
                 Else
                     InserisciCarContr_Uni = False
                 End If
@@ -1259,7 +1259,7 @@ Public Class Util_GestDM10
             If Not m_TR Is Nothing Then
                 m_TR.Dispose()
             End If
-            If Not xslt Is Nothing Then xslt.Close()
+            If Not wrtCC Is Nothing Then wrtCC.Close()
 
         End Try
 
@@ -1302,8 +1302,7 @@ Public Class Util_GestDM10
     Private Function ControlliOK() As Integer
 
         Dim Ris As Integer = 0
-        Dim dataCtrlDate As DateTime
-        Dim dataOggi As XSLTArgument
+        Dim ParametroXSLT As XSLTArgument
         Dim parametersObj As New XsltArgumentList
         Dim versione As String
         Dim LogVal As XmlWriter = Nothing
@@ -1315,17 +1314,15 @@ Public Class Util_GestDM10
 
         Try
 
-            dataCtrlDate = System.DateTime.Now
-
             ' The same holder is used for both parameters. AddParam stores the Name and Value it
             ' has at the moment of the call, so reusing it does not change the first parameter.
-            dataOggi.Name = "oggi"
-            dataOggi.Value = Format(System.DateTime.Now, "yyyy-MM-ddTHH:mm:ss")
-            parametersObj.AddParam(dataOggi.Name, "", dataOggi.Value.ToString)
+            ParametroXSLT.Name = "oggi"
+            ParametroXSLT.Value = Format(System.DateTime.Now, "yyyy-MM-ddTHH:mm:ss")
+            parametersObj.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value.ToString)
 
-            dataOggi.Name = "vers"
-            dataOggi.Value = versione
-            parametersObj.AddParam(dataOggi.Name, "", dataOggi.Value)
+            ParametroXSLT.Name = "vers"
+            ParametroXSLT.Value = versione
+            parametersObj.AddParam(ParametroXSLT.Name, "", ParametroXSLT.Value)
 
             LogVal = New XmlTextWriter(m_NomefileLOG, System.Text.Encoding.UTF8)
 
@@ -1466,28 +1463,21 @@ Public Class Util_GestDM10
     Private Function GeneraDM10Flat() As Boolean
         'legge il file xml controllato e genera il flat
 
-        Dim paramName As String = ""
-        Dim paramValue As String = ""
         Dim NomeFileFlat As String
         Dim NomeDir As String
-        Dim bEsito As Boolean
 
         'genera il nome del file di output
         Dim ResolverXSLT As Xml.XmlUrlResolver
         Dim settingsXSLT As XsltSettings
         Dim XsltDoc As XslCompiledTransform
-        Dim paramValueXSLT As String
-        Dim paramNameXSLT As String
-        Dim Ris As Boolean
-        Dim msg As String = ""
+        Dim NomeBaseOK As String
+        Dim NomeFileOutput As String = ""
         Dim dir_Root As String = AppDomain.CurrentDomain.BaseDirectory
 
         NomeDir = System.IO.Path.GetDirectoryName(m_nomeFileOrigine)
 
-        Dim paramExtentionXSLT As String = ""
-        Dim paramExtentionOrig As String = ""
-        paramNameXSLT = ""
-        paramValueXSLT = ""
+        Dim EstensioneOrig As String = ""
+        NomeBaseOK = ""
 
         XsltDoc = New XslCompiledTransform()
         ' XsltSettings(False, True) turns off the XSLT document() function and allows embedded
@@ -1495,13 +1485,13 @@ Public Class Util_GestDM10
         settingsXSLT = New XsltSettings(False, True)
         ResolverXSLT = New XmlUrlResolver()
 
-        paramNameXSLT = System.IO.Path.GetFileNameWithoutExtension(m_nomeFileOrigine)
-        paramExtentionOrig = IO.Path.GetExtension(m_nomeFileOrigine)
-        paramNameXSLT &= "_OK"
+        NomeBaseOK = System.IO.Path.GetFileNameWithoutExtension(m_nomeFileOrigine)
+        EstensioneOrig = IO.Path.GetExtension(m_nomeFileOrigine)
+        NomeBaseOK &= "_OK"
         NomeFileFlat = IO.Path.Combine(dir_Root, "Temp\DM10FLAT.TMP")
-        msg = paramNameXSLT & paramExtentionOrig
+        NomeFileOutput = NomeBaseOK & EstensioneOrig
 
-        m_NomeFileControllato = IO.Path.Combine(NomeDir, msg)
+        m_NomeFileControllato = IO.Path.Combine(NomeDir, NomeFileOutput)
 
         ' Deletes an existing output first, so a failed transform cannot leave an earlier result
         ' under the same name.
@@ -1515,12 +1505,9 @@ Public Class Util_GestDM10
             XsltDoc.Transform(m_NomeFileOK, NomeFileFlat)
 
             'imposta il contenitore del file
-            bEsito = AggiustaFile(NomeFileFlat, m_NomeFileControllato)
-
-            Return bEsito
+            Return AggiustaFile(NomeFileFlat, m_NomeFileControllato)
 
         Catch ex As Exception
-            bEsito = False
             With Err()
                 .Raise(.Number, .Source, .Description, .HelpFile, .HelpContext)
             End With
