@@ -93,7 +93,6 @@ Public Class Util_ListaQB
         CaricaDgARG()
         CaricaDgQUAL()
 
-        Dim rc As Boolean
         If Tab_4CAR Is Nothing Then Return False
 
         ' Binds dg4c to the unfiltered variant list for now; dv4C rebinds it to a filtered view
@@ -111,8 +110,7 @@ Public Class Util_ListaQB
 
         ' Blocks until btnOK or btnESC disposes the form.
         ShowDialog()
-        rc = (m_Codice <> "")
-        Return rc
+        Return m_Codice <> ""
     End Function
 
     ''' <summary>
@@ -843,7 +841,7 @@ Public Class Util_ListaQB
                 lblCodice.Text = iValue
                 Return
             ElseIf iValue.Length = 3 Then
-                lblCodice.Text = iValue & CStr(0)
+                lblCodice.Text = iValue & "0"
                 ' Passes the sentinel dates, so dv4C filters on today rather than on m_Periodo.
                 dv4C(iValue, #12/31/1899#, #12/31/9999#)
             End If
