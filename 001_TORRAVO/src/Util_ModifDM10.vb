@@ -104,7 +104,7 @@ Public Class Util_ModifDM10
     ''' </summary>
     Private Function NodoDM10() As Xml.XmlNode
 
-        Dim dizentro As String = ""
+        Dim dmPeriodo As String = ""
         Dim oDM10 As DM10
         Dim Matricola As String = ""
         Dim dmSoloNomeFile As String = System.IO.Path.GetFileNameWithoutExtension(m_nomeFileUniEMens)
@@ -130,7 +130,7 @@ Public Class Util_ModifDM10
             oDM10 = CType(m_ArrayListDM10(m_IndiceArrayDM10), DM10)
             With oDM10
                 Matricola = .Matricola
-                dizentro = .PeriodoDM
+                dmPeriodo = .PeriodoDM
             End With
 
             ' PeriodoDM holds the raw AnnoMeseDenuncia text and Matricola the position code, both
@@ -138,11 +138,11 @@ Public Class Util_ModifDM10
             ' under the PosContributiva with Matricola M inside the Azienda with AnnoMeseDenuncia
             ' P. Only the first match is returned, and no match gives Nothing, which keeps the
             ' edit buttons disabled in dgDM10_Click.
-            dmnodo = m_XDomOrigine.SelectSingleNode("*//Azienda[AnnoMeseDenuncia = '" & dizentro & "']/PosContributiva[Matricola = '" & Matricola & "']/DM10")
+            dmnodo = m_XDomOrigine.SelectSingleNode("*//Azienda[AnnoMeseDenuncia = '" & dmPeriodo & "']/PosContributiva[Matricola = '" & Matricola & "']/DM10")
 
             ' Errors are loaded for the same matricola and period whether or not a DM10 node was
             ' found.
-            CaricaErroriDM10(Matricola, dizentro)
+            CaricaErroriDM10(Matricola, dmPeriodo)
 
         Catch ex As Exception
 
@@ -168,7 +168,7 @@ Public Class Util_ModifDM10
     Public Function CaricaSource(ByRef NomeFileUniEMens As String, Optional ByVal nomeFileErr As String = "") As Boolean
 
         Dim dmEsito As Boolean = True
-        Dim previousNode As System.Xml.XPath.XPathNodeIterator
+        Dim itPosContributiva As System.Xml.XPath.XPathNodeIterator
         Dim itNode As System.Xml.XPath.XPathNodeIterator
         Dim dmDocument As System.Xml.XPath.XPathDocument
         Dim dmNavigator As System.Xml.XPath.XPathNavigator
@@ -176,7 +176,6 @@ Public Class Util_ModifDM10
         Dim dmCFAzienda As String = ""
         Dim dmMatricola As String = ""
         Dim dmAnnoMeseDenuncia As String = ""
-        Dim dmtipo As String
         Dim dmXPath As String
         Dim dmSoloNomeFile As String = ""
         Dim ErrDM10 As String = ""
@@ -215,8 +214,6 @@ Public Class Util_ModifDM10
 
             itNode = dmNavigator.Select(dmexpression)
 
-            Dim saas As Integer = itNode.Count
-
 
             ' The company code and period are reset for each Azienda, so values from one company
             ' never carry over to the next.
@@ -226,7 +223,7 @@ Public Class Util_ModifDM10
 
                 ' The PosContributiva selection is taken before the current navigator is moved
                 ' through the children below, so it stays anchored on this Azienda.
-                previousNode = itNode.Current.Select("PosContributiva")
+                itPosContributiva = itNode.Current.Select("PosContributiva")
 
                 ' The first child is checked for AnnoMeseDenuncia, and then each sibling is
                 ' checked for CFAzienda or AnnoMeseDenuncia. If the period element appears more
@@ -235,16 +232,12 @@ Public Class Util_ModifDM10
 
                     'Elaborazione del tag DatiAzienda 
                     With itNode
-                        dmtipo = .Current.Name
-
                         Select Case .Current.Name
                             Case "AnnoMeseDenuncia"
                                 dmAnnoMeseDenuncia = .Current.Value
                         End Select
 
                         While .Current.MoveToNext
-                            dmtipo = .Current.Name
-
                             Select Case .Current.Name
                                 Case "CFAzienda"
                                     dmCFAzienda = .Current.Value
@@ -259,9 +252,7 @@ Public Class Util_ModifDM10
                         End While
 
                         'analizzo le posizioni contributive
-                        With previousNode
-                            dmtipo = .Current.Name
-
+                        With itPosContributiva
                             While .MoveNext
                                 dmMatricola = ""
 
@@ -269,8 +260,6 @@ Public Class Util_ModifDM10
                                 ' PosContributiva. In any other position the matricola stays empty
                                 ' and the position is skipped below.
                                 If .Current.MoveToFirstChild Then
-                                    dmtipo = .Current.Name
-
                                     Select Case .Current.Name
                                         Case "Matricola"
                                             dmMatricola = .Current.Value
@@ -980,7 +969,7 @@ Public Class Util_ModifDM10
         Dim dmEsito As Boolean = True
         Dim dmTQL As String
         Dim dmRP As String
-        Dim Label As String = ""
+        Dim dmStringaCA As String = ""
         Dim oDm10 As DM10
         Dim oDataEsec As String = ""
 
@@ -1074,15 +1063,15 @@ Public Class Util_ModifDM10
                         If Not m_ListNodeCA Is Nothing Then
                             If m_ListNodeCA.Count > 0 Then
                                 For Each dmNodeCA In m_ListNodeCA
-                                    If Label = "" Then
-                                        Label = dmNodeCA.InnerXml
+                                    If dmStringaCA = "" Then
+                                        dmStringaCA = dmNodeCA.InnerXml
                                     Else
-                                        Label = Label & " - " & dmNodeCA.InnerXml
+                                        dmStringaCA = dmStringaCA & " - " & dmNodeCA.InnerXml
                                     End If
                                 Next
                             End If
                         End If
-                        txtStringaCA.Text = Label
+                        txtStringaCA.Text = dmStringaCA
 
                         dmNodePosContributiva = Nothing
                     End If
@@ -1925,7 +1914,7 @@ Public Class Util_ModifDM10
                     ' InsertBefore with no reference node adds the new element as the last child.
                     ' Each element below is therefore added after any children of DM10 that were
                     ' not removed, in the order this method runs.
-                    nodo1 = CType(.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "DataEsecutivita", ""), Nothing), Xml.XmlNode)
+                    nodo1 = .InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "DataEsecutivita", ""), Nothing)
                     nodo1.InsertBefore(m_XDomOrigine.CreateTextNode(stringa), Nothing)
                     nodo1 = Nothing
                 Else
@@ -1942,10 +1931,10 @@ Public Class Util_ModifDM10
                     stringa = "N"
                 End If
 
-                Dim nodoX As Xml.XmlNode
-                nodoX = CType(.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "TrattQuotaLav", ""), Nothing), Xml.XmlNode)
-                nodoX.InsertBefore(m_XDomOrigine.CreateTextNode(stringa), Nothing)
-                nodoX = Nothing
+                Dim nodoTrattQuotaLav As Xml.XmlNode
+                nodoTrattQuotaLav = .InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "TrattQuotaLav", ""), Nothing)
+                nodoTrattQuotaLav.InsertBefore(m_XDomOrigine.CreateTextNode(stringa), Nothing)
+                nodoTrattQuotaLav = Nothing
                 ' RecPassivo   se 'N'  -> R(imborso)
                 '              se 'S' -> C(ompensazione)
                 stringa = ""
@@ -1955,11 +1944,11 @@ Public Class Util_ModifDM10
                     stringa = "R"
                 End If
 
-                Dim nodoX1 As Xml.XmlNode
-                nodoX1 = CType(.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "RecPassivo", ""), Nothing), Xml.XmlNode)
-                nodoX1.InsertBefore(m_XDomOrigine.CreateTextNode(stringa), Nothing)
+                Dim nodoRecPassivo As Xml.XmlNode
+                nodoRecPassivo = .InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "RecPassivo", ""), Nothing)
+                nodoRecPassivo.InsertBefore(m_XDomOrigine.CreateTextNode(stringa), Nothing)
 
-                nodoX1 = Nothing
+                nodoRecPassivo = Nothing
 
                 If Not m_DatiQA Is Nothing Then
                     m_DatiQA = Nothing
@@ -1969,24 +1958,24 @@ Public Class Util_ModifDM10
                 ' A blank or non-numeric headcount is saved as 0, and the text box then shows 0.
                 ' For example, typing abc for the fixed-term count saves a NumDipTempoDeterminato
                 ' of 0.
-                Dim dip1 As Integer = 0
-                Dim dip2 As Integer = 0
+                Dim NumDipOcc As Integer = 0
+                Dim NumDipTD As Integer = 0
 
                 If txtNumDipOccupati.Text <> "" Then
                     If MyIsNumeric(txtNumDipOccupati.Text) Then
-                        dip1 = CInt(txtNumDipOccupati.Text)
+                        NumDipOcc = CInt(txtNumDipOccupati.Text)
                     End If
                 End If
 
                 If txtNumDipTempoDet.Text <> "" Then
                     If MyIsNumeric(txtNumDipTempoDet.Text) Then
-                        dip2 = CInt(txtNumDipTempoDet.Text)
+                        NumDipTD = CInt(txtNumDipTempoDet.Text)
                     End If
                 End If
 
                 ' m_DatiQA has just been created, so the DatiQA element below is always written,
                 ' even when both counts are 0.
-                m_DatiQA = New DatiQA(dip1, dip2)
+                m_DatiQA = New DatiQA(NumDipOcc, NumDipTD)
 
                 If Not m_DatiQA Is Nothing Then
 
@@ -2001,15 +1990,15 @@ Public Class Util_ModifDM10
                     '                 <NumDipTempoDeterminato>3</NumDipTempoDeterminato>
                     '               </DatiQA>
                     Dim nodoDatiQA As Xml.XmlNode
-                    nodoDatiQA = CType(.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "DatiQA", ""), Nothing), Xml.XmlNode)
+                    nodoDatiQA = .InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "DatiQA", ""), Nothing)
 
                     Dim nodoDipOcc As Xml.XmlNode
-                    nodoDipOcc = CType(nodoDatiQA.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumDipOccupati", ""), Nothing), Xml.XmlNode)
+                    nodoDipOcc = nodoDatiQA.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumDipOccupati", ""), Nothing)
                     nodoDipOcc.InsertBefore(m_XDomOrigine.CreateTextNode(CStr(m_DatiQA.NumDipOccupati)), Nothing)
                     nodoDipOcc = Nothing
 
                     Dim nodoDipDT As Xml.XmlNode
-                    nodoDipDT = CType(nodoDatiQA.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumDipTempoDeterminato", ""), Nothing), Xml.XmlNode)
+                    nodoDipDT = nodoDatiQA.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumDipTempoDeterminato", ""), Nothing)
                     nodoDipDT.InsertBefore(m_XDomOrigine.CreateTextNode(CStr(m_DatiQA.NumDipTempoDeterminato)), Nothing)
                     nodoDipDT = Nothing
 
@@ -2025,32 +2014,32 @@ Public Class Util_ModifDM10
                         For Each oRigaQB In m_ArrayListQB
 
                             Dim nodoRigaQB As Xml.XmlNode
-                            nodoRigaQB = CType(.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "RigaQB", ""), Nothing), Xml.XmlNode)
+                            nodoRigaQB = .InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "RigaQB", ""), Nothing)
 
                             Dim nodoCodQB As Xml.XmlNode
-                            nodoCodQB = CType(nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "CodiceQB", ""), Nothing), Xml.XmlNode)
+                            nodoCodQB = nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "CodiceQB", ""), Nothing)
                             nodoCodQB.InsertBefore(m_XDomOrigine.CreateTextNode(oRigaQB.CodiceQB), Nothing)
                             nodoCodQB = Nothing
 
                             Dim NodoDip As Xml.XmlNode
-                            NodoDip = CType(nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumDip", ""), Nothing), Xml.XmlNode)
+                            NodoDip = nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumDip", ""), Nothing)
                             NodoDip.InsertBefore(m_XDomOrigine.CreateTextNode(CStr(oRigaQB.NumDip)), Nothing)
                             NodoDip = Nothing
 
                             Dim NodoGG As Xml.XmlNode
                             ' Whether the value was read from NumGG, NumSett or NumOre, it is
                             ' always written back as NumGG.
-                            NodoGG = CType(nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumGG", ""), Nothing), Xml.XmlNode)
+                            NodoGG = nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumGG", ""), Nothing)
                             NodoGG.InsertBefore(m_XDomOrigine.CreateTextNode(CStr(oRigaQB.NumGG)), Nothing)
                             NodoGG = Nothing
 
                             Dim NodoRetr As Xml.XmlNode
-                            NodoRetr = CType(nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "Retribuzioni", ""), Nothing), Xml.XmlNode)
+                            NodoRetr = nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "Retribuzioni", ""), Nothing)
                             NodoRetr.InsertBefore(m_XDomOrigine.CreateTextNode(CStr(oRigaQB.Retribuzioni)), Nothing)
                             NodoRetr = Nothing
 
                             Dim NodoSomDeb As Xml.XmlNode
-                            NodoSomDeb = CType(nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "SommeADebito", ""), Nothing), Xml.XmlNode)
+                            NodoSomDeb = nodoRigaQB.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "SommeADebito", ""), Nothing)
                             NodoSomDeb.InsertBefore(m_XDomOrigine.CreateTextNode(CStr(oRigaQB.SommeADebito)), Nothing)
                             NodoSomDeb = Nothing
 
@@ -2069,15 +2058,15 @@ Public Class Util_ModifDM10
                         For Each oRigaQD In m_ArrayListQD
 
                             Dim nodoRigaQD As Xml.XmlNode
-                            nodoRigaQD = CType(.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "RigaQD", ""), Nothing), Xml.XmlNode)
+                            nodoRigaQD = .InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "RigaQD", ""), Nothing)
 
                             Dim nodoCodQD As Xml.XmlNode
-                            nodoCodQD = CType(nodoRigaQD.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "CodiceQD", ""), Nothing), Xml.XmlNode)
+                            nodoCodQD = nodoRigaQD.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "CodiceQD", ""), Nothing)
                             nodoCodQD.InsertBefore(m_XDomOrigine.CreateTextNode(oRigaQD.CodiceQD), Nothing)
                             nodoCodQD = Nothing
 
                             Dim NodoSommaCred As Xml.XmlNode
-                            NodoSommaCred = CType(nodoRigaQD.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "SommeACredito", ""), Nothing), Xml.XmlNode)
+                            NodoSommaCred = nodoRigaQD.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "SommeACredito", ""), Nothing)
                             NodoSommaCred.InsertBefore(m_XDomOrigine.CreateTextNode(CStr(oRigaQD.SommeACredito)), Nothing)
                             NodoSommaCred = Nothing
 
@@ -2094,10 +2083,10 @@ Public Class Util_ModifDM10
                         For Each oRigaQF In m_ArrayListQF
 
                             Dim nodoRigaQF As Xml.XmlNode
-                            nodoRigaQF = CType(.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "RigaQF", ""), Nothing), Xml.XmlNode)
+                            nodoRigaQF = .InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "RigaQF", ""), Nothing)
 
                             Dim nodoNumAutorizzazione As Xml.XmlNode
-                            nodoNumAutorizzazione = CType(nodoRigaQF.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumAutorizzazione", ""), Nothing), Xml.XmlNode)
+                            nodoNumAutorizzazione = nodoRigaQF.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumAutorizzazione", ""), Nothing)
                             nodoNumAutorizzazione.InsertBefore(m_XDomOrigine.CreateTextNode(oRigaQF.AutorizzazioneQF), Nothing)
                             nodoNumAutorizzazione = Nothing
 
@@ -2106,14 +2095,14 @@ Public Class Util_ModifDM10
                             ' ordinary and 0 overtime hours keeps only NumAutorizzazione.
                             If oRigaQF.OreOrdQF > 0 Then
                                 Dim nodoOreOrd As Xml.XmlNode
-                                nodoOreOrd = CType(nodoRigaQF.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumOreOrdinarie", ""), Nothing), Xml.XmlNode)
+                                nodoOreOrd = nodoRigaQF.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumOreOrdinarie", ""), Nothing)
                                 nodoOreOrd.InsertBefore(m_XDomOrigine.CreateTextNode(CStr(oRigaQF.OreOrdQF)), Nothing)
                                 nodoOreOrd = Nothing
                             End If
 
                             If oRigaQF.OreStraordQF > 0 Then
                                 Dim nodoOreStraord As Xml.XmlNode
-                                nodoOreStraord = CType(nodoRigaQF.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumOreStraordinarie", ""), Nothing), Xml.XmlNode)
+                                nodoOreStraord = nodoRigaQF.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "NumOreStraordinarie", ""), Nothing)
                                 nodoOreStraord.InsertBefore(m_XDomOrigine.CreateTextNode(CStr(oRigaQF.OreStraordQF)), Nothing)
                                 nodoOreStraord = Nothing
 
@@ -2131,7 +2120,7 @@ Public Class Util_ModifDM10
                         If CInt(txtNumDipRiga68.Text) > 0 Then
 
                             Dim nodoRiga68 As Xml.XmlNode
-                            nodoRiga68 = CType(.InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "Riga68NumDip", ""), Nothing), Xml.XmlNode)
+                            nodoRiga68 = .InsertBefore(m_XDomOrigine.CreateNode(Xml.XmlNodeType.Element, "Riga68NumDip", ""), Nothing)
                             nodoRiga68.InsertBefore(m_XDomOrigine.CreateTextNode(CInt(txtNumDipRiga68.Text)), Nothing)
                             nodoRiga68 = Nothing
                         End If
