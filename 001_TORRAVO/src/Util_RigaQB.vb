@@ -578,14 +578,14 @@ Public Class Util_RigaQB
     ''' </summary>
     Private Function CaricaGravita(ByVal CodErr As String) As String
         Dim xml As XmlDocument
-        Dim application As String
+        Dim strXPath As String
         Dim oTableName As String
         Dim xmlNodeRoot As XmlNode
-        Dim xmlNodeId As XmlNode
+        Dim xmlNodeGravita As XmlNode
         Dim xmlNodeDes As XmlNode
         Dim xmlNodeGra As XmlNode
         CaricaGravita = ""
-        application = ""
+        strXPath = ""
 
         Dim Dir_Exe As String = AppDomain.CurrentDomain.BaseDirectory
         Dim Nome_File_XML As String = ""
@@ -600,14 +600,14 @@ Public Class Util_RigaQB
             xml.Load(Nome_File_XML)
 
 
-            application = "*//" & "Table[(" & "codice" & " ='" & CodErr & "' )]"
+            strXPath = "*//" & "Table[(" & "codice" & " ='" & CodErr & "' )]"
 
 
-            xmlNodeRoot = xml.SelectSingleNode(application)
+            xmlNodeRoot = xml.SelectSingleNode(strXPath)
 
             With xmlNodeRoot
-                xmlNodeId = .SelectSingleNode("gravita")
-                CaricaGravita = xmlNodeId.InnerText
+                xmlNodeGravita = .SelectSingleNode("gravita")
+                CaricaGravita = xmlNodeGravita.InnerText
             End With
 
 
@@ -725,15 +725,15 @@ Public Class Util_RigaQB
     ''' </summary>
     Private Function CaricaHelpErrori(ByVal codErr As String) As Boolean
         Dim xml As XmlDocument
-        Dim application As String
+        Dim strXPath As String
         Dim oTableName As String
         Dim xmlNodeRoot As XmlNode
-        Dim xmlNodeId As XmlNode
+        Dim xmlNodeAiuto As XmlNode
         Dim xmlNodeDes As XmlNode
         Dim xmlNodeGra As XmlNode
 
         CaricaHelpErrori = True
-        application = ""
+        strXPath = ""
 
         Dim Dir_Exe As String = AppDomain.CurrentDomain.BaseDirectory
         Dim Nome_File_XML As String = ""
@@ -744,13 +744,13 @@ Public Class Util_RigaQB
             xml.XmlResolver = Nothing
             xml.Load(Nome_File_XML)
 
-            application = "*//" & "Table[(" & "codice" & " ='" & codErr & "' )]"
+            strXPath = "*//" & "Table[(" & "codice" & " ='" & codErr & "' )]"
 
-            xmlNodeRoot = xml.SelectSingleNode(application)
+            xmlNodeRoot = xml.SelectSingleNode(strXPath)
 
             With xmlNodeRoot
-                xmlNodeId = .SelectSingleNode("aiuto")
-                lblHelpErr.Text = xmlNodeId.InnerText
+                xmlNodeAiuto = .SelectSingleNode("aiuto")
+                lblHelpErr.Text = xmlNodeAiuto.InnerText
             End With
 
             lblTitHelp.Text = "Codice errore: " & codErr
