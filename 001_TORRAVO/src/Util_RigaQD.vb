@@ -178,11 +178,11 @@ Public Class Util_RigaQD
     ''' </summary>
     Private Function ControlliOK() As Boolean
         Dim bRit As Boolean = True
-        Dim oRiga As INPSTOOLS.CodUffQD
+        Dim oCodUffQD As INPSTOOLS.CodUffQD
         Dim oTabQD As INPSTOOLS.TabQD
         Dim stmp As String
-        Dim s, Scod As String
-        Dim Err As Errore
+        Dim s As String
+        Dim oErrore As Errore
 
         Try
             m_SommaACredito = 0
@@ -245,16 +245,15 @@ Public Class Util_RigaQD
             txtCodice.Text = txtCodice.Text.Trim().ToUpper()
             ' The lookup takes the period as the start and 31/12/9999 as the end; Nothing means
             ' the code is not valid for that period.
-            oRiga = oTabQD.CodUffQD(txtCodice.Text, m_periodo, #12/31/9999#)
-            If oRiga IsNot Nothing Then
-                With oRiga
-                    Scod = "SommaACredito"
+            oCodUffQD = oTabQD.CodUffQD(txtCodice.Text, m_periodo, #12/31/9999#)
+            If oCodUffQD IsNot Nothing Then
+                With oCodUffQD
                     ' The amount is only checked when the code exists, so an unknown code reports
                     ' error 14 alone.
                     If m_SommaACredito = 0 Then
                         bRit = False
-                        Err = New Errore
-                        With Err
+                        oErrore = New Errore
+                        With oErrore
                             .CodErr = 15
                             .Contesto = "Somma a credito"
                             .Descrizione = "Assente Somma a credito"
@@ -263,7 +262,7 @@ Public Class Util_RigaQD
                         If m_ArrayList Is Nothing Then
                             m_ArrayList = New ArrayList
                         End If
-                        m_ArrayList.Add(Err)
+                        m_ArrayList.Add(oErrore)
                     End If
 
                 End With
@@ -304,7 +303,7 @@ Public Class Util_RigaQD
     ''' forcing, while any severity above 20, such as "30", blocks it.
     ''' </summary>
     Private Function CaricadgErr() As Boolean
-        Dim Err As Errore
+        Dim oErrore As Errore
         ' Clearing the source first makes the grid rebind even when the new list is the same
         ' object.
         dgErrori.DataSource = Nothing
@@ -313,8 +312,8 @@ Public Class Util_RigaQD
 
         'Determino la forzabilita
         m_bForzabile = True
-        For Each Err In m_ArrayList
-            With Err
+        For Each oErrore In m_ArrayList
+            With oErrore
                 If CInt(.Gravita) > 20 Then
                     m_bForzabile = False
                     Exit For
