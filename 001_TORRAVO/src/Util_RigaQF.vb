@@ -65,7 +65,7 @@ Public Class Util_RigaQF
     ''' </summary>
     Private Function ControlliOK() As Boolean
         Dim bRet As Boolean = True
-        Dim Err As Errore
+        Dim oErrore As Errore
 
         Dim NumAutChar As String
         Dim NumOreord As Integer
@@ -108,9 +108,9 @@ Public Class Util_RigaQF
             ' The authorization checks are a single ElseIf chain, so at most one authorization
             ' error is listed: empty, then length other than 12, then non-numeric, then all zeros.
             If NumAutChar = "" Then
-                Err = New Errore
+                oErrore = New Errore
                 bRet = False
-                With Err
+                With oErrore
                     .CodErr = 16
                     .Contesto = " numero Autorizzazione CIG"
                     .Descrizione = "Numero autorizzazione assente"
@@ -119,11 +119,11 @@ Public Class Util_RigaQF
                 If m_ArrayList Is Nothing Then
                     m_ArrayList = New ArrayList
                 End If
-                m_ArrayList.Add(Err)
+                m_ArrayList.Add(oErrore)
             ElseIf Not Len(NumAutChar) = 12 Then
                 bRet = False
-                Err = New Errore
-                With Err
+                oErrore = New Errore
+                With oErrore
                     .CodErr = 1500
                     .Contesto = " numero Autorizzazione CIG"
                     .Descrizione = "Autorizzazione CIG formalmente errata"
@@ -132,13 +132,13 @@ Public Class Util_RigaQF
                 If m_ArrayList Is Nothing Then
                     m_ArrayList = New ArrayList
                 End If
-                m_ArrayList.Add(Err)
+                m_ArrayList.Add(oErrore)
 
 
             ElseIf Not MyIsNumeric(NumAutChar) Then
                 bRet = False
-                Err = New Errore
-                With Err
+                oErrore = New Errore
+                With oErrore
                     .CodErr = 1500
                     .Contesto = " numero Autorizzazione CIG"
                     .Descrizione = "Autorizzazione CIG formalmente errata"
@@ -147,13 +147,13 @@ Public Class Util_RigaQF
                 If m_ArrayList Is Nothing Then
                     m_ArrayList = New ArrayList
                 End If
-                m_ArrayList.Add(Err)
+                m_ArrayList.Add(oErrore)
 
 
             ElseIf Val(NumAutChar) = 0 Then
                 bRet = False
-                Err = New Errore
-                With Err
+                oErrore = New Errore
+                With oErrore
                     .CodErr = 17
                     .Contesto = " numero Autorizzazione CIG"
                     .Descrizione = "Numero autorizzazione assente"
@@ -162,7 +162,7 @@ Public Class Util_RigaQF
                 If m_ArrayList Is Nothing Then
                     m_ArrayList = New ArrayList
                 End If
-                m_ArrayList.Add(Err)
+                m_ArrayList.Add(oErrore)
             End If
 
 
@@ -171,8 +171,8 @@ Public Class Util_RigaQF
             ' both an authorization error and an hours error.
             If NumOrestraord = 0 And NumOreord = 0 Then
                 bRet = False
-                Err = New Errore
-                With Err
+                oErrore = New Errore
+                With oErrore
                     .CodErr = 17
                     .Contesto = " ore CIG"
                     .Descrizione = "Ore conguagliate assenti o errate"
@@ -181,13 +181,13 @@ Public Class Util_RigaQF
                 If m_ArrayList Is Nothing Then
                     m_ArrayList = New ArrayList
                 End If
-                m_ArrayList.Add(Err)
+                m_ArrayList.Add(oErrore)
             End If
 
             If NumOrestraord > 0 And NumOreord > 0 Then
                 bRet = False
-                Err = New Errore
-                With Err
+                oErrore = New Errore
+                With oErrore
                     .CodErr = 17
                     .Contesto = " ore CIG"
                     .Descrizione = "Ore conguagliate assenti o errate"
@@ -196,7 +196,7 @@ Public Class Util_RigaQF
                 If m_ArrayList Is Nothing Then
                     m_ArrayList = New ArrayList
                 End If
-                m_ArrayList.Add(Err)
+                m_ArrayList.Add(oErrore)
             End If
 
         Catch ex As Exception
@@ -421,8 +421,8 @@ Public Class Util_RigaQF
     ''' codice child matches codErr, or the row's Descrizione cell when there is no such node.
     ''' </summary>
     Private Function CaricaHelpErrori(ByVal codErr As String) As Boolean
-        Dim nCnt As System.Xml.XmlNode
-        Dim nCntCh As System.Xml.XmlNode
+        Dim nodoErrore As System.Xml.XmlNode
+        Dim nodoAiuto As System.Xml.XmlNode
         Dim bRet As Boolean = True
         Dim XmlDoc As System.Xml.XmlDocument
         Dim pathErr As String = ""
@@ -436,11 +436,11 @@ Public Class Util_RigaQF
             XmlDoc.Load(pathErr)
 
             strXpath = "*//Table[(codice =" & "'" & codErr & "'" & " )]"
-            nCnt = XmlDoc.SelectSingleNode(strXpath)
-            If Not nCnt Is Nothing Then
-                With nCnt
-                    nCntCh = .SelectSingleNode("aiuto")
-                    lblHelpErr.Text = nCntCh.InnerText
+            nodoErrore = XmlDoc.SelectSingleNode(strXpath)
+            If Not nodoErrore Is Nothing Then
+                With nodoErrore
+                    nodoAiuto = .SelectSingleNode("aiuto")
+                    lblHelpErr.Text = nodoAiuto.InnerText
                 End With
             Else
                 lblHelpErr.Text = dgErrori.SelectedRows(0).Cells(2).Value
