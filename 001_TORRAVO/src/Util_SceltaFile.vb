@@ -52,15 +52,13 @@ Public Class Util_SceltaFile
 #End Region
 
     ''' <summary>
-    ''' Runs the steps in order; each runs only if the one before returned True. ValSys keeps the
+    ''' Runs the steps in order; each runs only if the one before returned True. MsgErrore keeps the
     ''' first failure message, because each later message is written only while it is still empty.
-    ''' For example, if CartelleOK returns False, ValSys becomes "Cartelle di lavoro assenti",
+    ''' For example, if CartelleOK returns False, MsgErrore becomes "Cartelle di lavoro assenti",
     ''' Flat_XML and the later steps are skipped, and the other messages are not written.
     ''' </summary>
     Private Function Elabora() As Boolean
-        Dim ValSys As String = ""
-        Dim Esito As Boolean = False
-        Dim Log As String = ""
+        Dim MsgErrore As String = ""
         elabora = True
         Dim o1 As New IXSAREN.cFlat_XML
 
@@ -77,14 +75,14 @@ Public Class Util_SceltaFile
                 'cartelle
                 elabora = CartelleOK()
             Else
-                ValSys = "Non è stato possibile determinare la tipologia del file"
+                MsgErrore = "Non è stato possibile determinare la tipologia del file"
             End If
 
             If elabora Then
                 'flat-->xml
                 elabora = Flat_XML()
             Else
-                If ValSys = "" Then ValSys = "Cartelle di lavoro assenti"
+                If MsgErrore = "" Then MsgErrore = "Cartelle di lavoro assenti"
             End If
 
 
@@ -92,13 +90,13 @@ Public Class Util_SceltaFile
                 ' xml ->aggr
                 elabora = UnisciFile_Uni()
             Else
-                If ValSys = "" Then ValSys = "Trasformazione da Flat a xml non riuscita"
+                If MsgErrore = "" Then MsgErrore = "Trasformazione da Flat a xml non riuscita"
             End If
 
             If elabora Then
                 elabora = CompilaXMLDatiMittente()
             Else
-                If ValSys = "" Then ValSys = "Trasformazione da xml a uniEMensAggr non riuscita"
+                If MsgErrore = "" Then MsgErrore = "Trasformazione da xml a uniEMensAggr non riuscita"
             End If
 
 
@@ -121,15 +119,15 @@ Public Class Util_SceltaFile
 
 
             Else
-                If ValSys = "" Then ValSys = "Compilazione Dati Mittente non riuscita"
-                lblMsgErr.Text = ValSys
+                If MsgErrore = "" Then MsgErrore = "Compilazione Dati Mittente non riuscita"
+                lblMsgErr.Text = MsgErrore
 
                 pnlFineElab.Visible = True
                 lblElab.Visible = False
 
             End If
 
-            lblMsgErr.Text = ValSys
+            lblMsgErr.Text = MsgErrore
             pnlFineElab.Visible = True
             lblElab.Visible = False
 
@@ -137,7 +135,6 @@ Public Class Util_SceltaFile
         Catch ex As Exception
             ' The helpers re-raise their errors with their own name added in front of the source,
             ' so Err.Description here is the message from the step that failed.
-            Esito = False
             lblMsgErr.Text = Err.Description
             pnlFineElab.Visible = True
             lblElab.Visible = False
