@@ -15,14 +15,7 @@ Public Class Utility
     Private Const cstFaseDistinta As Integer = 2
     Private m_bComponentiInizializzati As Boolean
     Public Function Display(ByVal bComponentiIniazializzati As Boolean) As Boolean
-        Dim m_nomeStylesheetXSL As String
-        Dim m_dirStylesheetXSL As String
-
         m_bComponentiInizializzati = bComponentiIniazializzati
-
-        ' Caricamento foglio di stile
-        m_dirStylesheetXSL = AppDomain.CurrentDomain.BaseDirectory
-        m_nomeStylesheetXSL = System.IO.Path.Combine(m_dirStylesheetXSL, "Controlli\XSLT\LogDistinta.xslt")
 
         'carico Distinta contenuto file Validato
         Me.ShowDialog()
@@ -102,37 +95,35 @@ Public Class Utility
 
         Dim m_SecurityOK As Boolean
         Dim Security As New Security
-        Dim m_fileXML_Flat As String
-        Dim m_dirStylesheetXSL As String
+        Dim dirBase As String
         Dim m_dirTemp As String
 
         MostraDistinta = False
         ' The Temp folder sits under the application base directory, next to the executable, not
         ' next to the chosen file.
-        m_fileXML_Flat = Path.GetDirectoryName(m_nomefile)
 
         ' Caricamento foglio di stile
-        m_dirStylesheetXSL = AppDomain.CurrentDomain.BaseDirectory
+        dirBase = AppDomain.CurrentDomain.BaseDirectory
 
         'preparazione
-        m_dirTemp = Path.Combine(m_dirStylesheetXSL, "Temp")
+        m_dirTemp = Path.Combine(dirBase, "Temp")
         m_SecurityOK = File.Exists(m_nomefile)
 
         ' carica file appena certificato se presente
         If m_SecurityOK = True Then
             ' cancella file xml decodificato se non a seguito di una corretta
             ' verifica della firma
-            Dim m_fileXML_Flat_Data As String
+            Dim fileXMLDecodificato As String
             ' The decoded XML path uses only the chosen file's name without extension, so
             ' D:\Invii\Gennaio.emens maps to <base>\Temp\Gennaio.xml. Two inputs with the same
             ' name in different folders therefore share one Temp file.
-            m_fileXML_Flat_Data = Path.Combine(m_dirTemp, Path.GetFileNameWithoutExtension(m_nomefile) & ".xml")
+            fileXMLDecodificato = Path.Combine(m_dirTemp, Path.GetFileNameWithoutExtension(m_nomefile) & ".xml")
             Try
-                If File.Exists(m_fileXML_Flat_Data) Then
+                If File.Exists(fileXMLDecodificato) Then
                     ' Removing any earlier copy first means a file left over from a previous run
                     ' can never be shown for an input whose signature check fails. A failed delete
                     ' is ignored.
-                    File.Delete(m_fileXML_Flat_Data)
+                    File.Delete(fileXMLDecodificato)
                 End If
             Catch
                 Err.Clear()
@@ -154,7 +145,7 @@ Public Class Utility
                     m_Log.Text = "LANDERIO - UniEMens        Distinta del contenuto del file " & m_nomefile
                     ' cstFaseDistinta tells Log which phase's layout to use. The original file
                     ' name is passed as well, for display alongside the decoded data.
-                    m_Log.Display(m_fileXML_Flat_Data, cstFaseDistinta, m_nomefile)
+                    m_Log.Display(fileXMLDecodificato, cstFaseDistinta, m_nomefile)
                     If Not m_Log Is Nothing Then
                         m_Log.Dispose()
                     End If
@@ -201,7 +192,7 @@ Public Class Utility
     ''' </summary>
     Private Function ImpostaParametriConnessione() As Boolean
 
-        Dim m_dirTemp As String
+        Dim dirBase As String
         Dim m_fileConn As String
         Dim db_Server As String
         Dim db_User As String
@@ -210,7 +201,7 @@ Public Class Utility
         Dim db_Password As String
 
 
-        m_dirTemp = AppDomain.CurrentDomain.BaseDirectory
+        dirBase = AppDomain.CurrentDomain.BaseDirectory
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
         db_User = ""
@@ -218,7 +209,7 @@ Public Class Utility
         db_Server = ""
         db_Porta = ""
         db_Password = ""
-        m_fileConn = Path.Combine(m_dirTemp, "Conn.xml")
+        m_fileConn = Path.Combine(dirBase, "Conn.xml")
 
         Dim GestConn As GestConn
         GestConn = New GestConn()
