@@ -173,7 +173,6 @@ Public Class INPSextXSLT
 #Region "Compatibilita' qualifica/tipo contribuzione "
 
     '*************************************************************
-    ' Anomalia 3248
     ' La subroutine deve verificare se e' compatibile una
     ' qualifica (Qual1) con il tipo contribuzione
     '*************************************************************
@@ -361,37 +360,36 @@ Public Class INPSextXSLT
     ''' </summary>
     Public Function NodoUniEMensCC(ByVal Matr As String, ByVal AnnoMese As String) As XmlNode
 
-        Dim sPathFile As String
-        Dim cDocEstratto As XmlDocument
-        Dim docCCache As XmlDocument
+        Dim sDirCache As String
+        Dim docCache As XmlDocument
+        Dim docRisultato As XmlDocument
         Dim sFile As String
-        Dim nFile As XmlNode
+        Dim nodoPosContr As XmlNode
         Dim sDir As String
         Dim Sede As String
-        Dim nPosContr As Integer
+        Dim nSedeZonale As Integer
         Dim sCACampo As String
-        Dim FoundCC As Boolean = False
         Dim sQuery As String
-        Dim strQry As String ' Stringa contenente il codice di servizio e le causali assicurative
+        Dim sXmlCC As String ' Stringa contenente il codice di servizio e le causali assicurative
         Dim PosIniz As Integer
         Dim i As Integer
 
-        cDocEstratto = New XmlDocument
-        docCCache = New XmlDocument
+        docCache = New XmlDocument
+        docRisultato = New XmlDocument
 
         ' The cache is looked up under the application's base directory, in CarContr\CarContr.xml.
         sDir = AppDomain.CurrentDomain.BaseDirectory
         Try
             ' crea il nodo xml 
-            NodoUniEMensCC = docCCache.CreateNode(XmlNodeType.Element, "CaratteristicheContributive", "")
+            NodoUniEMensCC = docRisultato.CreateNode(XmlNodeType.Element, "CaratteristicheContributive", "")
 
             ' legge il file xml della cache
-            sPathFile = Path.Combine(sDir, "CarContr")
-            sFile = Path.Combine(sPathFile, "CarContr.xml")
+            sDirCache = Path.Combine(sDir, "CarContr")
+            sFile = Path.Combine(sDirCache, "CarContr.xml")
             ' When the file does not exist the result is the empty element created above, with no
             ' error.
             If (File.Exists(sFile)) Then
-                cDocEstratto.Load(sFile)
+                docCache.Load(sFile)
                 ' seleziona tutte le posizioni contributive 
                 ' corrispondenti alla matricola e all'anno mese richiesti.
                 sQuery = "//PosContributiva[Matricola = '" & Matr & "' and AnnoMese = '" & AnnoMese & "']"
@@ -399,40 +397,39 @@ Public Class INPSextXSLT
                 ' text equal the arguments is used. Both values sit inside single-quoted XPath
                 ' literals, so they are expected without apostrophes. AnnoMese is compared
                 ' literally, so it must be in the same format as the file.
-                nFile = cDocEstratto.SelectSingleNode(sQuery)
-                If Not nFile Is Nothing Then
+                nodoPosContr = docCache.SelectSingleNode(sQuery)
+                If Not nodoPosContr Is Nothing Then
 
                     ' TipoCessazione must be numeric. A missing or non-numeric value throws, and
                     ' the Catch below raises that error again.
-                    If CInt(nFile.SelectSingleNode("TipoCessazione").InnerText) <> TipoCessazioneAttuale._CessazioneDefArchiv Then
-                        With nFile
+                    If CInt(nodoPosContr.SelectSingleNode("TipoCessazione").InnerText) <> TipoCessazioneAttuale._CessazioneDefArchiv Then
+                        With nodoPosContr
                             ' Children are written in the order PRE (always S here), CSC, the CA
                             ' codes, ISTAT, then SedeComp.
-                            strQry = "<PRE>S</PRE>"
-                            strQry = strQry & "<CSC>" & .SelectSingleNode("CSC").InnerText & "</CSC>"
+                            sXmlCC = "<PRE>S</PRE>"
+                            sXmlCC = sXmlCC & "<CSC>" & .SelectSingleNode("CSC").InnerText & "</CSC>"
                             sCACampo = .SelectSingleNode("StringaCA").InnerText & ""
                             ' An empty StringaCA adds no CA children, but the other elements are
                             ' still written.
                             If sCACampo <> "" Then
                                 PosIniz = 1
                                 For i = 1 To Len(Trim(sCACampo)) / 2
-                                    strQry = strQry & "<CA>" & Mid$(sCACampo, PosIniz, 2) & "</CA>"
+                                    sXmlCC = sXmlCC & "<CA>" & Mid$(sCACampo, PosIniz, 2) & "</CA>"
                                     PosIniz = PosIniz + 2
                                 Next
                             End If
-                            strQry = strQry & "<ISTAT>" & .SelectSingleNode("ISTAT").InnerText & "</ISTAT>"
-                            nPosContr = CInt(.SelectSingleNode("SedeZonale").InnerText)
+                            sXmlCC = sXmlCC & "<ISTAT>" & .SelectSingleNode("ISTAT").InnerText & "</ISTAT>"
+                            nSedeZonale = CInt(.SelectSingleNode("SedeZonale").InnerText)
                             ' The office code is the first two characters of the registration
                             ' number plus SedeZonale padded to two digits. For example, a number
                             ' starting "12" with SedeZonale 5 gives "1205".
-                            Sede = Mid$(Matr, 1, 2) & Format(nPosContr, "00")
-                            strQry = strQry & "<SedeComp>" & Sede & "</SedeComp>"
+                            Sede = Mid$(Matr, 1, 2) & Format(nSedeZonale, "00")
+                            sXmlCC = sXmlCC & "<SedeComp>" & Sede & "</SedeComp>"
                             ' A missing CSC, StringaCA, ISTAT or SedeZonale child makes
                             ' SelectSingleNode return Nothing. Reading InnerText then throws, and
                             ' the error is raised again below.
-                            NodoUniEMensCC.InnerXml = strQry
+                            NodoUniEMensCC.InnerXml = sXmlCC
                         End With
-                        FoundCC = True
                     End If
                 End If
             End If
@@ -449,16 +446,15 @@ Public Class INPSextXSLT
     ''' </summary>
     Public Function DataOra() As String
 
-        Dim strSQL As String = ""
-        Dim m_now As DateTime = DateTime.Now
+        Dim Adesso As DateTime = DateTime.Now
         Dim ss, mi, hh, gg, mm, aa As Integer
 
-        aa = m_now.Year
-        mm = m_now.Month
-        gg = m_now.Day
-        hh = m_now.Hour
-        mi = m_now.Minute
-        ss = m_now.Second
+        aa = Adesso.Year
+        mm = Adesso.Month
+        gg = Adesso.Day
+        hh = Adesso.Hour
+        mi = Adesso.Minute
+        ss = Adesso.Second
 
         DataOra = aa.ToString + "-" + mm.ToString + "-" + gg.ToString + "T" + hh.ToString + ":" + mi.ToString + ":" + ss.ToString
 
