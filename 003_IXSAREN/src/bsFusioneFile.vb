@@ -35,7 +35,6 @@ Public Class bsFusioneFile
         Dim TempPath As String
         Dim nomeFileAppo As String
         Dim esito As Boolean
-        Dim arg_list As XsltArgumentList
 
         esito = True
 
@@ -70,8 +69,6 @@ Public Class bsFusioneFile
         'effettuo le opzioni di trasformazione del foglio di stile
         xsltSett = New XsltSettings(False, True)
 
-        'lista degli argomenti passati al foglio di stile
-        arg_list = New XsltArgumentList
         ' Create the XmlResolver used to open all input documents.
         ' The Resolver is also used during execution of extension objects.
         Resolver = New XmlUrlResolver
@@ -112,13 +109,13 @@ Public Class bsFusioneFile
 
         Dim StartDM As String
         Dim EndDM As String
-        Dim eof As Boolean
+        Dim Continua As Boolean
         Dim Intesta As String
 
         Dim Appo As String
         Dim esito As Boolean
 
-        eof = True
+        Continua = True
         esito = True
 
         StartDM = "<DenunceMensili>"
@@ -146,11 +143,11 @@ Public Class bsFusioneFile
                 ' file.
                 Appo = SRCDM.ReadLine
 
-                Do While eof = True
+                Do While Continua = True
                     Appo = SRCDM.ReadLine
                     fileUNI.Write(Appo)
                     If SRCDM.EndOfStream = True Then
-                        eof = False
+                        Continua = False
                     End If
                 Loop
 
@@ -159,7 +156,7 @@ Public Class bsFusioneFile
             End If
 
             ' The flag is reset so that the EMens loop runs, because the DM10 loop left it False.
-            eof = True
+            Continua = True
 
             'scrivo i file EMens
             If EMensSrc <> "" Then
@@ -168,11 +165,11 @@ Public Class bsFusioneFile
 
                 Appo = SRCEM.ReadLine
 
-                Do While eof = True
+                Do While Continua = True
                     Appo = SRCEM.ReadLine
                     fileUNI.Write(Appo)
                     If SRCEM.EndOfStream = True Then
-                        eof = False
+                        Continua = False
                     End If
                 Loop
 
