@@ -171,21 +171,19 @@ Public Class cFlat_XML
     ''' NodoQB, NodoQD and NodoQF leave behind.
     ''' </summary>
     Private Function DaFlataXML() As Boolean
-        Dim iRighe As Integer = 120
         Dim NumFle As Integer = FreeFile()
         Dim Ris As Boolean = False
         Dim ErroreRiscontrato As Boolean = False
-        Dim sAppo As String = ""
         Dim FINE As Boolean = False
         Dim PrimaVolta As Boolean = True
         Try
             Dim nodoDatoreLav As XmlNode
             Dim nodo As XmlNode
-            Dim nodoElement As XmlNode
-            Dim xpathDip As XmlNodeList
-            Dim lstDip As XmlNodeList
-            Dim lstPosCont As XmlNodeList
-            Dim nodoAll As XmlNode
+            Dim nodoDM As XmlNode
+            Dim lstFigli As XmlNodeList
+            Dim lstRighe As XmlNodeList
+            Dim lstDM10 As XmlNodeList
+            Dim nodoRiga As XmlNode
             m_XDom = New XmlDocument
             ' A blank line in the middle of the file also ends the loop, and the records after it
             ' are never read.
@@ -238,7 +236,6 @@ Public Class cFlat_XML
                             nodoDatoreLav.AppendChild(NodoDM10())
                             RaiseEvent DM10Elaborato(m_Matricola, m_AnnoMese)
                         Case "3" ' Quadro Riepilogativo dettaglio
-                            sAppo = ""
                             ' For the codes listed here, rows of any letter other than F in column
                             ' 34 add nothing to the document.
                             If Mid(m_Riga, 35, 4) <> "**24" _
@@ -256,11 +253,9 @@ Public Class cFlat_XML
                         ' A type-6 record leaves the document unchanged and the loop continues
                         ' with the next record.
                         Case "6" 'testa piede
-                            sAppo = ""
                             If Trim(Mid(m_Riga, 50, 4)) <> "" Or Trim(Mid(m_Riga, 54, 10)) <> "" Then
                             End If
                         Case Else
-                            sAppo = ""
                             ' Another record type stops the conversion only when columns 2-120 are
                             ' not all blank and their first character is not a line feed (Asc
                             ' reads the first character only). A stray type character followed by
@@ -279,45 +274,45 @@ Public Class cFlat_XML
             If Not ErroreRiscontrato Then
                 With m_XDom
                     'Cancello le righe dei quadri rimaste senza elementi
-                    lstPosCont = .SelectNodes("//*//DM10")
-                    For Each nodoElement In lstPosCont
+                    lstDM10 = .SelectNodes("//*//DM10")
+                    For Each nodoDM In lstDM10
 
 
                         ' NodoDM10 always creates Riga68NumDip, so the lookup finds it; it is
                         ' removed when no riga 68 gave it its text.
-                        nodo = nodoElement.SelectSingleNode("Riga68NumDip")
-                        xpathDip = nodo.SelectNodes("*")
-                        If xpathDip.Count = 0 And nodo.InnerText = "" Then
-                            nodoElement.RemoveChild(nodo)
+                        nodo = nodoDM.SelectSingleNode("Riga68NumDip")
+                        lstFigli = nodo.SelectNodes("*")
+                        If lstFigli.Count = 0 And nodo.InnerText = "" Then
+                            nodoDM.RemoveChild(nodo)
                         End If
 
                         ' NodoQB always appends a fresh empty RigaQB after the one it fills, so
                         ' each DM10 ends with one empty RigaQB; a DM10 without any B row has only
                         ' that one. The RigaQD and RigaQF loops below work the same way.
-                        lstDip = nodoElement.SelectNodes("RigaQB")
-                        For Each nodoAll In lstDip
-                            nodo = nodoAll
-                            xpathDip = nodo.SelectNodes("*")
-                            If xpathDip.Count = 0 Then
-                                nodoElement.RemoveChild(nodo)
+                        lstRighe = nodoDM.SelectNodes("RigaQB")
+                        For Each nodoRiga In lstRighe
+                            nodo = nodoRiga
+                            lstFigli = nodo.SelectNodes("*")
+                            If lstFigli.Count = 0 Then
+                                nodoDM.RemoveChild(nodo)
                             End If
                         Next
 
-                        lstDip = nodoElement.SelectNodes("RigaQD")
-                        For Each nodoAll In lstDip
-                            nodo = nodoAll
-                            xpathDip = nodo.SelectNodes("*")
-                            If xpathDip.Count = 0 Then
-                                nodoElement.RemoveChild(nodo)
+                        lstRighe = nodoDM.SelectNodes("RigaQD")
+                        For Each nodoRiga In lstRighe
+                            nodo = nodoRiga
+                            lstFigli = nodo.SelectNodes("*")
+                            If lstFigli.Count = 0 Then
+                                nodoDM.RemoveChild(nodo)
                             End If
                         Next
 
-                        lstDip = nodoElement.SelectNodes("RigaQF")
-                        For Each nodoAll In lstDip
-                            nodo = nodoAll
-                            xpathDip = nodo.SelectNodes("*")
-                            If xpathDip.Count = 0 Then
-                                nodoElement.RemoveChild(nodo)
+                        lstRighe = nodoDM.SelectNodes("RigaQF")
+                        For Each nodoRiga In lstRighe
+                            nodo = nodoRiga
+                            lstFigli = nodo.SelectNodes("*")
+                            If lstFigli.Count = 0 Then
+                                nodoDM.RemoveChild(nodo)
                             End If
                         Next
 
@@ -443,15 +438,7 @@ Public Class cFlat_XML
         Dim AnnoMeseDenuncia As String = ""
         Dim RagSocAzienda As String
         Dim CFAzienda As String
-        Dim CSC As String
-        Dim PosContributiva As String '5pc 2 pc 3pc
-        Dim CodiceFiscaleLavoratore As String
-        Dim DataEsecutivita As String
-        Dim CodicePaese As String
-        Dim CodiceProvincia As String
         Dim AnnoMeseDenunciaOrig As String
-        AnnoMeseDenunciaOrig = Mid(m_Riga, 2, 10) & ""
-        Dim CodiceFiscaleSogg As String
         'Componiamo l'anno/Mese di elaborazione secondo lo standard xml uniemens
         AnnoMeseDenunciaOrig = Trim(Mid(m_Riga, 12, 6) & "")
         If AnnoMeseDenunciaOrig.Length = 6 Then
@@ -466,15 +453,7 @@ Public Class cFlat_XML
         RagSocAzienda = Trim(Mid(m_Riga, 50, 20) & "")
         CFAzienda = Trim(Mid(m_Riga, 34, 16) & "")
         CFAzienda = CFAzienda.ToUpper
-        PosContributiva = Trim(Mid(m_Riga, 50, 20) & "")
         '-----Posizione Contributiva
-        CodicePaese = Mid(m_Riga, 70, 5) & ""
-        CodiceProvincia = Trim(Mid(m_Riga, 75, 16) & "")
-        CodiceProvincia = CodiceProvincia.ToUpper
-        CSC = Trim(Mid(m_Riga, 91, 2) & "")
-        DataEsecutivita = Trim(Mid(m_Riga, 106, 5) & "")
-        CodiceFiscaleLavoratore = Trim(Mid(m_Riga, 111, 2) & "")
-        CodiceFiscaleSogg = Mid(m_Riga, 18, 12) & ""
         Dim NodoTesta As XmlNode
         Dim Nodo As XmlNode
 
@@ -526,63 +505,49 @@ Public Class cFlat_XML
     ''' </summary>
     Private Function NodoDM10() As XmlNode
         Dim Data As String
-        Dim sConCF As Boolean
-        Dim RetribAcc As String
-        Dim TrattamentoEcc As String
-        Dim CodiceGestione As String
+        Dim bConCC As Boolean
+        Dim StringaCA As String
         Dim CodiceCS As String
-        Dim CodiceCA As String
-        Dim DurataRapporto As String
-        Dim Riga4 As String
-        Dim CodiceFiscaleLavoratore As String
         Dim Matricola As String
-        Dim sCF As String
         Dim NodoTesta As XmlNode ' m_NodoPosContributiva
         Dim NodoCaratteristiche As XmlNode
         Dim iCaratteristiche As Integer
         Dim sAppo As String = ""
 
-        sConCF = True
+        bConCC = True
         ' Columns 2-11 become Matricola and are also passed to the DM10Elaborato event.
         Matricola = Mid(m_Riga, 2, 10) & ""
         m_Matricola = Matricola
-        CodiceFiscaleLavoratore = Mid(m_Riga, 12, 6)
-        RetribAcc = Trim(Mid(m_Riga, 50, 20)) & ""
-        sCF = Mid(m_Riga, 34, 16).ToUpper.Trim
-        CodiceCA = Mid(m_Riga, 50, 20).Trim.ToUpper
         CodiceCS = Mid(m_Riga, 70, 5) & ""
-        CodiceGestione = Mid(m_Riga, 75, 16).Trim.ToUpper
-        TrattamentoEcc = Mid(m_Riga, 91, 2) & ""
+        StringaCA = Mid(m_Riga, 75, 16).Trim.ToUpper
         '-----Posizione Contributiva
-        Riga4 = Mid(m_Riga, 118, 1) & ""
         ' CSC from columns 70-74 is written only when it is non-blank, numeric, non-zero and
         ' starts with a digit from 1 to 7. For example "10000" is kept, while "00000", "01234" and
         ' "80000" drop the whole block.
         If CodiceCS.Trim = "" Then
-            sConCF = False
+            bConCC = False
         ElseIf MyIsNumeric(CodiceCS) Then
             If CInt(CodiceCS) = 0 Then
-                sConCF = False
+                bConCC = False
             Else
                 'Se il primo digit è zero o maggiore di 7 lo deflaziona
                 If CInt(Mid(CodiceCS, 1, 1)) = 0 Or CInt(Mid(CodiceCS, 1, 1)) > 7 Then
-                    sConCF = False
+                    bConCC = False
                 End If
             End If
         Else
-            sConCF = False
+            bConCC = False
         End If
         ' The block also needs a non-blank CA string from columns 75-90 that passes
         ' ControllaStringaCA.
-        If sConCF = True Then
+        If bConCC = True Then
             'Mi accerto che ci siano dei CA "validi"nel caso li deflaziono
-            If CodiceGestione.Trim = "" Then
-                sConCF = False
+            If StringaCA.Trim = "" Then
+                bConCC = False
             Else
-                sConCF = ControllaStringaCA(CodiceGestione)
+                bConCC = ControllaStringaCA(StringaCA)
             End If
         End If
-        DurataRapporto = Trim(Mid(m_Riga, 106, 5)) & ""
         '-----Posizione Contributiva
 
         Data = Mid(m_Riga, 93, 8) & ""
@@ -616,7 +581,7 @@ Public Class cFlat_XML
                 .InsertBefore(m_XDom.CreateNode(XmlNodeType.Element, _
                     "Matricola", ""), Nothing).InsertBefore( _
                     m_XDom.CreateTextNode(Matricola), Nothing)
-                If sConCF = True Then
+                If bConCC = True Then
 
                     NodoCaratteristiche = m_XDom.CreateNode(XmlNodeType.Element, "CaratteristicheContributive", "")
                     With NodoCaratteristiche
@@ -624,15 +589,15 @@ Public Class cFlat_XML
                             "CSC", ""), Nothing).InsertBefore( _
                             m_XDom.CreateTextNode(CodiceCS), Nothing)
 
-                        If CodiceGestione.Length > 0 Then
+                        If StringaCA.Length > 0 Then
                             iCaratteristiche = 1
                             ' When this block is reached the CA string has even length, so it
                             ' splits into exact two-character codes; for example "1A2B" gives the
                             ' CA elements "1A" and "2B".
-                            For i As Integer = 1 To CInt(Len(Trim(CodiceGestione)) / 2)
+                            For i As Integer = 1 To CInt(Len(Trim(StringaCA)) / 2)
                                 .InsertBefore(m_XDom.CreateNode(XmlNodeType.Element, _
                                     "CA", ""), Nothing).InsertBefore( _
-                                        m_XDom.CreateTextNode(Mid(CodiceGestione, iCaratteristiche, 2)), Nothing)
+                                        m_XDom.CreateTextNode(Mid(StringaCA, iCaratteristiche, 2)), Nothing)
                                 iCaratteristiche = iCaratteristiche + 2
                             Next
                         End If
@@ -692,8 +657,8 @@ Public Class cFlat_XML
     ''' because the loop never runs.
     ''' </summary>
     Private Function ControllaStringaCA(ByVal myStringaCA As String) As Boolean
-        Dim Bis As Boolean = False
-        Dim StrA As String
+        Dim Valida As Boolean = False
+        Dim Coppia As String
         Dim Puntatore As Integer = 1
         myStringaCA = myStringaCA.Trim.ToUpper
         Dim AllStringaCAValida As String = "ABCDEFGHKIJYLMNOPQRSTUVWXZ"
@@ -701,22 +666,22 @@ Public Class cFlat_XML
         Dim Resto As Integer = Lunghezza Mod 2
         If Resto = 0 Then
             For i As Integer = 1 To CInt(Len(Trim(myStringaCA)) / 2)
-                Bis = False
-                StrA = Mid(myStringaCA, Puntatore, 2)
+                Valida = False
+                Coppia = Mid(myStringaCA, Puntatore, 2)
                 'PRIMO BYTE NUMERICO SECONDO BYTE ALFABETICO
-                If MyIsNumeric(Mid(StrA, 1, 1)) Then
-                    If InStr(AllStringaCAValida, Mid(StrA, 2, 1)) > 0 Then
-                        Bis = True
+                If MyIsNumeric(Mid(Coppia, 1, 1)) Then
+                    If InStr(AllStringaCAValida, Mid(Coppia, 2, 1)) > 0 Then
+                        Valida = True
                     End If
                 End If
                 Puntatore = Puntatore + 2
-                ' Stops at the first bad pair, so Bis still holds False when the loop exits.
-                If Bis = False Then
+                ' Stops at the first bad pair, so Valida still holds False when the loop exits.
+                If Valida = False Then
                     Exit For
                 End If
             Next
         End If
-        Return Bis
+        Return Valida
     End Function
     ''' <summary>
     ''' Routes a type-3 row by the letter in column 34 to the method for that section; rows with
@@ -724,13 +689,12 @@ Public Class cFlat_XML
     ''' an error and returned False is skipped silently.
     ''' </summary>
     Private Sub CompilaQuadriDM()
-        Dim bRis As Boolean
         Dim TipoQuadro As String
         Try
             TipoQuadro = Mid(m_Riga, 34, 1).ToUpper
             Select Case TipoQuadro
                 Case "A"
-                    bRis = NodoQA()
+                    NodoQA()
                 Case "B"
                     NodoQB()
                 Case "D"
@@ -752,20 +716,20 @@ Public Class cFlat_XML
     ''' DatiQA.
     ''' </summary>
     Private Function NodoQA() As Boolean
-        Dim Sal As String
-        Dim App As String
+        Dim Campo As String
+        Dim NumDipTempoDet As String
         Dim Nodo As XmlNode
         Try
-            Sal = Mid(m_Riga, 51, 12) & ""
-            App = StringaNumericaFormattata(Sal)
-            Sal = Mid(m_Riga, 39, 12) & ""
-            Dim App2 As String
-            App2 = StringaNumericaFormattata(Sal)
+            Campo = Mid(m_Riga, 51, 12) & ""
+            NumDipTempoDet = StringaNumericaFormattata(Campo)
+            Campo = Mid(m_Riga, 39, 12) & ""
+            Dim NumDipOccupati As String
+            NumDipOccupati = StringaNumericaFormattata(Campo)
             'DM10/NumDipOccupati
             Nodo = m_NodoDM10.SelectSingleNode("DatiQA")
             With Nodo
-                .InsertBefore(m_XDom.CreateNode(XmlNodeType.Element, "NumDipOccupati", ""), Nothing).InsertBefore(m_XDom.CreateTextNode(App2.Trim), Nothing)
-                .InsertBefore(m_XDom.CreateNode(XmlNodeType.Element, "NumDipTempoDeterminato", ""), Nothing).InsertBefore(m_XDom.CreateTextNode(App.Trim), Nothing)
+                .InsertBefore(m_XDom.CreateNode(XmlNodeType.Element, "NumDipOccupati", ""), Nothing).InsertBefore(m_XDom.CreateTextNode(NumDipOccupati.Trim), Nothing)
+                .InsertBefore(m_XDom.CreateNode(XmlNodeType.Element, "NumDipTempoDeterminato", ""), Nothing).InsertBefore(m_XDom.CreateTextNode(NumDipTempoDet.Trim), Nothing)
             End With
         Catch ex As Exception
             Return False
@@ -778,28 +742,28 @@ Public Class cFlat_XML
     ''' columns 39-50, 51-62, 63-74 and 75-86, each only when it is non-blank after formatting.
     ''' </summary>
     Private Function NodoQB() As Boolean
-        Dim Sal As String
+        Dim Campo As String
         Dim Posizione As Integer
         Dim App(4) As String
         Dim Nodo As XmlNode
         Try
-            Sal = UCase(Mid(m_Riga, 35, 4)) & ""
-            Sal = Sal.Trim
-            If Sal.Length < 4 Then
+            Campo = UCase(Mid(m_Riga, 35, 4)) & ""
+            Campo = Campo.Trim
+            If Campo.Length < 4 Then
                 ' A two-digit numeric code gets "**" in front, e.g. "24" becomes "**24"; any other
                 ' short code is padded with zeros on the right, e.g. "AB" becomes "AB00" and "ABC"
                 ' becomes "ABC0", and a blank code becomes "0000".
-                If Len(Sal) = 2 And MyIsNumeric(Sal) Then
-                    App(0) = ("**" & Sal)
+                If Len(Campo) = 2 And MyIsNumeric(Campo) Then
+                    App(0) = ("**" & Campo)
                 Else
-                    If Len(Sal) = 3 Then
-                        App(0) = (Sal & "0")
+                    If Len(Campo) = 3 Then
+                        App(0) = (Campo & "0")
                     Else
-                        If Len(Sal) = 2 Then
-                            App(0) = (Sal & "00")
+                        If Len(Campo) = 2 Then
+                            App(0) = (Campo & "00")
                         Else
-                            If Len(Sal) = 1 Then
-                                App(0) = (Sal & "000")
+                            If Len(Campo) = 1 Then
+                                App(0) = (Campo & "000")
                             Else
                                 App(0) = "0000"
                             End If
@@ -807,16 +771,16 @@ Public Class cFlat_XML
                     End If
                 End If
             Else
-                App(0) = (Sal)
+                App(0) = (Campo)
             End If
-            Sal = Mid(m_Riga, 39, 12) & ""
-            App(1) = StringaNumericaFormattata(Sal)
-            Sal = Mid(m_Riga, 51, 12) & ""
-            App(2) = StringaNumericaFormattata(Sal)
-            Sal = Mid(m_Riga, 63, 12) & ""
-            App(3) = StringaNumericaFormattata(Sal)
-            Sal = Mid(m_Riga, 75, 12) & ""
-            App(4) = StringaNumericaFormattata(Sal)
+            Campo = Mid(m_Riga, 39, 12) & ""
+            App(1) = StringaNumericaFormattata(Campo)
+            Campo = Mid(m_Riga, 51, 12) & ""
+            App(2) = StringaNumericaFormattata(Campo)
+            Campo = Mid(m_Riga, 63, 12) & ""
+            App(3) = StringaNumericaFormattata(Campo)
+            Campo = Mid(m_Riga, 75, 12) & ""
+            App(4) = StringaNumericaFormattata(Campo)
 
             'DM10/RigaQB
             m_lstnQB = m_NodoDM10.SelectNodes("RigaQB")
@@ -868,25 +832,25 @@ Public Class cFlat_XML
     ''' 75-86, even when it is empty. It keeps the same trailing empty RigaQD pattern as NodoQB.
     ''' </summary>
     Private Function NodoQD() As Boolean
-        Dim Sal As String
+        Dim Campo As String
         Dim Posizione As Integer
         Dim App(1) As String
         Dim Nodo As XmlNode
         Try
-            Sal = UCase(Mid(m_Riga, 35, 4))
-            Sal = (Sal.Trim)
-            If Sal.Length < 4 Then
-                If Sal.Length = 2 And MyIsNumeric(Sal) Then
-                    App(0) = ("**" & Sal)
+            Campo = UCase(Mid(m_Riga, 35, 4))
+            Campo = (Campo.Trim)
+            If Campo.Length < 4 Then
+                If Campo.Length = 2 And MyIsNumeric(Campo) Then
+                    App(0) = ("**" & Campo)
                 Else
-                    If Sal.Length = 3 Then
-                        App(0) = (Sal & "0")
+                    If Campo.Length = 3 Then
+                        App(0) = (Campo & "0")
                     Else
-                        If Sal.Length = 2 Then
-                            App(0) = (Sal & "00")
+                        If Campo.Length = 2 Then
+                            App(0) = (Campo & "00")
                         Else
-                            If Sal.Length = 1 Then
-                                App(0) = (Sal & "000")
+                            If Campo.Length = 1 Then
+                                App(0) = (Campo & "000")
                             Else
                                 App(0) = "0000"
                             End If
@@ -894,10 +858,10 @@ Public Class cFlat_XML
                     End If
                 End If
             Else
-                App(0) = Sal
+                App(0) = Campo
             End If
-            Sal = Mid(m_Riga, 75, 12)
-            App(1) = StringaNumericaFormattata(Sal)
+            Campo = Mid(m_Riga, 75, 12)
+            App(1) = StringaNumericaFormattata(Campo)
 
             'DM10/RigaQD
             m_lstnQD = m_NodoDM10.SelectNodes("RigaQD")
@@ -930,36 +894,32 @@ Public Class cFlat_XML
     ''' stop the conversion, unlike in NodoQB and NodoQD.
     ''' </summary>
     Private Function NodoQF() As Boolean
-        Dim Sal As String
+        Dim Campo As String
         Dim Posizione As Integer
-        Dim NotolerQF As Boolean
-        Dim App(3) As String
-        Dim NumDipKo As String
+        Dim ScriviRigaQF As Boolean
         Dim NumeroAutorizzazione As String = ""
         Dim NumOreOrd As String = ""
         Dim NumOreStraor As String = ""
-        Dim ImportoRifE As String = ""
+        Dim NumDip68 As String = ""
         Dim Nodo As XmlNode
         Try
-            Sal = Mid(m_Riga, 35, 4) & ""
-            NumDipKo = StringaNumericaFormattata(Sal)
+            Campo = Mid(m_Riga, 35, 4) & ""
             If Mid(m_Riga, 37, 2) = "68" Then
-                Sal = Mid(m_Riga, 39, 12) & ""
-                ImportoRifE = StringaNumericaFormattata(Sal)
-                NotolerQF = False
+                Campo = Mid(m_Riga, 39, 12) & ""
+                NumDip68 = StringaNumericaFormattata(Campo)
+                ScriviRigaQF = False
             Else
-                NotolerQF = True
-                Sal = Mid(m_Riga, 39, 12) & ""
-                NumeroAutorizzazione = StringaNumericaFormattata(Sal)
+                ScriviRigaQF = True
+                Campo = Mid(m_Riga, 39, 12) & ""
                 ' The authorization number is written as the raw column text, trimmed, not as the
                 ' formatted number.
-                NumeroAutorizzazione = Sal
-                Sal = Mid(m_Riga, 51, 12) & ""
-                NumOreOrd = StringaNumericaFormattata(Sal)
-                Sal = Mid(m_Riga, 63, 12) & ""
-                NumOreStraor = StringaNumericaFormattata(Sal)
+                NumeroAutorizzazione = Campo
+                Campo = Mid(m_Riga, 51, 12) & ""
+                NumOreOrd = StringaNumericaFormattata(Campo)
+                Campo = Mid(m_Riga, 63, 12) & ""
+                NumOreStraor = StringaNumericaFormattata(Campo)
             End If
-            If NotolerQF Then
+            If ScriviRigaQF Then
                 'DM10/RigaQF
                 m_lstnQF = m_NodoDM10.SelectNodes("RigaQF")
                 Posizione = m_lstnQF.Count
@@ -993,7 +953,7 @@ Public Class cFlat_XML
                     ' Riga68NumDip receives a text node rather than a child element.
                     Nodo = m_NodoDM10.SelectSingleNode("Riga68NumDip")
                     With Nodo
-                        .InsertBefore(m_XDom.CreateTextNode(ImportoRifE.Trim), Nothing)
+                        .InsertBefore(m_XDom.CreateTextNode(NumDip68.Trim), Nothing)
                     End With
                 End If
             End If
@@ -1123,7 +1083,7 @@ Public Class cFlat_XML
     ''' </summary>
     Private Function ApriFile(ByVal sNomeFile As String, Optional ByVal bInput As Boolean = True) As Boolean
         Dim Ris As Boolean = False
-        Dim iRiga As Integer
+        Dim LungRecord As Integer
         Dim NumFle As Integer
         Try
             If Not m_Reader Is Nothing Then
@@ -1142,16 +1102,16 @@ Public Class cFlat_XML
                 Else
                     If File.Exists(sNomeFile) Then
                         NumFle = FreeFile()
-                        iRiga = 120
+                        LungRecord = 120
                         FileClose(NumFle)
-                        FileOpen(NumFle, sNomeFile, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared, iRiga)
+                        FileOpen(NumFle, sNomeFile, OpenMode.Binary, OpenAccess.Read, OpenShare.Shared, LungRecord)
                         Ris = True
                     End If
                 End If
             Else
                 NumFle = FreeFile()
-                iRiga = 120
-                FileOpen(NumFle, sNomeFile, OpenMode.Binary, OpenAccess.Write, OpenShare.Shared, iRiga)
+                LungRecord = 120
+                FileOpen(NumFle, sNomeFile, OpenMode.Binary, OpenAccess.Write, OpenShare.Shared, LungRecord)
                 Ris = True
             End If
             ' On the StreamReader path NumFle was never assigned, so m_NumFile holds 0; Riga does
@@ -1208,19 +1168,15 @@ Public Class cFlat_XML
     Private Function CaratteriValidi() As Boolean
         Dim Ris As Boolean = True
         Dim Posizione As Integer
-        Dim Carattere As String
         Dim numFle As Integer
-        Dim Lunghezza As Integer
-        Dim beck As String
+        Dim RigaLetta As String
         Try
-            Carattere = New String(" ", 1)
-            beck = New String(" ", 120)
+            RigaLetta = New String(" ", 120)
             numFle = FreeFile()
-            Lunghezza = 120
             FileOpen(numFle, m_NomeFileFLAT, OpenMode.Binary, OpenAccess.Read, OpenShare.Default, -1)
             While Not EOF(numFle)
-                beck = LineInput(numFle)
-                Posizione = beck.IndexOf(Chr(0))
+                RigaLetta = LineInput(numFle)
+                Posizione = RigaLetta.IndexOf(Chr(0))
                 If Posizione <> -1 Then
                     Ris = False
                     Exit While
