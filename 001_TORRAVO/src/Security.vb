@@ -182,7 +182,8 @@ Public Class Security
     ''' <summary>
     ''' Extracts the data file from a package and writes it into NameDirDest, or the application
     ''' base directory when none is given, under the entry name recovered from the package; bRis is
-    ''' returned after the copy.
+    ''' returned after the copy. When nothing can be extracted, False is returned and no file is
+    ''' written.
     ''' </summary>
     Public Function EMensXMLData(ByVal NameFileSrc As String, Optional ByVal NameDirDest As String = "") As Boolean
         Try
@@ -202,6 +203,10 @@ Public Class Security
                 strmXMLData = New MemoryStream
                 NameFileData = ""
                 bRis = EMensXMLData(strmSrc, strmXMLData, NameFileData)
+                ' Nothing was extracted, so no file is written.
+                If Not bRis Then
+                    Return False
+                End If
                 If NameDirDest = "" Then
                     NameDataNewFile = AppDomain.CurrentDomain.BaseDirectory
                 Else

@@ -3,7 +3,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Signed packages of TORRAVO.Security (INPSZip): the summary of a package (Utility "Distinta")
-''' and the refusal of a package whose content was altered.
+''' the refusal of a package whose content was altered, and of one with nothing to extract.
 ''' </summary>
 Public Class SecurityTest
 
@@ -69,6 +69,15 @@ Public Class SecurityTest
         dati(dati.Length \ 2) = dati(dati.Length \ 2) Xor CByte(1)
         oZip.ExecuteZip(New String() {"Denuncia.cry", "Denuncia.sgn"}, New Stream() {New MemoryStream(dati), sgn}, alterato)
         Assert.False(New TORRAVO.Security().EMensCertificato(alterato))
+
+        ' a zip with no entries gives nothing to extract: False, and no file is written
+        Dim vuoto As String = Path.Combine(m_Dir, "Vuoto.INPS")
+        Dim dirDest As String = Directory.CreateDirectory(Path.Combine(m_Dir, "Estratti")).FullName
+        Using fs As Stream = File.Create(vuoto)
+            oZip.ExecuteZip(New String() {}, New Stream() {}, fs)
+        End Using
+        Assert.False(New TORRAVO.Security().EMensXMLData(vuoto, dirDest))
+        Assert.Empty(Directory.GetFiles(dirDest))
     End Sub
 
 End Class
