@@ -1843,10 +1843,11 @@ Public Class Util_GestDM10
                     m_Gravita = 3
 
                     frmgest.Dispose()
+                    ' The review state shows its buttons, so they are hidden after it.
+                    DisplayFase(3, 2)
                     btn_ctrl1.Visible = False
                     btn_Gest1.Visible = False
                     btnContinua.Visible = False
-                    DisplayFase(3, 2)
             End Select
         End If
 
